@@ -51,7 +51,7 @@ Namespace Managers
         Public Function GetAddress(id As Integer) As Domain.Entities.Address
 
             Dim Qo As New AddressQueryObject()
-            Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EqualTo, .SingleValue = id}.Field(Of Domain.Entities.Address, Integer)(Function(x) x.Id))
+            Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EQUALS, .SingleValue = id}.Field(Of Domain.Entities.Address, Integer)(Function(x) x.Id))
             Dim list As ICollection(Of Domain.Entities.Address) = Qo.GetEntities
 
             ' Count is read as a Boolean: the first match, or Nothing when there is none.
@@ -82,7 +82,7 @@ Namespace Managers
             Dim Qo As New AddressQueryObject()
 
             ' Addresses must match the given city exactly under EqualTo.
-            Qo.Criterea.Add(New Critirea(Of String)() With {.Operator = Operators.EqualTo, .SingleValue = city}.Field(Of Domain.Entities.Address, String)(Function(x) x.City))
+            Qo.Criterea.Add(New Critirea(Of String)() With {.Operator = Operators.EQUALS, .SingleValue = city}.Field(Of Domain.Entities.Address, String)(Function(x) x.City))
 
             Return Qo.GetEntities
         End Function

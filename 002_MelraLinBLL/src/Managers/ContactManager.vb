@@ -122,7 +122,7 @@ Namespace Managers
         Public Function GetContact(ByVal id As Integer) As Domain.Entities.Contact
 
             Dim Qo As New ContactQueryObject()
-            Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EqualTo, .SingleValue = id}.Field(Of Domain.Entities.Contact, Integer)(Function(x) x.Id))
+            Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EQUALS, .SingleValue = id}.Field(Of Domain.Entities.Contact, Integer)(Function(x) x.Id))
 
             Dim list As ICollection(Of Domain.Entities.Contact) = Qo.GetEntities
 

@@ -44,7 +44,7 @@ Namespace Managers
 
     Public Function GetEmail(ByVal id As Integer) As Email
       Dim _Query As New EmailQueryObject
-      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EqualTo, .SingleValue = id}
+      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EQUALS, .SingleValue = id}
       _Crit.Field(Of Email, Integer)(Function(x) x.Id)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()

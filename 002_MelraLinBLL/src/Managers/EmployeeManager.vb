@@ -81,7 +81,7 @@ Namespace Managers
 		Public Function GetJob(ByVal id As Integer) As Domain.Entities.Employee
 
 			Dim Qo As New EmployeebQueryObject()
-			Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EqualTo, .SingleValue = id}.Field(Of Domain.Entities.Job, Integer)(Function(x) x.Id))
+			Qo.Criterea.Add(New Critirea(Of Integer)() With {.Operator = Operators.EQUALS, .SingleValue = id}.Field(Of Domain.Entities.Job, Integer)(Function(x) x.Id))
 			Dim list As ICollection(Of Domain.Entities.Employee) = Qo.GetEntities
 
 			' Count is read as a Boolean: the first match, or Nothing when there is none.

@@ -116,7 +116,7 @@ Namespace Managers
 
     Public Function GetGroup(ByVal id As Integer) As Group
         Dim _Query As New GroupQueryObject
-        Dim _Crit As New Domain.Query.Critirea(Of Integer)() With {.[Operator] = Domain.Enums.Operators.EqualTo, .SingleValue = id}
+        Dim _Crit As New Domain.Query.Critirea(Of Integer)() With {.[Operator] = Domain.Enums.Operators.EQUALS, .SingleValue = id}
         _Crit.Field(Of Group, Integer)(Function(x) x.Id)
         _Query.Criterea.Add(_Crit)
         Dim _Col = _Query.GetEntities()

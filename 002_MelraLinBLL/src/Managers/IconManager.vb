@@ -42,7 +42,7 @@ Namespace Managers
 
     Public Function GetIcon(ByVal id As Integer) As Icon
       Dim _Query As New IconQueryObject
-      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EqualTo, .SingleValue = id}
+      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EQUALS, .SingleValue = id}
       _Crit.Field(Of Icon, Integer)(Function(x) x.Id)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()

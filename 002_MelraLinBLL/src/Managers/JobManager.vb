@@ -76,7 +76,7 @@ Namespace Managers
 
     Public Function GetJob(ByVal id As Integer) As Job
       Dim _Query As New JobQueryObject
-      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EqualTo, .SingleValue = id}
+      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EQUALS, .SingleValue = id}
       _Crit.Field(Of Job, Integer)(Function(x) x.Id)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()

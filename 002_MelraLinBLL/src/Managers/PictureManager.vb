@@ -58,7 +58,7 @@ Namespace Managers
 
     Public Function GetPicture(ByVal id As Integer) As Picture
       Dim _Query As New PictureQueryObject
-      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EqualTo, .SingleValue = id}
+      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EQUALS, .SingleValue = id}
       _Crit.Field(Of Picture, Integer)(Function(x) x.Id)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()

@@ -46,7 +46,7 @@ Namespace Managers
       ' not yet saved can be checked by name.
       Dim _Data As New TagDAL
       Dim _Query As New TagQueryObject
-      Dim _Crit As New Critirea(Of String)() With {.[Operator] = Operators.EqualTo, .SingleValue = name}
+      Dim _Crit As New Critirea(Of String)() With {.[Operator] = Operators.EQUALS, .SingleValue = name}
       _Crit.Field(Of Tag, String)(Function(x) x.Name)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()
@@ -64,7 +64,7 @@ Namespace Managers
 
     Public Function GetTag(ByVal id As Integer) As Tag
       Dim _Query As New TagQueryObject
-      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EqualTo, .SingleValue = id}
+      Dim _Crit As New Critirea(Of Integer)() With {.[Operator] = Operators.EQUALS, .SingleValue = id}
       _Crit.Field(Of Tag, Integer)(Function(x) x.Id)
       _Query.Criterea.Add(_Crit)
       Dim _Col = _Query.GetEntities()

@@ -62,7 +62,7 @@ Namespace QueryObjects
             ' Set before the Add below, because the ListChanged handler reads Field on add. The
             ' "Map." in the name keeps it from being prefixed.
             c.Field("ContactAddressMap.ContactId")
-            c.Operator = Operators.Equals
+            c.Operator = Operators.EQUALS
             c.SingleValue = ent.Id
 
             ' This is added to whatever criteria the object already holds.
@@ -84,7 +84,7 @@ Namespace QueryObjects
             Dim c As Critirea(Of Integer) = New Critirea(Of Integer)
 
             c.Field("CompanyAddressMap.CompanyId")
-            c.Operator = Operators.Equals
+            c.Operator = Operators.EQUALS
             c.SingleValue = ent.Id
 
             Me.Criterea.Add(c)

@@ -39,24 +39,24 @@ Namespace QueryObjects
 
         Public Sub New()
 
-            OperatorsMap.Add(Operators.Equals, "=")
-            OperatorsMap.Add(Operators.NotEquals, "<>")
-            OperatorsMap.Add(Operators.IsNull, "IS NULL")
-            OperatorsMap.Add(Operators.IsNotNull, "IS NOT NULL")
-            OperatorsMap.Add(Operators.LowerThen, "<")
-            OperatorsMap.Add(Operators.LowerOrEqualsThen, "<=")
-            OperatorsMap.Add(Operators.GreaterThen, ">")
-            OperatorsMap.Add(Operators.GreaterOrEqualsThen, ">=")
+            OperatorsMap.Add(Operators.EQUALS, "=")
+            OperatorsMap.Add(Operators.NOT_EQUALS, "<>")
+            OperatorsMap.Add(Operators.NULL, "IS NULL")
+            OperatorsMap.Add(Operators.NOT_NULL, "IS NOT NULL")
+            OperatorsMap.Add(Operators.LESSER_THEN, "<")
+            OperatorsMap.Add(Operators.LESSER_THEN_EQUALS, "<=")
+            OperatorsMap.Add(Operators.GREATHER_THEN, ">")
+            OperatorsMap.Add(Operators.GREATHER_THEN_EQUALS, ">=")
             OperatorsMap.Add(Operators.Between, "BETWEEN")
             OperatorsMap.Add(Operators.Like, "LIKE")
-            OperatorsMap.Add(Operators.NotLike, "NOT LIKE")
+            OperatorsMap.Add(Operators.NOT_LIKE, "NOT LIKE")
             OperatorsMap.Add(Operators.In, "IN")
-            OperatorsMap.Add(Operators.NotIn, "NOT IN")
+            OperatorsMap.Add(Operators.NOT_IN, "NOT IN")
             ' The day operators write their own SQL in AddCritiriaSQL and never read these
             ' entries. An operator that reaches Case Else without an entry throws
             ' KeyNotFoundException.
-            OperatorsMap.Add(Operators.IsDayBetween, "BETWEEN")
-            OperatorsMap.Add(Operators.IsNotDayBetween, "BETWEEN")
+            OperatorsMap.Add(Operators.DATE_COMING, "BETWEEN")
+            OperatorsMap.Add(Operators.DATE_PAST, "BETWEEN")
 
         End Sub
 
@@ -218,7 +218,7 @@ Namespace QueryObjects
                             tempParameters.Add(AddSqlParameter((paramOffset + 1), crit.GetValues(1)))
                             paramOffset = paramOffset + 2
                         End If
-                    Case Operators.In, Operators.NotIn
+                    Case Operators.In, Operators.NOT_IN
                         q.Append(String.Format("{0} {1} (", fieldName, OperatorsMap(crit.Operator)))
                         ' Three values starting at offset 2 give (@param_2,@param_3,@param_4), and
                         ' an empty list gives ().
@@ -229,10 +229,10 @@ Namespace QueryObjects
                             paramOffset = paramOffset + 1
                         Next
                         q.Append(")")
-                    Case Operators.IsNotNull, Operators.IsNull
+                    Case Operators.NOT_NULL, Operators.NULL
                         ' No parameter is used or numbered here.
                         q.Append(String.Format("{0} {1} ", fieldName, OperatorsMap(crit.Operator)))
-                    Case Operators.IsDayBetween
+                    Case Operators.DATE_COMING
                         ' %j is the day of the year, and the difference is the field's day minus
                         ' today's. The second range catches dates just after the year end: with
                         ' today at 360 and the field at day 3 the difference is -357, which lies
@@ -240,13 +240,13 @@ Namespace QueryObjects
                         q.Append(String.Format("( CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN 0 AND @param_{1} OR CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN -366 AND (-366 + @param_{1}) )", fieldName, paramOffset))
                         tempParameters.Add(AddSqlParameter(paramOffset, crit.GetValues(0)))
                         paramOffset = paramOffset + 1
-                    Case Operators.IsNotDayBetween
+                    Case Operators.DATE_PAST
                         ' This is the mirror of IsDayBetween: differences from -p to 0, or from
                         ' 366 - p to 366 when the window reaches back over the year start.
                         q.Append(String.Format("( CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN -@param_{1} AND 0 OR CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN (366 - @param_{1}) AND 366 )", fieldName, paramOffset))
                         tempParameters.Add(AddSqlParameter(paramOffset, crit.GetValues(0)))
                         paramOffset = paramOffset + 1
-                    Case Operators.IsDayOutsideOf
+                    Case Operators.DATE_PAST_OR_COMING
                         ' Combines both windows and takes two parameters, the first for the
                         ' backward window and the second for the forward one.
                         q.Append(String.Format("(( CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN -@param_{1} AND 0 OR CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN (366 - @param_{1}) AND 366 ) OR ( CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN 0 AND @param_{2} OR CAST(strftime('%j',{0}) - strftime('%j') AS INTEGER) BETWEEN -366 AND (-366 + @param_{2}) ))", fieldName, paramOffset, paramOffset + 1))

@@ -67,7 +67,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN ContactCategoryMap  ON [Categories].CategoryId = ContactCategoryMap.CategoryId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("ContactCategoryMap.ContactId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -81,7 +81,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN CompanyCategoryMap  ON [Categories].CategoryId = CompanyCategoryMap.CategoryId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("CompanyCategoryMap.CompanyId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -94,7 +94,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN GroupCategoryMap  ON [Categories].CategoryId = GroupCategoryMap.CategoryId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("GroupCategoryMap.GroupId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)

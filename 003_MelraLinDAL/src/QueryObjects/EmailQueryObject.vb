@@ -99,7 +99,7 @@ Namespace QueryObjects
             MyBase.AdditionalJoins.Append("LEFT JOIN ContactEmailMap ON [Emails].EmailId = ContactEmailMap.EmailId ")
             Dim _crit As New Critirea(Of Integer)
             _crit.Field("ContactEmailMap.ContactId")
-            _crit.Operator = Operators.Equals
+            _crit.Operator = Operators.EQUALS
             ' ent must be set, because its Id is read here.
             _crit.SingleValue = ent.Id
 
@@ -115,7 +115,7 @@ Namespace QueryObjects
             MyBase.AdditionalJoins.Append("LEFT JOIN CompanyEmailMap ON [Emails].EmailId = CompanyEmailMap.EmailId ")
             Dim _crit As New Critirea(Of Integer)
             _crit.Field("CompanyEmailMap.CompanyId")
-            _crit.Operator = Operators.Equals
+            _crit.Operator = Operators.EQUALS
             _crit.SingleValue = ent.Id
 
             MyBase.Criterea.Add(_crit)

@@ -72,7 +72,7 @@ Namespace QueryObjects
             Dim crit As New Critirea(Of Integer)
             ' CompanyId is a column of Jobs; the contact query joins Jobs to Companies on it.
             crit.Field("CompanyId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)

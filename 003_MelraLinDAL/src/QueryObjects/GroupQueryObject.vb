@@ -65,7 +65,7 @@ Namespace QueryObjects
 
             crit.Field(Of Group, Integer)(Function(x) x.ParentId)
 
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -79,7 +79,7 @@ Namespace QueryObjects
 
             crit.Field(Of Group, Integer)(Function(x) x.Id)
 
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.ParentId
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -92,7 +92,7 @@ Namespace QueryObjects
         Public Function GetEntitiesByRoot() As IEntityCollection(Of Group)
             Dim crit As New Critirea(Of String)
             crit.Field(Of Group, Integer)(Function(x) x.ParentId)
-            crit.Operator = Operators.IsNull
+            crit.Operator = Operators.NULL
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
         End Function

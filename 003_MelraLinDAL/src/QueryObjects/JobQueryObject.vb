@@ -89,7 +89,7 @@ Namespace QueryObjects
             ' ent must be set. The criterion is added to those already on this object, so they
             ' build up across calls.
             _crit.Field("ContactId")
-            _crit.Operator = Operators.Equals
+            _crit.Operator = Operators.EQUALS
             _crit.SingleValue = ent.Id
 
             MyBase.Criterea.Add(_crit)

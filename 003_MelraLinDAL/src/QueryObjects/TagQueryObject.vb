@@ -64,7 +64,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN ContactTagMap ON [Tags].TagId = ContactTagMap.TagId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("ContactTagMap.ContactId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -77,7 +77,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN CompanyTagMap ON [Tags].TagId = CompanyTagMap.TagId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("CompanyTagMap.CompanyId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)
@@ -90,7 +90,7 @@ Namespace QueryObjects
             Me.AdditionalJoins.Append("LEFT JOIN GroupTagMap ON [Tags].TagId = GroupTagMap.TagId ")
             Dim crit As New Critirea(Of Integer)
             crit.Field("GroupTagMap.GroupId")
-            crit.Operator = Operators.EqualsT
+            crit.Operator = Operators.EQUALS
             crit.SingleValue = ent.Id
             Me.Criterea.Add(crit)
             Return Me.DAL.Fill(Me)

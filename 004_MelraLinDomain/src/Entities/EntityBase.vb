@@ -69,7 +69,7 @@ Namespace Entities
         '  Set DirtyState
         '  When DirtyState is set a event is fired to notify
         '  the caller of that object the dirty state has changed
-        Friend Property DirtyState() As Boolean
+        Friend Property DirtyState() As Boolean Implements IDirty.DirtyState
             Get
                 Return _dirtyState
             End Get

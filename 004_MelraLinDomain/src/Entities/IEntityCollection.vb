@@ -14,6 +14,8 @@ Public Interface IEntityCollection(Of T As EntityBase)
     Function IndexOf(ByVal item As T) As Integer
     Sub Move(ByVal oldIndex As Integer, ByVal newIndex As Integer)
     ReadOnly Property RemovedItems As ICollection(Of T)
+    Default Property Item(ByVal index As Integer) As T
+    Property SuspendEvents As Boolean
 
 End Interface
 End Namespace

@@ -11,7 +11,7 @@ Namespace Extensions
             ' Reads AliasFor from the member's ColumnTypeAttribute. Throws
             ' IndexOutOfRangeException when the member lacks the attribute or the value is not a
             ' named member.
-            Return DirectCast(cln.GetType().GetMember(cln.ToString())(0).GetCustomAttributes(GetType(Attributes.ColumnTypeAttribute), False)(0), Attributes.ColumnTypeAttribute).AliasFor
+            Return DirectCast(cln.GetType().GetMember(cln.ToString())(0).GetCustomAttributes(GetType(Attributes.ColumnTypeAttribute), False)(0), Attributes.ColumnTypeAttribute).SourceColumn.GetValueOrDefault
         End Function
 
 

@@ -75,10 +75,11 @@ Namespace Query
         End Property
 
         ' Sets the Field by Selection in the Designer to 
-        Public Sub Field(Of P, Q)(ByVal expr As Expression(Of Func(Of P, Q)))
+        Public Function Field(Of P, Q)(ByVal expr As Expression(Of Func(Of P, Q))) As Critirea
             ' Stores the dotted member path, for example "A.B" for x => x.A.B.
             _field = HelperLamda.GetLamdaExpressionString(expr)
-        End Sub
+            Return Me
+        End Function
 
         'Sets the Field as created from the Helper source or manually set
         Public Sub Field(ByVal f As String)

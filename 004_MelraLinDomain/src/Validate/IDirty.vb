@@ -7,6 +7,8 @@ Public Interface IDirty
 
     Event DirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
+    Property DirtyState As Boolean
+
     ''' <summary>
     ''' Calls when a change has been made. Fires the DirtyStateChanged event if the dirty state changes.
     ''' </summary>

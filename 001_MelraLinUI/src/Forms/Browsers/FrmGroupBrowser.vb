@@ -73,7 +73,7 @@ Public Class FrmGroupBrowser
                     ' The group's single rule keeps only contacts where IsFavorite equals True.
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
-                    favCritirea.Operator = Operators.IsEqualTo
+                    favCritirea.Operator = Operators.EQUALS
                     favCritirea.Field(Of Entities.Contact, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
@@ -92,7 +92,7 @@ Public Class FrmGroupBrowser
                     ' Same rule as the contact favorites group, applied to Company.IsFavorite.
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
-                    favCritirea.Operator = Operators.IsEqualTo
+                    favCritirea.Operator = Operators.EQUALS
                     favCritirea.Field(Of Entities.Company, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
@@ -111,12 +111,12 @@ Public Class FrmGroupBrowser
                     ' DateTime.
                     Dim bdayCritirea As New Critirea(Of Integer)
                     bdayCritirea.SingleValue = 7
-                    bdayCritirea.Operator = Operators.IsWithingNext
+                    bdayCritirea.Operator = Operators.DATE_COMING
                     bdayCritirea.Field(Of Entities.Contact, DateTime)(Function(x) x.Anniversary)
 
                     ' This rule filters on BirthDate with IsEmpty, so it needs no value.
                     Dim annivCriteria As New Critirea(Of DateTime)
-                    annivCriteria.Operator = Operators.IsEmpty
+                    annivCriteria.Operator = Operators.NULL
                     annivCriteria.Field(Of Entities.Contact, DateTime)(Function(x) x.BirthDate)
 
                     With newGroup

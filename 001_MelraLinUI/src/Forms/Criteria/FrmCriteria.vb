@@ -157,35 +157,35 @@ Public Class FrmCriteria
         ' duplicate key.
         Me.OperatorsMap.Clear()
 
-        Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.Equals), Domain.Enums.Operators.Equals)
-        Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NotEqual), Domain.Enums.Operators.NotEqual)
+        Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.EQUALS), Domain.Enums.Operators.EQUALS)
+        Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NOT_EQUALS), Domain.Enums.Operators.NOT_EQUALS)
 
         If FieldTypeMap(MelraLin.UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Me.Criteria.Field)) IsNot GetType(Boolean) Then
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.IsNull), Domain.Enums.Operators.IsNull)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NotNull), Domain.Enums.Operators.NotNull)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NULL), Domain.Enums.Operators.NULL)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NOT_NULL), Domain.Enums.Operators.NOT_NULL)
         End If
 
         If FieldTypeMap(MelraLin.UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Me.Criteria.Field)) Is GetType(String) Then
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.Contains), Domain.Enums.Operators.Contains)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NotContain), Domain.Enums.Operators.NotContain)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.LIKE), Domain.Enums.Operators.LIKE)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NOT_LIKE), Domain.Enums.Operators.NOT_LIKE)
         End If
 
         If FieldTypeMap(MelraLin.UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Me.Criteria.Field)) Is GetType(Integer) Then
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.GreaterThan), Domain.Enums.Operators.GreaterThan)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.SmallerThan), Domain.Enums.Operators.SmallerThan)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.GreaterThanEqual), Domain.Enums.Operators.GreaterThanEqual)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.SmallerThanEqual), Domain.Enums.Operators.SmallerThanEqual)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.GREATHER_THEN), Domain.Enums.Operators.GREATHER_THEN)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.LESSER_THEN), Domain.Enums.Operators.LESSER_THEN)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.GREATHER_THEN_EQUALS), Domain.Enums.Operators.GREATHER_THEN_EQUALS)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.LESSER_THEN_EQUALS), Domain.Enums.Operators.LESSER_THEN_EQUALS)
         End If
 
         If FieldTypeMap(MelraLin.UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Me.Criteria.Field)) Is GetType(Date) Then
             Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.Between), Domain.Enums.Operators.Between)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.BeforeDays), Domain.Enums.Operators.BeforeDays)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.AfterDays), Domain.Enums.Operators.AfterDays)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.BeforeAndAfterDays), Domain.Enums.Operators.BeforeAndAfterDays)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.DATE_PAST), Domain.Enums.Operators.DATE_PAST)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.DATE_COMING), Domain.Enums.Operators.DATE_COMING)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.DATE_PAST_OR_COMING), Domain.Enums.Operators.DATE_PAST_OR_COMING)
         End If
         If FieldTypeMap(MelraLin.UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Me.Criteria.Field)) Is GetType(String) Then
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.IsIn), Domain.Enums.Operators.IsIn)
-            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NotIsIn), Domain.Enums.Operators.NotIsIn)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.IN), Domain.Enums.Operators.IN)
+            Me.OperatorsMap.Add(MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Operators.NOT_IN), Domain.Enums.Operators.NOT_IN)
         End If
         Me.CmbOperator.DataSource = Me.OperatorsMap.Keys.ToList
 
@@ -196,7 +196,7 @@ Public Class FrmCriteria
 
         ' Null checks take no value, so the grid is left empty. SaveEntity then saves without
         ' validation.
-        If Me.Criteria.Operator = Domain.Enums.Operators.IsNull Or Me.Criteria.Operator = Domain.Enums.Operators.NotNull Then
+        If Me.Criteria.Operator = Domain.Enums.Operators.NULL Or Me.Criteria.Operator = Domain.Enums.Operators.NOT_NULL Then
             Me.ParameterSet = Nothing
 
         Else
@@ -207,32 +207,32 @@ Public Class FrmCriteria
             If TypeOf (Me.Criteria) Is Domain.Query.Critirea(Of String) Then
 
                 Select Case Me.Criteria.Operator
-                    Case Domain.Enums.Operators.Equals, Domain.Enums.Operators.NotEqual
+                    Case Domain.Enums.Operators.EQUALS, Domain.Enums.Operators.NOT_EQUALS
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.StringGeneral(Me.Criteria)
-                    Case Domain.Enums.Operators.Contains, Domain.Enums.Operators.NotContain
+                    Case Domain.Enums.Operators.LIKE, Domain.Enums.Operators.NOT_LIKE
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.StringLike(Me.Criteria)
-                    Case Domain.Enums.Operators.IsIn, Domain.Enums.Operators.NotIsIn
+                    Case Domain.Enums.Operators.IN, Domain.Enums.Operators.NOT_IN
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.StringIn(Me.Criteria)
                 End Select
             ElseIf TypeOf (Me.Criteria) Is Domain.Query.Critirea(Of Integer) Then
 
                 Select Case Me.Criteria.Operator
-                    Case Domain.Enums.Operators.Equals, Domain.Enums.Operators.NotEqual, Domain.Enums.Operators.GreaterThan, Domain.Enums.Operators.GreaterThanEqual, Domain.Enums.Operators.SmallerThan, Domain.Enums.Operators.SmallerThanEqual
+                    Case Domain.Enums.Operators.EQUALS, Domain.Enums.Operators.NOT_EQUALS, Domain.Enums.Operators.GREATHER_THEN, Domain.Enums.Operators.GREATHER_THEN_EQUALS, Domain.Enums.Operators.LESSER_THEN, Domain.Enums.Operators.LESSER_THEN_EQUALS
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.IntegerGeneral(Me.Criteria)
                     Case Domain.Enums.Operators.Between
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.IntegerBetween(Me.Criteria)
                     ' These date-field operators land in the Integer branch because
                     ' OperatorChanged swaps a date criteria to Critirea(Of Integer) for them.
-                    Case Domain.Enums.Operators.BeforeAndAfterDays
+                    Case Domain.Enums.Operators.DATE_PAST_OR_COMING
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.DatePastAndComing(Me.Criteria)
-                    Case Domain.Enums.Operators.AfterDays, Domain.Enums.Operators.BeforeDays
+                    Case Domain.Enums.Operators.DATE_COMING, Domain.Enums.Operators.DATE_PAST
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.DateDays(Me.Criteria)
                 End Select
 
             ElseIf TypeOf (Me.Criteria) Is Domain.Query.Critirea(Of Date) Then
 
                 Select Case Me.Criteria.Operator
-                    Case Domain.Enums.Operators.Equals, Domain.Enums.Operators.NotEqual, Domain.Enums.Operators.GreaterThan, Domain.Enums.Operators.GreaterThanEqual, Domain.Enums.Operators.SmallerThan, Domain.Enums.Operators.SmallerThanEqual
+                    Case Domain.Enums.Operators.EQUALS, Domain.Enums.Operators.NOT_EQUALS, Domain.Enums.Operators.GREATHER_THEN, Domain.Enums.Operators.GREATHER_THEN_EQUALS, Domain.Enums.Operators.LESSER_THEN, Domain.Enums.Operators.LESSER_THEN_EQUALS
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.DateGeneral(Me.Criteria)
                     Case Domain.Enums.Operators.Between
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.DateBetween(Me.Criteria)
@@ -240,7 +240,7 @@ Public Class FrmCriteria
             ElseIf TypeOf (Me.Criteria) Is Domain.Query.Critirea(Of Boolean) Then
 
                 Select Case Me.Criteria.Operator
-                    Case Domain.Enums.Operators.Equals, Domain.Enums.Operators.NotEqual
+                    Case Domain.Enums.Operators.EQUALS, Domain.Enums.Operators.NOT_EQUALS
                         Me.ParameterSet = New MelraLin.UI.Forms.Criteria.ParameterSets.BooleanGeneral(Me.Criteria)
                 End Select
 
@@ -296,7 +296,7 @@ Public Class FrmCriteria
             ' Critirea(Of Integer). It is replaced on every such operator change, even when it
             ' already is Critirea(Of Integer), so values entered earlier are reset.
             If CriteriaType Is GetType(Date) Then
-                If [Operator] = Domain.Enums.Operators.BeforeDays Or [Operator] = Domain.Enums.Operators.AfterDays Or [Operator] = Domain.Enums.Operators.BeforeAndAfterDays Then
+                If [Operator] = Domain.Enums.Operators.DATE_PAST Or [Operator] = Domain.Enums.Operators.DATE_COMING Or [Operator] = Domain.Enums.Operators.DATE_PAST_OR_COMING Then
                     OnCriteriaObjectReferenceChanged()
                     Me.Criteria = New Domain.Query.Critirea(Of Integer)
                     criteriaChanged = True

@@ -348,7 +348,7 @@ Public MustInherit Class PanEntityList(Of T As EntityBase)
         If c Is Nothing Then Return False
         ' These operators compare against the current time, so the same query can return different
         ' rows later.
-        Dim timeDependant As Boolean = c.Where(Function(d) d.Operator = Operators.InLast Or d.Operator = Operators.NotInLast Or d.Operator = Operators.NotInNext).Any()
+        Dim timeDependant As Boolean = c.Where(Function(d) d.Operator = Operators.DATE_PAST Or d.Operator = Operators.DATE_PAST_OR_COMING Or d.Operator = Operators.DATE_COMING).Any()
         If timeDependant Then
             Me.LblTimeDependant.Image = My.Resources.BitmapResource.clock_error
             Return True

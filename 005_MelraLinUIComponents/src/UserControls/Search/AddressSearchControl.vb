@@ -34,7 +34,7 @@ Public Class AddressSearchControl
         ' untrimmed.
         If Not String.IsNullOrWhiteSpace(TxtStreet.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtStreet.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.Street))
@@ -42,7 +42,7 @@ Public Class AddressSearchControl
         End If
         If Not String.IsNullOrWhiteSpace(TxtNumber.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtNumber.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.Number))
@@ -51,7 +51,7 @@ Public Class AddressSearchControl
 
         If Not String.IsNullOrWhiteSpace(TxtPostal.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtPostal.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.Postal))
@@ -59,7 +59,7 @@ Public Class AddressSearchControl
         End If
         If Not String.IsNullOrWhiteSpace(TxtCity.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtCity.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.City))
@@ -67,7 +67,7 @@ Public Class AddressSearchControl
         End If
         If Not String.IsNullOrWhiteSpace(TxtRegion.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtRegion.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.Region))
@@ -75,7 +75,7 @@ Public Class AddressSearchControl
         End If
         If Not String.IsNullOrWhiteSpace(TxtPostOffice.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtPostOffice.Text
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.PostOffice))
@@ -85,7 +85,7 @@ Public Class AddressSearchControl
         ' itself.
         If Not String.IsNullOrWhiteSpace(CmbCountry.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = CountryHelper.GetCodeByCountry(CmbCountry.Text)
 
             c.Field(prfixString + GetLamdaExpressionString(Of Address, String)(Function(x) x.Country))

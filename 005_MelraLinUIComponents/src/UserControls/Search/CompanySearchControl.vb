@@ -15,7 +15,7 @@ Public Class CompanySearchControl
 
         If Not String.IsNullOrWhiteSpace(TxtName.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtName.Text
 
             c.Field(Of Company, String)(Function(x) x.Name)
@@ -24,7 +24,7 @@ Public Class CompanySearchControl
 
         If Not String.IsNullOrWhiteSpace(TxtBranche.Text) Then
             Dim c = New Critirea(Of String)
-            c.Operator = Operators.Contains
+            c.Operator = Operators.LIKE
             c.SingleValue = TxtBranche.Text
 
             c.Field(Of Company, String)(Function(x) x.Branche)

@@ -13,7 +13,7 @@ Public Class ContactSearchControl
         ' Contains on the Contact name field.
         If Not String.IsNullOrWhiteSpace(TxtFirstname.Text) Then
             Dim FirstNameCrt As New Critirea(Of String)
-            FirstNameCrt.Operator = Domain.Enums.Operators.Contains
+            FirstNameCrt.Operator = Domain.Enums.Operators.LIKE
             FirstNameCrt.SingleValue = TxtFirstname.Text
             FirstNameCrt.Field(Of Contact, String)(Function(x) x.Firstname)
             criteria.Add(FirstNameCrt)
@@ -21,7 +21,7 @@ Public Class ContactSearchControl
 
         If Not String.IsNullOrWhiteSpace(TxtMiddlename.Text) Then
             Dim MiddleNameCrt As New Critirea(Of String)
-            MiddleNameCrt.Operator = Domain.Enums.Operators.Contains
+            MiddleNameCrt.Operator = Domain.Enums.Operators.LIKE
             MiddleNameCrt.SingleValue = TxtMiddlename.Text
             MiddleNameCrt.Field(Of Contact, String)(Function(x) x.Middlename)
             criteria.Add(MiddleNameCrt)
@@ -29,7 +29,7 @@ Public Class ContactSearchControl
 
         If Not String.IsNullOrWhiteSpace(Txtlastname.Text) Then
             Dim LastNameCrt As New Critirea(Of String)
-            LastNameCrt.Operator = Domain.Enums.Operators.Contains
+            LastNameCrt.Operator = Domain.Enums.Operators.LIKE
             LastNameCrt.SingleValue = Txtlastname.Text
             LastNameCrt.Field(Of Contact, String)(Function(x) x.Lastname)
             criteria.Add(LastNameCrt)

@@ -25,7 +25,7 @@ Public Class EmailSearchControl
         ' Blank fields add no criterion, and typed text is kept untrimmed.
         If Not String.IsNullOrWhiteSpace(TxtEmail.Text) Then
             Dim EmailCrt As New Critirea(Of String)
-            EmailCrt.Operator = Domain.Enums.Operators.Contains
+            EmailCrt.Operator = Domain.Enums.Operators.LIKE
             EmailCrt.SingleValue = TxtEmail.Text
             EmailCrt.Field(Prefix & HelperLamda.GetLamdaExpressionString(Of Email, String)(Function(x) x.Email))
             criteria.Add(EmailCrt)
@@ -33,7 +33,7 @@ Public Class EmailSearchControl
 
         If Not String.IsNullOrWhiteSpace(TxtDescription.Text) Then
             Dim DescriptionCrt As New Critirea(Of String)
-            DescriptionCrt.Operator = Domain.Enums.Operators.Contains
+            DescriptionCrt.Operator = Domain.Enums.Operators.LIKE
             DescriptionCrt.SingleValue = TxtDescription.Text
             DescriptionCrt.Field(Prefix & HelperLamda.GetLamdaExpressionString(Of Email, String)(Function(x) x.Description))
             criteria.Add(DescriptionCrt)
