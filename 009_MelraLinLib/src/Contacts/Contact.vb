@@ -9,8 +9,8 @@ Namespace Contacts
 ''' </summary>
 Public Class Contact
     Public Enum Telephones
-        Telephone1
-        Telephone2
+        Home
+        Mobile
         Telephone3
     End Enum
     Public Enum Sexes
@@ -188,9 +188,9 @@ Public Class Contact
     Default Public Property Telephone(n As Telephones) As String
         Get
             Select Case n
-                Case Telephones.Telephone1
+                Case Telephones.Home
                     Return m_Telephone1
-                Case Telephones.Telephone2
+                Case Telephones.Mobile
                     Return m_Telephone2
                 Case Telephones.Telephone3
                     Return m_Telephone3
@@ -202,9 +202,9 @@ Public Class Contact
         End Get
         Set(value As String)
             Select Case n
-                Case Telephones.Telephone1
+                Case Telephones.Home
                     m_Telephone1 = QueryFunctions.validateStringInput(value)
-                Case Telephones.Telephone2
+                Case Telephones.Mobile
                     m_Telephone2 = QueryFunctions.validateStringInput(value)
                 Case Telephones.Telephone3
                     m_Telephone3 = QueryFunctions.validateStringInput(value)

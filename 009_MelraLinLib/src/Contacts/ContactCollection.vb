@@ -2,7 +2,7 @@ Namespace Contacts
 Public Class ContactCollection
     Inherits System.Collections.Generic.List(Of Contact)
 
-    Public Sub Add(contactId As Integer)
+    Public Overloads Sub Add(contactId As Integer)
         ' selectContact can return Nothing, and that value is added to the list as it is.
         Add(ContactSelections.selectContact(contactId))
     End Sub

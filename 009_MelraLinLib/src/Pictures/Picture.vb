@@ -64,7 +64,7 @@ Public Class Picture
         End Get
     End Property
 
-    Public Property a() As Bitmap
+    Public Property Picture() As Bitmap
         Get
             Return m_Picture
         End Get
