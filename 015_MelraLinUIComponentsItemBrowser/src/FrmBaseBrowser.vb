@@ -262,11 +262,11 @@ Public Class FrmBaseBrowser
     End Sub
 
     Private Sub RdbListviewIcons_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RdbListviewIcons.CheckedChanged
-        LstTemplates.View = Global.System.Windows.Forms.View.LargeIcon
+        If RdbListviewIcons.Checked Then LstTemplates.View = Global.System.Windows.Forms.View.LargeIcon
     End Sub
 
     Private Sub RdbListviewDetails_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RdbListviewDetails.CheckedChanged
-        LstTemplates.View = Global.System.Windows.Forms.View.Details
+        If RdbListviewDetails.Checked Then LstTemplates.View = Global.System.Windows.Forms.View.Details
     End Sub
 
     Private Sub TreCategories_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreCategories.AfterSelect
