@@ -161,7 +161,7 @@ Public Class AddressBook
         End If
 
 
-        If FileAccessHelper.ValidFolderPermission(Path) = FileAccessHelper.FilePermissionsResult.AccessDenied Then
+        If FileAccessHelper.ValidFolderPermission(Path) = FileAccessHelper.FilePermissionsResult.NoAccess Then
             MessageBox.Show(My.Resources.CommonLanguage.AddressbookOpenAccessDeniedFolder & ControlChars.NewLine & ControlChars.NewLine + Path, My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -170,10 +170,10 @@ Public Class AddressBook
         ' process from one this user may not write.
         filePermissionResult = FileAccessHelper.ValidFilePermission(Path)
 
-        If filePermissionResult = FileAccessHelper.FilePermissionsResult.InUse Then
+        If filePermissionResult = FileAccessHelper.FilePermissionsResult.FileInUseByOtherProcess Then
             MessageBox.Show(My.Resources.CommonLanguage.AddressbookOpenFileProcessInUse & ControlChars.NewLine & ControlChars.NewLine + Path, My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
-        ElseIf filePermissionResult = FileAccessHelper.FilePermissionsResult.AccessDenied Then
+        ElseIf filePermissionResult = FileAccessHelper.FilePermissionsResult.NoAccess Then
             MessageBox.Show(My.Resources.CommonLanguage.AddressbookOpenAccessDeniedFile & ControlChars.NewLine & ControlChars.NewLine + Path, My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If

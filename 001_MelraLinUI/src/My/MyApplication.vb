@@ -116,7 +116,7 @@ Namespace My
 
             'Controleer toegangsrechten op de optie-file
             Dim filePermission = FileAccessHelper.ValidFilePermission(MelraLin.UI.Settings.Connection.DatabaseLocation)
-            If Not filePermission = FileAccessHelper.FilePermissionsResult.ACL_OK Then ShowAccessDeniedForm(filePermission)
+            If Not filePermission = FileAccessHelper.FilePermissionsResult.Ok Then ShowAccessDeniedForm(filePermission)
 
             'Database scheme en test connectie -> niet toegankelijk dan foutmelding met modal form
             Try
@@ -152,7 +152,7 @@ Namespace My
                 form.Dispose()
                 'Opnieuw controleren, Als nog steeds acces denied dan opnieuw form tonen...
                 Dim filePermission = FileAccessHelper.ValidFilePermission(MelraLin.UI.Settings.Connection.DatabaseLocation)
-                If Not filePermission = FileAccessHelper.FilePermissionsResult.ACL_OK Then ShowAccessDeniedForm(filePermission)
+                If Not filePermission = FileAccessHelper.FilePermissionsResult.Ok Then ShowAccessDeniedForm(filePermission)
             End If
         End Sub
 

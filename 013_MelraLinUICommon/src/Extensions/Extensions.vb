@@ -5,6 +5,7 @@ Public Module Extensions
     ''' Returns True only when the item was added; Contains uses the list's own equality, so
     ''' duplicates are skipped.
     ''' </summary>
+    <Runtime.CompilerServices.Extension()>
     Public Function AddIfNotExists(Of T)(ByVal list As IList(Of T), ByVal ent As T) As Boolean
 
         Dim a As Boolean = False
@@ -21,6 +22,7 @@ Public Module Extensions
     ''' <summary>
     ''' Zero gives Nothing so a blank shows instead of 0.
     ''' </summary>
+    <Runtime.CompilerServices.Extension()>
     Public Function ToStringExceptZero(ByVal int As Integer) As String
 
         If int = 0 Or int = 0 Then
@@ -31,6 +33,7 @@ Public Module Extensions
 
     End Function
 
+    <Runtime.CompilerServices.Extension()>
     Public Function ToShortDateStringExceptNoDate(ByVal d As Date) As String
 
         ' Date.MinValue stands for no date.

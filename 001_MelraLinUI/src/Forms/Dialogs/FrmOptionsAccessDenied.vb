@@ -12,7 +12,7 @@ Namespace Forms.Dialogs
             InitializeComponent()
             ' FileInUse gets its own message, and every other result shows the access-denied text.
             Select Case result
-                Case FileAccessHelper.FilePermissionsResult.FileInUse
+                Case FileAccessHelper.FilePermissionsResult.FileInUseByOtherProcess
                     LblDescription.Text = My.Resources.CommonLanguage.MessageOptionFIleProcessInUse
                 Case Else
                     LblDescription.Text = My.Resources.CommonLanguage.MessageOptioneFileAccessDenied
