@@ -80,7 +80,7 @@ Namespace My
 
             'Set CountryInfo database location
             CountryInfo.Connection.DatabaseLocation =
-                String.Format("{0}\{1}", Windows.Forms.Application.StartupPath, "CountryInfo.db")
+                Path.Combine(Windows.Forms.Application.StartupPath, "CountryInfo.db")
 
             'Set country helper language
             If Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName.ToLower() = "nl" Then
