@@ -4,11 +4,17 @@ Imports MelraLin.Domain.Interfaces
 Imports MelraLin.Domain.Query
 Imports MelraLin.Domain.Validate
 Namespace Settings
-Public Class ColumnSettings
+Partial Public Class ColumnSettings
     Partial Public Class ColumnDefaults
         Implements IColumnable, IDirty
 
         Private WithEvents _columns As IEntityCollection(Of EntityColumn)
+        Private _sortColumn As EntityColumns
+        Private _sortOrder As System.ComponentModel.ListSortDirection
+        Private _dirtyState As Boolean
+        Private myColumnsProvider As Func(Of IEntityCollection(Of EntityColumn))
+        Private mySortColumnProvider As Func(Of EntityColumns)
+        Private mySortOrderProvider As Func(Of System.ComponentModel.ListSortDirection)
 
         Sub New(columnsProvider As Func(Of IEntityCollection(Of EntityColumn)), sortColumnProvider As Func(Of EntityColumns), sortOrderProvider As Func(Of System.ComponentModel.ListSortDirection))
             myColumnsProvider = columnsProvider
@@ -48,7 +54,7 @@ Public Class ColumnSettings
             End Set
         End Property
 
-        Public Sub Refresh() Implements IColumnable.Refresh
+        Public Sub Refresh()
             ' Assigning the WithEvents field moves the DirtyStateChanged handler to the new
             ' collection, so edits to the previous collection no longer mark these defaults dirty.
             _columns = myColumnsProvider.Invoke

@@ -10,6 +10,8 @@ Namespace Settings
     Partial Public Class ColumnSettings
 
         Private Shared MyInstance As ColumnSettings
+        Private _contactDefaults As ColumnDefaults
+        Private _companyDefaults As ColumnDefaults
         ''' <summary>
         ''' These are the keys under which the contact and company column layouts are stored;
         ''' changing them leaves the layouts already saved unreachable.
