@@ -10,6 +10,10 @@ Namespace Enums
 Public Enum EntityColumns
 
     '# General
+    ''' <summary>
+    ''' 0: no column, e.g. what GetAliasFor gives for a column without a source column.
+    ''' </summary>
+    <ColumnType(GetType(Integer), 0, False)> Zero = 0
     <ColumnType(GetType(Boolean), 16, False)> General_Selection = -1
     <ColumnType(GetType(Image), 16, False)> General_Image = 1
 

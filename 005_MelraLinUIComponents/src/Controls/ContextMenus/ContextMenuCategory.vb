@@ -32,7 +32,7 @@ Public Class ContextMenuCategory
 #End Region
 
 #Region "Public properties"
-    <ComponentModel.Browsable(True)> _
+    <System.ComponentModel.Browsable(True)> _
     Property ShowEditButton As Boolean
         Get
             Return Me.MnuEditCategories.Visible

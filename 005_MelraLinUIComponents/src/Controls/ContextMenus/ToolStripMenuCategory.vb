@@ -33,7 +33,7 @@ Public Class ToolStripMenuCategory
 #End Region
 
 #Region "Public properties"
-    <ComponentModel.Browsable(True)> _
+    <System.ComponentModel.Browsable(True)> _
     Property ShowEditButton As Boolean
         Get
             Return Me.CmsCategories.ShowEditButton

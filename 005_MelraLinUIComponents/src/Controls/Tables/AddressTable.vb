@@ -68,7 +68,7 @@ Public Class AddressTableFiller : Implements ITableRowFiller(Of Address)
     Public Sub LoadCell(ByVal ent As Address, ByRef entRow As Row, ByVal clnKey As EntityColumns) Implements ITableRowFiller(Of Address).LoadCell
 
         ' load
-        If clnKey = EntityColumns.RowImage Then
+        If clnKey = EntityColumns.General_Image Then
             ' row image
             entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.house))
 
@@ -84,7 +84,7 @@ Public Class AddressTableFiller : Implements ITableRowFiller(Of Address)
             ' database-id
             entRow.Cells.Add(New Cell(ent.Id))
 
-        ElseIf clnKey = EntityColumns.Address_IsDefault Then
+        ElseIf clnKey = EntityColumns.Address_Is_Used Then
             ' if the address is in use then show it by bitmap
             If ent.TimesUsed Then
                 ' TimesUsed is tested as a Boolean, so any nonzero value shows the link icon and
@@ -102,7 +102,7 @@ Public Class AddressTableFiller : Implements ITableRowFiller(Of Address)
             ' postal
             entRow.Cells.Add(New Cell(ent.Postal))
 
-        ElseIf clnKey = EntityColumns.Address_PostalOffice Then
+        ElseIf clnKey = EntityColumns.Address_Postoffice Then
             entRow.Cells.Add(New Cell(ent.PostOffice))
 
         ElseIf clnKey = EntityColumns.Address_Region Then
@@ -117,7 +117,7 @@ Public Class AddressTableFiller : Implements ITableRowFiller(Of Address)
             ' additional info
             entRow.Cells.Add(New Cell(ent.AdditionalInfo))
 
-        ElseIf clnKey = EntityColumns.Address_TimesUsed Then
+        ElseIf clnKey = EntityColumns.Address_Times_Used Then
             ' times used
             entRow.Cells.Add(New Cell(ent.TimesUsed))
 

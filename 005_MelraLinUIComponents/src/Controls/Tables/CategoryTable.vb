@@ -58,7 +58,7 @@ Public Class CategoryTableFiller : Implements ITableRowFiller(Of Category)
         Static bllCategory As New CategoryManager
 
         ' load
-        If clnKey = EntityColumns.RowImage Then
+        If clnKey = EntityColumns.General_Image Then
             ' row image
             entRow.Cells.Add(New Cell("", bllCategory.GetBitmap(ent)))
 

@@ -14,9 +14,9 @@ Namespace Controls.Tables
         ''' </summary>
         Public Sub LoadCell(ByVal ent As EntityColumn, ByRef entRow As XPTable.Models.Row, ByVal clnKey As Domain.Enums.EntityColumns) Implements ITableRowFiller(Of EntityColumn).LoadCell
             ' There is no Else branch, so a key not listed here adds no cell to the row.
-            If clnKey = Domain.Enums.EntityColumns.IconColumn Then
+            If clnKey = Domain.Enums.EntityColumns.General_Image Then
                 entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.textfield))
-            ElseIf clnKey = Domain.Enums.EntityColumns.Column_Name Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Column_Field Then
                 ' The field is shown as its localized display string, not as the raw enum name.
                 entRow.Cells.Add(New Cell(EnumHelper.GetLocalizedEnumDisplayString(ent.Field)))
             ElseIf clnKey = Domain.Enums.EntityColumns.Column_Id Then

@@ -19,9 +19,9 @@ Namespace Controls.Tables
             ' Every branch in this method adds one cell itself or passes the key on to another
             ' filler. The final Else adds an empty cell, so an unmatched key still fills its
             ' column.
-            If clnKey = Domain.Enums.EntityColumns.IconColumn Then
+            If clnKey = Domain.Enums.EntityColumns.General_Image Then
                 entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.building)) 'Icon
-            ElseIf clnKey = Domain.Enums.EntityColumns.Company_CommentSet Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Company_Has_Comments Then
                 ' Marker columns show an image only when the value is present. Otherwise an empty
                 ' cell keeps the column position.
                 If Not ent.Comment Is Nothing Then
@@ -29,19 +29,19 @@ Namespace Controls.Tables
                 Else
                     entRow.Cells.Add(New Cell()) 'Comments
                 End If
-            ElseIf clnKey = Domain.Enums.EntityColumns.Company_AddressSet Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Company_Has_Address Then
                 If Not ent.DefaultAddress Is Nothing Then
                     entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.map)) 'Addresses
                 Else
                     entRow.Cells.Add(New Cell()) 'Addresses
                 End If
-            ElseIf clnKey = Domain.Enums.EntityColumns.Company_EmailSet Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Company_Has_Email Then
                 If Not ent.DefaultEmail Is Nothing Then
                     entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.email)) 'Email
                 Else
                     entRow.Cells.Add(New Cell()) 'Email
                 End If
-            ElseIf clnKey = Domain.Enums.EntityColumns.Company_IsFavorite Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Company_Is_Favorite Then
                 If ent.IsFavorite Then
                     entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.star)) 'IsFavorite
                 Else
@@ -59,7 +59,7 @@ Namespace Controls.Tables
                 entRow.Cells.Add(New Cell(ent.Phone)) 'Company Phone
             ElseIf clnKey = Domain.Enums.EntityColumns.Company_Website Then
                 entRow.Cells.Add(New Cell(ent.Website)) 'Company Website
-            ElseIf clnKey = Domain.Enums.EntityColumns.Company_CategorySet Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Categorizable_List Then
                 entRow.Cells.Add(New Cell(ent.Categories.GetColorsList)) 'Company Categories 
             ElseIf clnKey.ToString.StartsWith("Company_Email") And Not ent.DefaultEmail Is Nothing Then
                 EmailTableFiller.LoadCell(ent.DefaultEmail, entRow, clnKey.GetAliasFor)

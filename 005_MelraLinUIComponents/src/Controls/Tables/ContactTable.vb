@@ -66,13 +66,13 @@ Public Class ContactTable : Inherits EntityTable(Of Contact)
         If e.ColumnType.GetAliasFor <> EntityColumns.Zero Then
             ' Only aliased columns get an image. Contains also matches longer names, so
             ' Contact_Job_Email and Contact_Job_Address columns take the note icon here.
-            If e.ColumnType.ToString.Contains(EntityColumns.Contact_Job.ToString) Then
+            If e.ColumnType.ToString.Contains("Contact_Job") Then
                 e.Column.Image = My.Resources.BitmapResources.note
-            ElseIf e.ColumnType.ToString.Contains(EntityColumns.Contact_Company_Email.ToString) Then
+            ElseIf e.ColumnType.ToString.Contains("Contact_Company_Email") Then
                 ' Contact_Company_Email is tested before Contact_Company because the latter is
                 ' contained in it; both yield the building icon.
                 e.Column.Image = My.Resources.BitmapResources.building
-            ElseIf e.ColumnType.ToString.Contains(EntityColumns.Contact_Company.ToString) Then
+            ElseIf e.ColumnType.ToString.Contains("Contact_Company") Then
                 e.Column.Image = My.Resources.BitmapResources.building
             End If
         End If
@@ -85,9 +85,9 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
     ''' <summary>
     ''' GetAliasFor translates keys for related objects (email, job, company, address) into the
     ''' sub-filler's own key. Each ElseIf checks that the related object exists; if it does not, the
-    ''' chain falls to the final Else and adds an empty cell. The longer prefixes Contact_Job_Email
-    ''' and Contact_Company_Email are tested before Contact_Job and Contact_Company, which they
-    ''' start with.
+    ''' chain falls to the final Else and adds an empty cell. The longer prefixes Contact_Job_Email,
+    ''' Contact_Job_Address and Contact_Company_Email are tested before Contact_Job and
+    ''' Contact_Company, which they start with.
     ''' </summary>
     Public Sub LoadCell(ByVal ent As Contact, ByRef entRow As Row, ByVal clnKey As EntityColumns) Implements ITableRowFiller(Of Contact).LoadCell
 
@@ -100,7 +100,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
         Static companyFiller As New CompanyTableFiller
 
         ' load
-        If clnKey = EntityColumns.RowImage Then
+        If clnKey = EntityColumns.General_Image Then
             ' row image
             If String.IsNullOrWhiteSpace(ent.Firstname) And String.IsNullOrWhiteSpace(ent.Middlename) And String.IsNullOrWhiteSpace(ent.Lastname) Then
                 ' IsNullOrWhiteSpace also accepts Nothing. No name at all gives the orange icon, a
@@ -112,7 +112,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.user_green))
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_Gender Then
+        ElseIf clnKey = EntityColumns.Contact_Gender_Image Then
             ' Gender
             If ent.Gender = Gender.Male Then
                 ' The cell text is "M" or "F"; any other gender gets an empty-text cell with no
@@ -124,7 +124,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell(""))
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_HasComment Then
+        ElseIf clnKey = EntityColumns.Contact_Has_Comments Then
             ' has comment
             If Not ent.Comment Is Nothing Then
                 ' Only Nothing counts as no comment; an empty comment string still shows the icon.
@@ -133,7 +133,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell)
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_HasPicture Then
+        ElseIf clnKey = EntityColumns.Contact_Has_Picture Then
             ' has picture
             If Not ent.Picture Is Nothing Then
                 ' The same rule applies to Picture: any value other than Nothing shows the icon.
@@ -142,7 +142,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell)
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_HasAddress Then
+        ElseIf clnKey = EntityColumns.Contact_Has_Address Then
             ' has address
             If Not ent.DefaultAddress Is Nothing Then
                 entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.map))
@@ -150,7 +150,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell)
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_HasEmail Then
+        ElseIf clnKey = EntityColumns.Contact_Has_Email Then
             ' has email
             If Not ent.DefaultEmail Is Nothing Then
                 entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.email))
@@ -158,7 +158,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell)
             End If
 
-        ElseIf clnKey = EntityColumns.Contact_IsFavourite Then
+        ElseIf clnKey = EntityColumns.Contact_Is_Favorite Then
             'is favourite
             If ent.IsFavorite Then
                 entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.star))
@@ -170,7 +170,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
             ' firstname + lastname
             entRow.Cells.Add(New Cell(ent.FullName) With {.SortValue1 = ent.Lastname, .SortValue2 = ent.Firstname})
 
-        ElseIf clnKey = EntityColumns.Contact_Gender_Description Then
+        ElseIf clnKey = EntityColumns.Contact_Gender Then
             ' gender description e.g. female
             If ent.Gender <> Gender.Unknown Then
                 ' Unknown gets an empty cell instead of its localized name.
@@ -235,7 +235,7 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
             ' bank account
             entRow.Cells.Add(New Cell(ent.BankAccount))
 
-        ElseIf clnKey = EntityColumns.Contact_CategoriesColor Then
+        ElseIf clnKey = EntityColumns.Categorizable_List Then
             ' categories color
             entRow.Cells.Add(New Cell(ent.Categories.GetColorsList))
 
@@ -266,35 +266,35 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
                 entRow.Cells.Add(New Cell)
             End If
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Email.ToString) And Not ent.DefaultEmail Is Nothing Then
+        ElseIf clnKey.ToString.StartsWith("Contact_Email") And Not ent.DefaultEmail Is Nothing Then
             ' contact email
             emailFiller.LoadCell(ent.DefaultEmail, entRow, clnKey.GetAliasFor)
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Job_Email.ToString) And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Email Is Nothing Then
+        ElseIf clnKey.ToString.StartsWith("Contact_Job_Email") And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Email Is Nothing Then
             ' job email
             emailFiller.LoadCell(ent.DefaultJob.Email, entRow, clnKey.GetAliasFor)
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Job.ToString) And Not ent.DefaultJob Is Nothing Then
+        ElseIf clnKey.ToString.StartsWith("Contact_Job_Address") And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing _
+            AndAlso Not ent.DefaultJob.Company.DefaultAddress Is Nothing Then
+            ' company address
+            addressFiller.LoadCell(ent.DefaultJob.Company.DefaultAddress, entRow, clnKey.GetAliasFor)
+
+        ElseIf clnKey.ToString.StartsWith("Contact_Job") And Not ent.DefaultJob Is Nothing Then
             ' job
             jobFiller.LoadCell(ent.DefaultJob, entRow, clnKey.GetAliasFor)
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Company_Email.ToString) And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing _
+        ElseIf clnKey.ToString.StartsWith("Contact_Company_Email") And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing _
             AndAlso Not ent.DefaultJob.Company.DefaultEmail Is Nothing Then
             ' company email
             emailFiller.LoadCell(ent.DefaultJob.Company.DefaultEmail, entRow, clnKey.GetAliasFor)
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Company.ToString) And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing Then
+        ElseIf clnKey.ToString.StartsWith("Contact_Company") And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing Then
             ' companies
             companyFiller.LoadCell(ent.DefaultJob.Company, entRow, clnKey.GetAliasFor)
 
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Address.ToString) And Not ent.DefaultAddress Is Nothing Then
+        ElseIf clnKey.ToString.StartsWith("Contact_Address") And Not ent.DefaultAddress Is Nothing Then
             ' contact address
             addressFiller.LoadCell(ent.DefaultAddress, entRow, clnKey.GetAliasFor)
-
-        ElseIf clnKey.ToString.StartsWith(EntityColumns.Contact_Job_Address.ToString) And Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing _
-            AndAlso Not ent.DefaultJob.Company.DefaultAddress Is Nothing Then
-            ' company address
-            addressFiller.LoadCell(ent.DefaultJob.Company.DefaultAddress, entRow, clnKey.GetAliasFor)
 
         Else
             ' all empty cells

@@ -14,13 +14,13 @@ Namespace Controls.Tables
         ''' </summary>
         Public Sub LoadCell(ByVal ent As Critirea, ByRef entRow As XPTable.Models.Row, ByVal clnKey As Domain.Enums.EntityColumns) Implements ITableRowFiller(Of Critirea).LoadCell
             ' No Else branch here, so a key not listed adds no cell.
-            If clnKey = Domain.Enums.EntityColumns.IconColumn Then
+            If clnKey = Domain.Enums.EntityColumns.General_Image Then
                 entRow.Cells.Add(New Cell(String.Empty, My.Resources.BitmapResources.script_code_red)) 'Icon
             ElseIf clnKey = Domain.Enums.EntityColumns.Criteria_Field Then
                 entRow.Cells.Add(New Cell(EntityHelper.GetLocalizedEntityString(ent.Field))) 'Criteria Field
             ElseIf clnKey = Domain.Enums.EntityColumns.Criteria_Operator Then
                 entRow.Cells.Add(New Cell(EnumHelper.GetLocalizedEnumString(ent.Operator))) 'Criteria Operator
-            ElseIf clnKey = Domain.Enums.EntityColumns.Criteria_Value Then
+            ElseIf clnKey = Domain.Enums.EntityColumns.Criteria_Values Then
                 ' Values are joined with "; " between them. A null value adds empty text, so
                 ' {Nothing, 5} becomes "; 5". An empty list gives an empty cell.
                 Dim str As New System.Text.StringBuilder()

@@ -57,27 +57,27 @@ Public Class EmployeeTableFiller : Implements ITableRowFiller(Of Employee)
         Dim contactFiller As New ContactTableFiller
 
         ' load
-        If clnKey = EntityColumns.RowImage Then
+        If clnKey = EntityColumns.General_Image Then
             ' row image
             entRow.Cells.Add(New Cell("", My.Resources.BitmapResources.user_suit_black))
 
-        ElseIf clnKey = EntityColumns.Employee_Department Then
+        ElseIf clnKey = EntityColumns.Job_Department Then
             ' department
             entRow.Cells.Add(New Cell(ent.Department))
 
-        ElseIf clnKey = EntityColumns.Employee_Description Then
+        ElseIf clnKey = EntityColumns.Job_Description Then
             ' description
             entRow.Cells.Add(New Cell(ent.Description))
 
-        ElseIf clnKey = EntityColumns.Employee_Title Then
+        ElseIf clnKey = EntityColumns.Job_Title Then
             ' title
             entRow.Cells.Add(New Cell(ent.Title))
 
-        ElseIf clnKey = EntityColumns.Employee_Mobile Then
+        ElseIf clnKey = EntityColumns.Job_Mobile Then
             ' mobile
             entRow.Cells.Add(New Cell(ent.Mobile))
 
-        ElseIf clnKey = EntityColumns.Employee_Phone Then
+        ElseIf clnKey = EntityColumns.Job_Phone Then
             ' phone
             entRow.Cells.Add(New Cell(ent.Phone))
 

@@ -30,7 +30,7 @@ Public Class CommentEditor
     End Property
 
     Dim _readOnly As Boolean = False
-    <ComponentModel.Browsable(True)> Public Property [ReadOnly]() As Boolean
+    <System.ComponentModel.Browsable(True)> Public Property [ReadOnly]() As Boolean
         Get
             Return _readOnly
         End Get
@@ -43,7 +43,7 @@ Public Class CommentEditor
     End Property
 
     Dim _hideToolbar As Boolean = False
-    <ComponentModel.Browsable(True)> Public Property HideToolbar() As Boolean
+    <System.ComponentModel.Browsable(True)> Public Property HideToolbar() As Boolean
         Get
             Return _hideToolbar
         End Get
