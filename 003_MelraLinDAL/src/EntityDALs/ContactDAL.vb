@@ -27,10 +27,8 @@ Namespace EntityDALs
                 New AddressDAL().FieldCount + 'is added to the select
                 New EmailDAL().FieldCount + 'is added to the select
                 New PictureDAL().FieldCount + 'is added to the select
-                New CompanyDAL().FieldCountWithJoins 'Only those fields added to the select should be 
-            'included in the total field count.
-            'since company in contact is the defalt job which is added as 
-            'a join in the select.
+                New JobDAL().FieldCountWithJoins 'the default job with its email and its company,
+            'which is added as a join in the select.
         End Sub
 
 #End Region

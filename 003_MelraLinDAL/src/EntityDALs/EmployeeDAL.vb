@@ -120,9 +120,9 @@ Namespace EntityDALs
                 ent._id = dr.GetInt32(0 + offset)
 
                 'Contact fields
-                If Not dr.IsDBNull(1 + offset) Then ent._contact = entDAL.ConvertToEntityBase(dr, offset + Me.FieldCount + entEmailDAL.FieldCount)
+                If Not dr.IsDBNull(2 + offset) Then ent._contact = entDAL.ConvertToEntityBase(dr, offset + Me.FieldCount + entEmailDAL.FieldCount)
 
-                ' Column 2 is not read here.
+                ' Column 1, the company id, is not read here.
                 If Not dr.IsDBNull(3 + offset) Then ent._title = dr.GetString(3 + offset)
                 If Not dr.IsDBNull(4 + offset) Then ent._department = dr.GetString(4 + offset)
                 If Not dr.IsDBNull(5 + offset) Then ent._description = dr.GetString(5 + offset)

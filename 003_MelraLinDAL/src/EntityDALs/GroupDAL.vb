@@ -17,8 +17,10 @@ Namespace EntityDALs
 
 #Region "Constructor"
         Public Sub New()
-            _fieldCount = 8
-            _fieldCountWithJoins = _fieldCount
+            ' The 14 group columns and the child count; a row adds one column's 4 fields and the
+            ' column count.
+            _fieldCount = 15
+            _fieldCountWithJoins = _fieldCount + 5
         End Sub
 #End Region
 
@@ -380,7 +382,7 @@ Namespace EntityDALs
                 While i <> 0
                     i -= 1
                     ' Each row carries one column's fields starting at index 15.
-                    temp._columns.Add(dal.ConvertToEntityBase(dr, 15))
+                    temp._columns.Add(dal.ConvertToEntityBase(dr, 15 + offset))
                     If i <> 0 Then
                         dr.Read()
                     End If

@@ -16,7 +16,7 @@ Namespace EntityDALs
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub New()
-            MyBase._fieldCount = 2
+            MyBase._fieldCount = 4
             ' Tags have no joined columns, so both counters are the same.
             MyBase._fieldCountWithJoins = MyBase._fieldCount
         End Sub

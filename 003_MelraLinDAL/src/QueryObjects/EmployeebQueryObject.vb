@@ -50,12 +50,14 @@ Namespace QueryObjects
 
 
         ''' <summary>
-        ''' Every field except "Id" gets the [Jobs] prefix, even if it is already qualified, so pass
-        ''' bare Jobs column names.
+        ''' Paths into the contact or e-mail keep their join alias; every other field except "Id"
+        ''' gets the [Jobs] prefix, even if it is already qualified, so pass bare Jobs column names.
         ''' </summary>
         Private Sub HandleOnCritireaAdded(ByVal sender As Object, ByRef e As CritireaFieldEventArgs) Handles MyBase.OnCritireaAdded
             If e.Field = "Id" Then
                 e.Field = "[Jobs].JobId"
+            ElseIf e.Field.StartsWith("Contact.") OrElse e.Field.StartsWith("Email.") Then
+                ' The aliases [Contact] and [Email] of GetJoinSQL.
             Else
                 e.Field = "[Jobs]." & e.Field
             End If

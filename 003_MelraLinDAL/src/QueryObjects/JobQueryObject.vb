@@ -33,6 +33,8 @@ Namespace QueryObjects
         Private Sub HandleOnCritireaAdded(ByVal sender As Object, ByRef e As CritireaFieldEventArgs) Handles Me.OnCritireaAdded
             If e.Field = "Id" Then
                 e.Field = "[Jobs].JobId"
+            ElseIf e.Field.StartsWith("Company.") OrElse e.Field.StartsWith("Email.") Then
+                ' Paths into the company or e-mail already name the join aliases of GetJoinSQL.
             Else
                 If Not e.Field.StartsWith("[Jobs]") Then
                     e.Field = "[Jobs]." & e.Field

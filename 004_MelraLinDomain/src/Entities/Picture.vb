@@ -42,7 +42,7 @@ Namespace Entities
             Set(ByVal Value As String)
                 _filename = HelperValidator.FilterAndTrimIsNullOrEmpty(Value)
 
-                OnPropertyChanged("Filename")
+                OnPropertyChanged("FileName")
             End Set
         End Property
 
