@@ -152,7 +152,7 @@ Public Class CompanyManager
 
         Dim crit1 As New MelraLin.Domain.Query.Critirea(Of Integer)
         crit1.Field(Function(x As MelraLin.Domain.Entities.Company) x.Id)
-        crit1.Operator = MelraLin.Domain.Enums.Operators.Equal
+        crit1.Operator = MelraLin.Domain.Enums.Operators.EQUALS
         crit1.SingleValue = id
         qo.Criterea.Add(crit1)
 
@@ -183,7 +183,7 @@ Public Class CompanyManager
         If ent.EnableTagFilter Then
             'Get all tags in a list
             Dim crit As New MelraLin.Domain.Query.Critirea(Of Integer)
-            crit.Operator = MelraLin.Domain.Enums.Operators.InList
+            crit.Operator = MelraLin.Domain.Enums.Operators.IN
             For Each t In ent.Tags
                 crit.Values.Add(t.Id)
             Next
@@ -197,7 +197,7 @@ Public Class CompanyManager
         If ent.EnableCategoryFilter Then
             'Get all categories in a list
             Dim crit As New MelraLin.Domain.Query.Critirea(Of Integer)
-            crit.Operator = MelraLin.Domain.Enums.Operators.InList
+            crit.Operator = MelraLin.Domain.Enums.Operators.IN
             For Each c In ent.Categories
                 crit.Values.Add(c.Id)
             Next
@@ -234,7 +234,7 @@ Public Class CompanyManager
     Public Function GetCompaniesByIds(ByVal list As IEnumerable(Of Integer)) As MelraLin.Domain.Entities.IEntityCollection(Of MelraLin.Domain.Entities.Company)
         Dim qo As New MelraLin.DAL.QueryObjects.CompanyQueryObject
 
-        Dim crit As New MelraLin.Domain.Query.Critirea(Of Integer)() With {.Operator = MelraLin.Domain.Enums.Operators.InList}
+        Dim crit As New MelraLin.Domain.Query.Critirea(Of Integer)() With {.Operator = MelraLin.Domain.Enums.Operators.IN}
         For Each item In list
             crit.Values.Add(item)
         Next

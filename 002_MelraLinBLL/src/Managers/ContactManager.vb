@@ -12,8 +12,8 @@ Namespace Managers
 
 
         ''' <summary>
-        ''' Related lists are saved before the contact row and the link rows after it, so each link
-        ''' joins two stored records. Always returns True; a clean entity writes nothing.
+        ''' Related lists and the picture are saved before the contact row and the link rows and jobs
+        ''' after it, so each link joins two stored records. Always returns True; a clean entity writes nothing.
         ''' </summary>
         Public Overrides Function Save(ByVal ent As Domain.Entities.Contact) As Boolean
             If ent.IsNewOrDirty Then
@@ -25,6 +25,12 @@ Namespace Managers
                 If ent.Addresses IsNot Nothing AndAlso ent.Addresses.IsDirty Then
                     Dim m As New AddressManager()
                     m.Save(ent.Addresses)
+                End If
+
+                ' The picture is saved before the contact row, which links it by id.
+                If ent.Picture IsNot Nothing AndAlso ent.Picture.IsDirty Then
+                    Dim m As New PictureManager()
+                    m.Save(ent.Picture)
                 End If
 
                 ' A default is picked only when none is set and entries exist: the first address
@@ -90,11 +96,9 @@ Namespace Managers
                     Dim m As New JobManager() With {.Parent = ent}
                     m.Save(ent.Jobs)
                     m.Delete(ent.Jobs.RemovedItems)
-                End If
-
-                If ent.Picture IsNot Nothing AndAlso ent.Picture.IsDirty Then
-                    Dim m As New PictureManager()
-                    m.Save(ent.Picture)
+                    ' A new default job has its id only now, so the contact row is written again to
+                    ' link it.
+                    If ent.DefaultJob IsNot Nothing Then Dao.Update(ent)
                 End If
             End If
 

@@ -78,11 +78,11 @@ Public Class ColumnSettings
             .Columns.Clear()
             ' The columns are stored in the order of these Add calls, so reordering these lines
             ' changes the default layout.
-            .Columns.Add(New EntityColumn(EntityColumns.LastName, 230))
-            .Columns.Add(New EntityColumn(EntityColumns.FirstName, 105))
-            .Columns.Add(New EntityColumn(EntityColumns.MiddleName, 95))
-            .Columns.Add(New EntityColumn(EntityColumns.ADTelephone1, 140))
-            .Columns.Add(New EntityColumn(EntityColumns.ADEmailAddress, 300))
+            .Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 230))
+            .Columns.Add(New EntityColumn(EntityColumns.Contact_Firstname, 105))
+            .Columns.Add(New EntityColumn(EntityColumns.Contact_Middlename, 95))
+            .Columns.Add(New EntityColumn(EntityColumns.Contact_Phone, 140))
+            .Columns.Add(New EntityColumn(EntityColumns.Contact_Email_Address, 300))
             .Columns.SuspendEvents = False
             ' Restoring only changes the settings in memory. MarkDirty makes IsDirty return True,
             ' and nothing reaches disk until Save is called.
@@ -98,10 +98,10 @@ Public Class ColumnSettings
             .Columns.SuspendEvents = True
             .Columns.Clear()
             ' The company default has four columns, one fewer than the contact default.
-            .Columns.Add(New EntityColumn(EntityColumns.CompanyName, 230))
-            .Columns.Add(New EntityColumn(EntityColumns.CompanyCity, 120))
-            .Columns.Add(New EntityColumn(EntityColumns.CompanyPhone1, 140))
-            .Columns.Add(New EntityColumn(EntityColumns.CompanyEMailAddress, 300))
+            .Columns.Add(New EntityColumn(EntityColumns.Company_Name, 230))
+            .Columns.Add(New EntityColumn(EntityColumns.Company_Address_City, 120))
+            .Columns.Add(New EntityColumn(EntityColumns.Company_Phone, 140))
+            .Columns.Add(New EntityColumn(EntityColumns.Company_Email_Address, 300))
             .Columns.SuspendEvents = False
             .Columns.MarkDirty()
         End With

@@ -272,7 +272,7 @@ Namespace EntityDALs
 
         Private Sub AddParamaters(ByVal ent As Email, ByVal cmd As SQLiteCommand)
             cmd.Parameters.Add("@email", DbType.String).Value = ent.Email
-            cmd.Parameters.Add("@description", DbType.String).Value = ent.Description
+            cmd.Parameters.Add("@Description", DbType.String).Value = ent.Description
             cmd.Parameters.Add("@modified", DbType.DateTime).Value = DateTime.Now
         End Sub
 
