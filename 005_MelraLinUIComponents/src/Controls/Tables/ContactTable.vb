@@ -172,9 +172,9 @@ Public Class ContactTableFiller : Implements ITableRowFiller(Of Contact)
 
         ElseIf clnKey = EntityColumns.Contact_Gender Then
             ' gender description e.g. female
-            If ent.Gender <> Gender.Unknown Then
+            If ent.Gender <> Gender.NA Then
                 ' Unknown gets an empty cell instead of its localized name.
-                entRow.Cells.Add(New Cell(ent.Gender.GetLocalizedEnumString))
+                entRow.Cells.Add(New Cell(EnumHelper.GetLocalizedEnumString(ent.Gender)))
             Else
                 entRow.Cells.Add(New Cell)
             End If

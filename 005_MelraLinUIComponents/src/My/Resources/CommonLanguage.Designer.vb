@@ -14,6 +14,18 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property ButtonCancel() As String
+            Get
+                Return ResourceManager.GetString("ButtonCancel")
+            End Get
+        End Property
+
+        Friend ReadOnly Property ButtonOK() As String
+            Get
+                Return ResourceManager.GetString("ButtonOK")
+            End Get
+        End Property
+
         Friend ReadOnly Property Categories() As String
             Get
                 Return ResourceManager.GetString("Categories")
@@ -77,6 +89,12 @@ Namespace My.Resources
         Friend ReadOnly Property Picture() As String
             Get
                 Return ResourceManager.GetString("Picture")
+            End Get
+        End Property
+
+        Friend ReadOnly Property Search() As String
+            Get
+                Return ResourceManager.GetString("Search")
             End Get
         End Property
 
