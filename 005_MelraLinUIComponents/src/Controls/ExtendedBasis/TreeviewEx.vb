@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Namespace Controls.ExtendedBasis
     Public Class TreeviewEx
 
-        Inherits TreeView
+        Inherits System.Windows.Forms.TreeView
         Public Sub New()
             MyBase.New()
 
@@ -49,6 +49,7 @@ Namespace Controls.ExtendedBasis
 
 
             For Each node As TreeNode In ParentNode
+                returnvar.Add(node)
                 ' Recurses only into nodes that are expanded and have children.
                 If node.IsExpanded AndAlso node.Nodes.Count > 0 Then
                     returnvar.AddRange(ListAll(node.Nodes))

@@ -26,6 +26,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property CapsLock() As String
+            Get
+                Return ResourceManager.GetString("CapsLock")
+            End Get
+        End Property
+
         Friend ReadOnly Property Categories() As String
             Get
                 Return ResourceManager.GetString("Categories")
@@ -89,6 +95,12 @@ Namespace My.Resources
         Friend ReadOnly Property Picture() As String
             Get
                 Return ResourceManager.GetString("Picture")
+            End Get
+        End Property
+
+        Friend ReadOnly Property Properties() As String
+            Get
+                Return ResourceManager.GetString("Properties")
             End Get
         End Property
 

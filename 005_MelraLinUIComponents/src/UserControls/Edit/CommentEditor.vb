@@ -67,7 +67,7 @@ Public Class CommentEditor
     Private Sub ProcessLink(ByVal link As String)
         ' Only these prefixes go to the browser handler. Anything else falls through to the
         ' warning.
-        If (link.StartsWith("www.") Or link.StartsWith("http:/")) Then
+        If (link.StartsWith("www.") Or link.StartsWith("http:/") Or link.StartsWith("https:/")) Then
             Dim extUrl As New MelraLin.UI.Common.Extern.URL(MelraLin.UI.Settings.Configuration.ApplicationMessageApplicationURL)
             extUrl.externUrl(link)
         ElseIf (link.StartsWith("mailto:")) Then

@@ -139,7 +139,6 @@ Partial Class AddressSearchControl
         'CmbCountry
         '
         resources.ApplyResources(Me.CmbCountry, "CmbCountry")
-        Me.CmbCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CmbCountry.FormattingEnabled = True
         Me.CmbCountry.Name = "CmbCountry"
         '

@@ -1,0 +1,42 @@
+Namespace Forms.Dialogs
+''' <summary>
+''' A small progress dialog: its Text is the title, Description the current step and Progress the
+''' percentage (0-100). The caller closes it when the work is done.
+''' </summary>
+Public Class FrmSimpleProgessBar
+    Inherits Form
+
+    Private ReadOnly _lblDescription As New Label With {.Dock = DockStyle.Top, .Height = 36, .AutoEllipsis = True}
+    Private ReadOnly _prbProgress As New ProgressBar With {.Dock = DockStyle.Top, .Minimum = 0, .Maximum = 100}
+
+    Public Sub New()
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        ControlBox = False
+        ShowInTaskbar = False
+        StartPosition = FormStartPosition.CenterParent
+        ClientSize = New Size(400, 80)
+        Padding = New Padding(10)
+        Controls.Add(_prbProgress)
+        Controls.Add(_lblDescription)
+    End Sub
+
+    Public Property Description As String
+        Get
+            Return _lblDescription.Text
+        End Get
+        Set(ByVal value As String)
+            _lblDescription.Text = value
+        End Set
+    End Property
+
+    Public Property Progress As Integer
+        Get
+            Return _prbProgress.Value
+        End Get
+        Set(ByVal value As Integer)
+            _prbProgress.Value = Math.Max(0, Math.Min(100, value))
+        End Set
+    End Property
+
+End Class
+End Namespace
