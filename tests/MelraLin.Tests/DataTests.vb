@@ -9,6 +9,7 @@ Imports Xunit
 ''' <summary>
 ''' The address book file through the BLL, as the UI calls it, on new files in a temp folder.
 ''' </summary>
+<Collection("AddressBook")>
 Public Class DataTests
 
     Private Shared Function NewBook() As String

@@ -22,12 +22,6 @@ Namespace Forms.Search
             _criteria = criteria
         End Sub
 
-        Public ReadOnly Property SearchControl As ContactSearchControl
-            Get
-                Return _criteria
-            End Get
-        End Property
-
         Protected Overrides Function GetCriteria() As IList(Of Critirea)
             Return _criteria.GetCritirea()
         End Function

@@ -1,0 +1,139 @@
+Imports System.ComponentModel
+Imports MelraLin.BLL.Managers
+Imports MelraLin.Domain.Entities
+Imports MelraLin.Domain.Enums
+Imports MelraLin.Domain.Query
+Imports MelraLin.UI.Components.Controls.ExtendedBasis
+Imports MelraLin.UI.Components.Controls.Tables
+Imports MelraLin.UI.Components.Controls.TreeView
+Imports MelraLin.UI.Components.Forms.Search
+Imports Xunit
+
+''' <summary>
+''' UI.Components (005) on a new address book: entity tables, the search dialog, the group tree
+''' and the picture box that crops. Run under xvfb.
+''' </summary>
+<Collection("AddressBook")>
+Public Class ComponentsTests
+
+    Private Shared Sub NewBookWithContacts()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-" & Guid.NewGuid.ToString("N") & ".agg")
+        BLL.Database.Settings.CreateDatabase(path)
+        BLL.Database.Settings.DatabaseLocation = path
+        For Each name In {"Jan Jansen", "Piet Pietersen", "Anna Aalders"}
+            Call New ContactManager().Save(New Contact With {.Firstname = name.Split(" "c)(0), .Lastname = name.Split(" "c)(1)})
+        Next
+    End Sub
+
+    Private Shared Sub WaitLoaded(Of T As Class)(ByVal table As EntityTable(Of T), ByVal load As Action)
+        Dim finished As Boolean = False
+        AddHandler table.LoadingFinished, Sub() finished = True
+        ' The loader reports to the context it starts on; Mono's WinForms context posts to the
+        ' thread that first made a control, which a parallel test may own.
+        Dim previous As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New Threading.SynchronizationContext())
+        load()
+        Threading.SynchronizationContext.SetSynchronizationContext(previous)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until finished OrElse sw.Elapsed.TotalSeconds > 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+        Assert.True(finished)
+    End Sub
+
+    Private Shared Function Column(ByVal table As ContactTable, ByVal index As Integer) As String()
+        Return table.TableModel.Rows.Select(Function(r) r.Cells(index).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ContactTableShowsTheBookInTheAskedColumnsAndOrder()
+        NewBookWithContacts()
+        Dim view As New ContactGroup With {.SortColumn = EntityColumns.Contact_Lastname, .SortOrder = ListSortDirection.Descending}
+        view.Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 120))
+        view.Columns.Add(New EntityColumn(EntityColumns.Contact_Firstname, 100))
+        Using table As New ContactTable With {.Checkboxes = True}
+            table.AddColumn(EntityColumns.General_Image)
+            table.AddColumn(view)
+            table.LoadColumns()
+            table.Entities = New ContactManager().GetContacts()
+            WaitLoaded(table, AddressOf table.LoadEntities)
+
+            Assert.Equal({EntityColumns.General_Selection, EntityColumns.General_Image, EntityColumns.Contact_Lastname, EntityColumns.Contact_Firstname}, table.ColumnMap.Select(Function(kv) kv.Key).ToArray())
+            Assert.IsType(Of XPTable.Models.CheckBoxColumn)(table.ColumnModel.Columns(0))
+            Assert.Equal(3, table.RowCount)
+            Assert.Equal({"Pietersen", "Jansen", "Aalders"}, Column(table, 2))
+            Assert.Equal({"Piet", "Jan", "Anna"}, Column(table, 3))
+
+            table.TableModel.Selections.SelectCell(New XPTable.Models.CellPos(0, 0))
+            table.TableModel.Selections.AddCell(2, 0)
+            Assert.Equal({"Pietersen", "Aalders"}, table.GetSelectedEntities().Select(Function(c) c.Lastname))
+
+            table.TableModel.Rows(1).Cells(0).Checked = True
+            Assert.Equal({"Jansen"}, table.GetCheckedEntities().Select(Function(c) c.Lastname))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContactSearchFindsAContactByPartOfItsNameAndHandsItBack()
+        NewBookWithContacts()
+        Using frm As New FrmContactSearch()
+            frm.Show()
+            frm.Controls.Find("Txtlastname", True).Single().Text = "%ers%"
+            WaitLoaded(frm.Table, AddressOf frm.Search)
+            Assert.Equal(2, frm.Table.RowCount)
+            Assert.Null(frm.SelectedEntity)
+
+            Dim row = frm.Table.TableModel.Rows.First(Function(r) CType(r.Tag, Contact).Lastname = "Aalders")
+            frm.Table.TableModel.Selections.SelectCell(New XPTable.Models.CellPos(row.Index, 0))
+            frm.Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of Button)).Single(Function(b) b.Text = "OK").PerformClick()
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+            Assert.Equal("Anna", frm.SelectedEntity.Firstname)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GroupTreeLoadsDirectoriesAndGroupsWithTheirChildren()
+        NewBookWithContacts()
+        Dim groups As New GroupManager()
+        Dim root As New Directory With {.Name = "Friends"}
+        groups.Save(root)
+        groups.Save(New ContactGroup With {.Name = "Close", .ParentId = root.Id})
+        groups.Save(New CompanyGroup With {.Name = "Suppliers"})
+
+        Using tree As New GroupTree()
+            tree.LoadIcons()
+            tree.LoadTree()
+            Dim friends As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Friends")
+            Assert.IsType(Of Directory)(friends.Tag)
+            Assert.Equal({"Close"}, friends.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Assert.IsType(Of ContactGroup)(friends.Nodes(0).Tag)
+            Assert.Contains(tree.Nodes.Cast(Of TreeNode), Function(n) n.Text = "Suppliers")
+        End Using
+    End Sub
+
+    Private Class DraggedPictureBox
+        Inherits PictureBoxSelectable
+        Public Sub Drag(ByVal from As Point, ByVal [to] As Point)
+            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, from.X, from.Y, 0))
+            OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, [to].X, [to].Y, 0))
+            OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, [to].X, [to].Y, 0))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub PictureBoxSelectableCropsTheSelectedRectangle()
+        Dim bmp As New Bitmap(10, 10)
+        bmp.SetPixel(3, 4, Color.Red)
+        Using box As New DraggedPictureBox With {.Image = bmp, .Size = New Size(10, 10), .EnableCropping = True}
+            Dim selected As Size
+            AddHandler box.SelectionChanged, Sub(s, e) selected = e.Size
+            box.Drag(New Point(6, 8), New Point(2, 3))
+            Dim cropped As Bitmap = box.GetCroppedImage()
+            Assert.Equal(New Size(4, 5), selected)
+            Assert.Equal(New Size(4, 5), cropped.Size)
+            Assert.Equal(Color.Red.ToArgb(), cropped.GetPixel(1, 1).ToArgb())
+        End Using
+    End Sub
+
+End Class
