@@ -1,0 +1,62 @@
+Namespace My.Resources
+
+    '''<summary>
+    '''  A strongly-typed resource class, for looking up the export host's texts.
+    '''</summary>
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module CommonLanguage
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("MelraLin.UI.Export.CommonLanguage", GetType(CommonLanguage).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+
+        Friend ReadOnly Property MessageBoxMessage() As String
+            Get
+                Return ResourceManager.GetString("MessageBoxMessage", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MessageBoxError() As String
+            Get
+                Return ResourceManager.GetString("MessageBoxError", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property SelectionEmpty() As String
+            Get
+                Return ResourceManager.GetString("SelectionEmpty", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ExportBrowserTitle() As String
+            Get
+                Return ResourceManager.GetString("ExportBrowserTitle", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PluginLoadError() As String
+            Get
+                Return ResourceManager.GetString("PluginLoadError", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace
