@@ -21,7 +21,7 @@ Public Class ToolStripDropPrintingButton(Of T As EntityBase)
     Public Property EntityProvider As Func(Of IEnumerable(Of T))
 
     Private Function GetEntities() As IEnumerable(Of T)
-        If EntityProvider IsNot Nothing Then Return EntityProvider()
+        If EntityProvider IsNot Nothing Then Return EntityProvider.Invoke()
         Return Entities
     End Function
 

@@ -20,7 +20,7 @@ Public Class ToolStripMenuPrinting(Of T As EntityBase)
     Public Property EntityProvider As Func(Of IEnumerable(Of T))
 
     Private Function GetEntities() As IEnumerable(Of T)
-        If EntityProvider IsNot Nothing Then Return EntityProvider()
+        If EntityProvider IsNot Nothing Then Return EntityProvider.Invoke()
         Return Entities
     End Function
 
