@@ -36,7 +36,10 @@ Public Class HttpSend
 
             Dim bytes = Encoding.UTF8.GetBytes(sb.ToString())
 
-            Dim [request] = WebRequest.Create("http://reports.example/error_reporting_auto7.php")
+            Dim url = "http://reports.example/error_reporting_auto7.php"
+            ' The environment variable MELRALIN_SERVER (e.g. http://127.0.0.1:8717) sends the report there, same path.
+            If Environment.GetEnvironmentVariable("MELRALIN_SERVER") <> "" Then url = New Uri(New Uri(Environment.GetEnvironmentVariable("MELRALIN_SERVER")), New Uri(url).PathAndQuery).AbsoluteUri
+            Dim [request] = WebRequest.Create(url)
             CType([request], HttpWebRequest).UserAgent = ".NET Framework MelraLin"
 
             [request].Method = "POST"

@@ -74,7 +74,10 @@ Public Class AutoUpdateController
     Public Sub CheckForUpdates()
         'get infos about newer versions
         Dim cv As String = Application.ProductVersion.ToString
-        Dim doc As XmlDocument = GetRemoteXML(String.Format(UPDATE_SERVER_URL, cv))
+        Dim url As String = String.Format(UPDATE_SERVER_URL, cv)
+        'the environment variable MELRALIN_SERVER (e.g. http://127.0.0.1:8717) sends the request there, same path
+        If Environment.GetEnvironmentVariable("MELRALIN_SERVER") <> "" Then url = New Uri(New Uri(Environment.GetEnvironmentVariable("MELRALIN_SERVER")), New Uri(url).PathAndQuery).AbsoluteUri
+        Dim doc As XmlDocument = GetRemoteXML(url)
 
         _newVersionInformation = ExtractXML(doc)
 
