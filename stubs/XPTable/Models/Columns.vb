@@ -78,16 +78,14 @@ Namespace Models
     ''' </summary>
     Public MustInherit Class Column
 
-        Private _text As String = String.Empty
         Private _width As Integer = 75
         Private _visible As Boolean = True
-        Private _image As Image
 
         Public Sub New()
         End Sub
 
         Public Sub New(text As String)
-            _text = text
+            Me.Text = text
         End Sub
 
         Public Sub New(text As String, width As Integer)
@@ -107,33 +105,17 @@ Namespace Models
         End Sub
 
         Public Sub New(text As String, image As Image, width As Integer, visible As Boolean)
-            _text = text
-            _image = image
+            Me.Text = text
+            Me.Image = image
             _width = width
             _visible = visible
         End Sub
 
         Friend Property Model As ColumnModel
 
-        Public Property Text As String
-            Get
-                Return _text
-            End Get
-            Set(value As String)
-                _text = value
-                Changed()
-            End Set
-        End Property
+        Public Property Text As String = String.Empty
 
         Public Property Image As Image
-            Get
-                Return _image
-            End Get
-            Set(value As Image)
-                _image = value
-                Changed()
-            End Set
-        End Property
 
         Public Property Width As Integer
             Get

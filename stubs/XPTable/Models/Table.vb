@@ -24,12 +24,7 @@ Namespace Models
         Private _tableModel As TableModel
         Private _columnModel As ColumnModel
         Private _gridLines As GridLines = GridLines.None
-        Private _gridLinesContrained As Boolean = True
-        Private _headerFont As Font
-        Private _borderColor As Color = Color.Black
-        Private _unfocusedBorderColor As Color = Color.DarkGray
         Private _alternatingRowColor As Color = Color.Transparent
-        Private _alternatingRowSpan As Integer = 1
         Private _sortedColumnBackColor As Color = Color.Transparent
         Private ReadOnly _vsb As New VScrollBar()
         Private ReadOnly _renderers As New Dictionary(Of String, ICellRenderer)
@@ -115,45 +110,14 @@ Namespace Models
         End Property
 
         ''' <summary>True draws grid lines only as far as the rows reach; False to the bottom.</summary>
-        Public Property GridLinesContrainedToData As Boolean
-            Get
-                Return _gridLinesContrained
-            End Get
-            Set(value As Boolean)
-                _gridLinesContrained = value
-                Invalidate()
-            End Set
-        End Property
+        Public Property GridLinesContrainedToData As Boolean = True
 
+        ''' <summary>The header's font; Nothing uses the table's Font.</summary>
         Public Property HeaderFont As Font
-            Get
-                Return If(_headerFont, Font)
-            End Get
-            Set(value As Font)
-                _headerFont = value
-                Invalidate()
-            End Set
-        End Property
 
-        Public Property BorderColor As Color
-            Get
-                Return _borderColor
-            End Get
-            Set(value As Color)
-                _borderColor = value
-                Invalidate()
-            End Set
-        End Property
+        Public Property BorderColor As Color = Color.Black
 
-        Public Property UnfocusedBorderColor As Color
-            Get
-                Return _unfocusedBorderColor
-            End Get
-            Set(value As Color)
-                _unfocusedBorderColor = value
-                Invalidate()
-            End Set
-        End Property
+        Public Property UnfocusedBorderColor As Color = Color.DarkGray
 
         ''' <summary>Back colour of every other block of AlternatingRowSpan rows; Transparent for none.</summary>
         Public Property AlternatingRowColor As Color
@@ -166,15 +130,7 @@ Namespace Models
             End Set
         End Property
 
-        Public Property AlternatingRowSpan As Integer
-            Get
-                Return _alternatingRowSpan
-            End Get
-            Set(value As Integer)
-                _alternatingRowSpan = Math.Max(1, value)
-                Invalidate()
-            End Set
-        End Property
+        Public Property AlternatingRowSpan As Integer = 1
 
         ''' <summary>Back colour of the cells of the sorted column; Transparent for none.</summary>
         Public Property SortedColumnBackColor As Color
@@ -409,12 +365,12 @@ Namespace Models
                 y += rowH
                 i += 1
             End While
-            Dim linesBottom As Integer = If(_gridLinesContrained, y, inner.Bottom)
+            Dim linesBottom As Integer = If(GridLinesContrainedToData, y, inner.Bottom)
             Dim right As Integer = If(cols.Count = 0, inner.Left, cols(cols.Count - 1).Left + cols(cols.Count - 1).Column.Width)
             Using p As New Pen(SystemColors.ControlLight)
                 If (_gridLines And GridLines.Rows) <> 0 Then
                     For ly As Integer = DataTop + rowH - 1 To linesBottom - 1 Step rowH
-                        g.DrawLine(p, inner.Left, ly, If(_gridLinesContrained, right, inner.Right), ly)
+                        g.DrawLine(p, inner.Left, ly, If(GridLinesContrainedToData, right, inner.Right), ly)
                     Next
                 End If
                 If (_gridLines And GridLines.Columns) <> 0 Then
@@ -427,13 +383,13 @@ Namespace Models
             If _dropIndex >= 0 AndAlso DragDropRenderer IsNot Nothing Then
                 DragDropRenderer.PaintInsertMark(g, inner.Left, inner.Right, DataTop + (_dropIndex - _topIndex) * rowH)
             End If
-            ControlPaint.DrawBorder(g, ClientRectangle, If(Focused, _borderColor, _unfocusedBorderColor), ButtonBorderStyle.Solid)
+            ControlPaint.DrawBorder(g, ClientRectangle, If(Focused, BorderColor, UnfocusedBorderColor), ButtonBorderStyle.Solid)
             MyBase.OnPaint(e)
         End Sub
 
         Private Sub PaintRow(g As Graphics, row As Row, index As Integer, y As Integer, cols As List(Of (Index As Integer, Column As Column, Left As Integer)), inner As Rectangle)
             Dim rowRect As New Rectangle(inner.Left, y, inner.Width, RowHeight)
-            If IsSet(_alternatingRowColor) AndAlso (index \ _alternatingRowSpan) Mod 2 = 1 Then
+            If IsSet(_alternatingRowColor) AndAlso (index \ Math.Max(1, AlternatingRowSpan)) Mod 2 = 1 Then
                 Using b As New SolidBrush(_alternatingRowColor)
                     g.FillRectangle(b, rowRect)
                 End Using
@@ -491,7 +447,7 @@ Namespace Models
                         {New Point(ax, ay - 2), New Point(ax + 6, ay - 2), New Point(ax + 3, ay + 2)})
                     g.FillPolygon(SystemBrushes.ControlDarkDark, pts)
                 End If
-                If tr.Width > 0 Then TextRenderer.DrawText(g, c.Column.Text, HeaderFont, tr, SystemColors.ControlText,
+                If tr.Width > 0 Then TextRenderer.DrawText(g, c.Column.Text, If(HeaderFont, Font), tr, SystemColors.ControlText,
                     TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
             Next
             g.DrawLine(SystemPens.ControlDark, inner.Left, inner.Top + h - 1, ClientSize.Width - 2, inner.Top + h - 1)

@@ -134,7 +134,9 @@ Namespace Models
 
         ''' <summary>Adds the row of the cell to the selection.</summary>
         Public Sub AddCell(row As Integer, column As Integer)
-            If SetRows(row, row, True) Then OnChanged()
+            If row < 0 OrElse row >= _model.Rows.Count OrElse _model.Rows(row).Selected Then Return
+            _model.Rows(row).Selected = True
+            OnChanged()
         End Sub
 
         ''' <summary>Selects the rows first..last, keeping or dropping the others; True when anything changed.</summary>
@@ -278,12 +280,12 @@ Namespace Models
             End Set
         End Property
 
-        ''' <summary>The text shown: Text, else Data formatted (dates as short dates).</summary>
+        ''' <summary>The text shown: Text, else Data as text (dates as short dates; no text for images and lists).</summary>
         Friend Function DisplayText() As String
             If Not String.IsNullOrEmpty(Text) Then Return Text
             If TypeOf Data Is Date Then Return CDate(Data).ToShortDateString()
-            If TypeOf Data Is IFormattable OrElse TypeOf Data Is String Then Return Data.ToString()
-            Return String.Empty
+            If Data Is Nothing OrElse TypeOf Data Is Image OrElse (TypeOf Data Is IEnumerable AndAlso Not TypeOf Data Is String) Then Return String.Empty
+            Return Data.ToString()
         End Function
     End Class
 
