@@ -43,7 +43,7 @@ Public Class CompanyReportDocument
                     ret = ent.DefaultAddress.Country
                 End If
             Case CompanyColumn.ReportFields.Description
-                ret = ent.Comment
+                ret = ent.Description
             Case CompanyColumn.ReportFields.Email
                 If ent.DefaultEmail IsNot Nothing Then
                     ret = ent.DefaultEmail.Email

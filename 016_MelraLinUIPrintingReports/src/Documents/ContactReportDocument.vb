@@ -52,6 +52,8 @@ Namespace Documents
                     Return ent.BankAccount
                 Case ContactColumn.ReportFields.NIN
                     Return ent.NIN
+                Case ContactColumn.ReportFields.Gender
+                    Return MelraLin.UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(ent.Gender)
                 Case ContactColumn.ReportFields.Nationality
                     Return GetCountryByCode(ent.Nationality)
                 Case ContactColumn.ReportFields.Nationality_ISO2

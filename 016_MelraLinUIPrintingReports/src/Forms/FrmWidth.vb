@@ -27,7 +27,7 @@ Public Class FrmWidth
 
         OldValue = curWidth
 
-        NupWidth.Minimum = 3
+        NupWidth.Minimum = headerTextWidth
         NupWidth.Value = curWidth
         TxtMinWidth.Text = headerTextWidth
 
