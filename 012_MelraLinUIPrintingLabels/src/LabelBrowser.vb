@@ -77,7 +77,7 @@ Public Class LabelBrowser
 		Dim frm As New FrmLabelBrowse(labels)
 		frm.ShowDialog()
 
-		If frm.SelectedItem IsNot Nothing Then
+		If frm.DialogResult = DialogResult.OK AndAlso frm.SelectedItem IsNot Nothing Then
 			Return CType(frm.SelectedItem.Tag, LabelSheet)
 		Else
 			Return Nothing

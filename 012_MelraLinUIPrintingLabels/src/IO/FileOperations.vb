@@ -100,6 +100,7 @@ Namespace IO
                 End Try
             Catch ex As Exception
                 MessageBox.Show(My.Resources.LanguageRecourse.UnableToOpenFile & vbNewLine & vbNewLine & ex.Message, My.Resources.LanguageRecourse.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                template = Nothing
             End Try
 
             Return template

@@ -22,7 +22,7 @@ Namespace LabelPrinters.Convertors
 
         Public Function ReplaceVariables(ByVal str As String, ByVal ent As MelraLin.Domain.entities.Contact, ByVal prefix As String) As String
             str = str.Replace(String.Format("%{0}_FIRSTNAME%", prefix), ent.Firstname)
-            str = str.Replace(String.Format("%{0}_MIDDLENAM%", prefix), ent.Middlename)
+            str = str.Replace(String.Format("%{0}_MIDDLENAME%", prefix), ent.Middlename)
             str = str.Replace(String.Format("%{0}_LASTNAME%", prefix), ent.Lastname)
             str = str.Replace(String.Format("%{0}_FULLNAME%", prefix), ent.FullName)
             str = str.Replace(String.Format("%{0}_TITLE%", prefix), ent.Title)

@@ -14,12 +14,10 @@ Namespace LabelPrinters.Tools
 		Private Const LOWER_ROW As String = "%LOWER_ROW%"
 
 		Public Function Execute(ByVal str As String) As String
-			Dim reader As New IO.StringReader(str)
+			Dim reader As New System.IO.StringReader(str)
 			Dim sb As New StringBuilder
 			Dim line As String
-			' Never reset, so once a row carries the trim marker, that row and every later row are
-			' trimmed.
-			Dim trim As Boolean = False
+			Dim trim As Boolean
 
 			Do
 				line = reader.ReadLine
@@ -27,6 +25,8 @@ Namespace LabelPrinters.Tools
 				If line Is Nothing Then
 					Exit Do
 				End If
+
+				trim = False
 
 				If line.Contains(TRIM_ROW) Then
 					line = line.Replace(TRIM_ROW, String.Empty)
