@@ -8,7 +8,7 @@ Namespace LabelWriter
 Public Class CompanyLabelWriter
     Inherits LabelController(Of Company)
 
-    Private conv As New CompanyToStringConvertor
+    Private conv As New CompanyToStringConvertor With {.CountryProvider = New CountryController(CountryHelper.Language)}
 
     Protected Overrides Function ReplaceText(ByVal str As String, ByVal ent As Company) As String
         Return Me.conv.ReplaceVariables(str, ent)

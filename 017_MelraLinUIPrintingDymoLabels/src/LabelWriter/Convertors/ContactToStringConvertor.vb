@@ -80,7 +80,7 @@ Public Class ContactToStringConvertor
 
         End If
         'company
-        Static c As New CompanyToStringConvertor
+        Static c As New CompanyToStringConvertor With {.CountryProvider = New CountryController(CountryHelper.Language)}
         ' Both the job and its company must exist. Otherwise a new Company fills the CON_JOB_COM
         ' placeholders.
         If Not ent.DefaultJob Is Nothing AndAlso Not ent.DefaultJob.Company Is Nothing Then
@@ -90,7 +90,7 @@ Public Class ContactToStringConvertor
             str = c.ReplaceVariables(str, tmp, PREFIX_CONTACT_JOB_COMPANY)
         End If
 
-        Static a As New AddressToStringConvertor
+        Static a As New AddressToStringConvertor With {.CountryProvider = New CountryController(CountryHelper.Language)}
         If Not ent.DefaultAddress Is Nothing Then
             str = a.ReplaceVariables(str, ent.DefaultAddress, PREFIX_CONTACT_ADDRESS)
         Else
