@@ -35,14 +35,17 @@ Public MustInherit Class BaseDAL(Of T As EntityBase)
     Friend MustOverride Function ConvertToEntityBase(ByVal dr As SQLiteDataReader, ByVal offset As Integer) As T
 
     ''' <summary>
-    ''' Runs the query object's command and reads its rows.
+    ''' Runs the query object's command and reads its rows. The collection comes back clean, so a
+    ''' later change to it marks its owner dirty.
     ''' </summary>
     Friend Function Fill(ByVal qo As BaseQueryObject(Of T)) As IEntityCollection(Of T)
         Using cmd As SQLiteCommand = qo.GetSqlCommand()
             Using cnn As DbConnection = OpenConnection()
                 cmd.Connection = CType(cnn, SQLiteConnection)
                 Using dr As SQLiteDataReader = cmd.ExecuteReader()
-                    Return Fill(dr)
+                    Dim result As IEntityCollection(Of T) = Fill(dr)
+                    result.MarkClean()
+                    Return result
                 End Using
             End Using
         End Using

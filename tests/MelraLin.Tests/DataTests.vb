@@ -7,8 +7,10 @@ Imports MelraLin.Domain.Query
 Imports Xunit
 
 ''' <summary>
-''' The address book file through the BLL, as the UI calls it, on new files in a temp folder.
+''' The address book file through the BLL, as the UI calls it, on new files in a temp folder. The
+''' open file is shared state: tests that use it join the collection "AddressBookFile".
 ''' </summary>
+<Collection("AddressBookFile")>
 Public Class DataTests
 
     Private Shared Function NewBook() As String

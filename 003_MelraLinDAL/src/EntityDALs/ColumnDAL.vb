@@ -147,6 +147,8 @@ Namespace EntityDALs
                     Using dr As SQLiteDataReader = cmd.ExecuteReader()
                         ' If no rows match, the result is an empty collection, not Nothing.
                         coll = Fill(dr)
+                        ' A loaded layout is no change: later edits must mark its owner dirty.
+                        coll.MarkClean()
                     End Using
                 End Using
             End Using

@@ -387,6 +387,9 @@ Namespace EntityDALs
                         dr.Read()
                     End If
                 End While
+                ' Loaded columns are no change: the collection, then the group, start clean.
+                temp._columns.MarkClean()
+                temp.MarkClean()
 
             End If
 
