@@ -95,12 +95,14 @@ Public Class DataTests
     <Fact>
     Public Sub GroupWithRuleFilterListsMatchingContacts()
         NewBook()
-        NewContact("Jan", "Jansen", Nothing)
-        NewContact("Piet", "Pietersen", Nothing)
-        NewContact("Paul", "Peters", Nothing)
+        For Each city In {"Zwolle", "Amsterdam", "Zaandam"}
+            Dim c As New Contact With {.Lastname = "Of " & city}
+            c.Addresses.Add(New Address With {.City = city})
+            Call New ContactManager().Save(c)
+        Next
 
-        Dim rule As New Critirea(Of String) With {.Operator = Operators.LIKE, .SingleValue = "Piet%"}
-        rule.Field(Of Contact, String)(Function(x) x.Lastname)
+        Dim rule As New Critirea(Of String) With {.Operator = Operators.LIKE, .SingleValue = "Zw%"}
+        rule.Field(Of Contact, String)(Function(x) x.DefaultAddress.City)
         Dim g As New ContactGroup With {.Name = "P", .EnableRulesFilter = True}
         g.Critiria.Add(rule)
         g.Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 120))
@@ -108,8 +110,11 @@ Public Class DataTests
 
         Dim back = CType(New GroupManager().GetGroup(g.Id), ContactGroup)
         Assert.Equal(EntityColumns.Contact_Lastname, back.Columns.Single.Field)
-        Dim found = New ContactManager().GetContactsByGroup(back)
-        Assert.Equal({"Pietersen"}, found.Select(Function(x) x.Lastname))
+        ' A list reloads with the same group, so its rules are queried again.
+        For i As Integer = 1 To 2
+            Dim found = New ContactManager().GetContactsByGroup(back)
+            Assert.Equal({"Of Zwolle"}, found.Select(Function(x) x.Lastname))
+        Next
     End Sub
 
     <Fact>

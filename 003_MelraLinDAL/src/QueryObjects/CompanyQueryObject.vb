@@ -72,7 +72,9 @@ Namespace QueryObjects
                 ElseIf e.Field.StartsWith("DefaultEmail") Then
                     e.Field = e.Field.Replace("DefaultEmail", "CompanyDefaultEmail")
                 Else
-                    If Not e.Field.StartsWith("[Companies]") Then
+                    ' A field already turned into one of the join aliases (Company...) is kept: a
+                    ' group's rules pass through here again on every query.
+                    If Not e.Field.StartsWith("[Companies]") AndAlso Not e.Field.StartsWith("Company") Then
                         e.Field = "[Companies]." & e.Field
                     End If
                 End If

@@ -125,7 +125,9 @@ Namespace QueryObjects
             ElseIf e.Field.StartsWith("Picture") Then
                 e.Field = e.Field.Replace("Picture", "ContactPicture")
             Else
-                If Not e.Field.StartsWith("[Contacts]") Then
+                ' A field already turned into one of the join aliases (Contact..., Company...) is
+                ' kept: a group's rules pass through here again on every query.
+                If Not e.Field.StartsWith("[Contacts]") AndAlso Not e.Field.StartsWith("Contact") AndAlso Not e.Field.StartsWith("Company") Then
                     e.Field = "[Contacts]." & e.Field
                 End If
             End If
