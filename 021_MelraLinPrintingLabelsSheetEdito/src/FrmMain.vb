@@ -69,10 +69,10 @@ Public Class FrmMain
     End Sub
 
     Private Sub Open() Handles TlbMainOpen.Click
-        labelMap.Clear()
         Dim strFile As String = LabelIO.OpenLabelSheet
         Dim reader As New MelraLin.Printing.Labels.IO.LabelReader
         If Not String.IsNullOrWhiteSpace(strFile) Then
+            labelMap.Clear()
             Dim map As IEnumerable(Of MelraLin.Printing.Labels.Sheets.LabelSheet) = reader.Load(strFile)
 
             For Each sheet As LabelSheet In map
@@ -86,6 +86,7 @@ Public Class FrmMain
                 nsheet.Rows = sheet.Rows
                 nsheet.PageMargins = sheet.Margins
                 labelMap.Add(nsheet)
+                WatchSheet(nsheet)
             Next
 
             LoadTreeview()
@@ -113,24 +114,29 @@ Public Class FrmMain
             item.ImageIndex = 0
 
             LstSheets.Items.Add(item)
-
-            AddHandler map.NameChanged, Sub()
-                                            LoadTreeview()
-                                            LstSheets.Sort()
-                                        End Sub
-            AddHandler map.CategoryChanged, Sub() LoadTreeview()
-            ' An edit in the property grid reselects the sheet and rebuilds the document's sheet,
-            ' so the preview shows the change.
-            AddHandler map.LabelApperanceChanged, Sub(obj, ee)
-
-
-                PgdSheetProperties.SelectedObject = obj
-                DocLabel.LabelSheet = CType(obj, FriendlyLabelSheet).ToLabelSheet
-                PpcPreview.InvalidatePreview()
-
-            End Sub
-
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the list and the preview in step with a sheet's edits; called once for each sheet that
+    ''' joins labelMap.
+    ''' </summary>
+    Private Sub WatchSheet(map As FriendlyLabelSheet)
+        AddHandler map.NameChanged, Sub()
+                                        LoadTreeview()
+                                        LstSheets.Sort()
+                                    End Sub
+        AddHandler map.CategoryChanged, Sub() LoadTreeview()
+        ' An edit in the property grid reselects the sheet and rebuilds the document's sheet,
+        ' so the preview shows the change.
+        AddHandler map.LabelApperanceChanged, Sub(obj, ee)
+
+
+            PgdSheetProperties.SelectedObject = obj
+            DocLabel.LabelSheet = CType(obj, FriendlyLabelSheet).ToLabelSheet
+            PpcPreview.InvalidatePreview()
+
+        End Sub
     End Sub
 
     ''' <summary>
@@ -146,6 +152,7 @@ Public Class FrmMain
         newSheet.Rows = 4
         newSheet.Name = "New label"
         labelMap.Add(newSheet)
+        WatchSheet(newSheet)
         LoadTreeview()
         LoadLabelsheet(newSheet)
     End Sub
