@@ -6,8 +6,10 @@ Namespace Processors
         Public Sub New()
             Try
                 ' Creating and at once releasing an instance shows Excel is registered and can
-                ' start. Without the ProgID, CreateInstance throws and lands in the Catch.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(System.Activator.CreateInstance(System.Type.GetTypeFromProgID("Excel.Application")))
+                ' start. Without the ProgID, CreateObject throws and lands in the Catch. Only a COM
+                ' instance is released; a managed one is left to the garbage collector.
+                Dim oExcel As Object = CreateObject("Excel.Application")
+                If System.Runtime.InteropServices.Marshal.IsComObject(oExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcel)
                 _IsPresent = True
             Catch ex As Exception
                 _IsPresent = False

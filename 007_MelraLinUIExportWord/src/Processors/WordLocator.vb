@@ -4,9 +4,11 @@ Public Class WordLocator
 
     Public Sub New()
         Try
-            ' Starts a Word instance through its ProgID and releases it at once; any failure,
-            ' including an unregistered ProgID, counts as not present.
-            Runtime.InteropServices.Marshal.ReleaseComObject(Activator.CreateInstance(Type.GetTypeFromProgID("Word.Application")))
+            ' Starts a Word instance through its ProgID and releases it at once (only a COM
+            ' instance needs that); any failure, including an unregistered ProgID, counts as not
+            ' present.
+            Dim oWord As Object = CreateObject("Word.Application")
+            If Runtime.InteropServices.Marshal.IsComObject(oWord) Then Runtime.InteropServices.Marshal.ReleaseComObject(oWord)
             _IsPresent = True
         Catch ex As Exception
             _IsPresent = False
