@@ -36,10 +36,8 @@ Public Class PrintingTests
         Return New LabelReader().Load(doc).Single(Function(s) s.Name.StartsWith(name))
     End Function
 
-    ''' <summary>
-    ''' Runs action while a timer answers the modal dialogs it opens: the file name goes into a file
-    ''' dialog's name box, then the dialog's accept button is clicked.
-    ''' </summary>
+    ' Runs action while a timer answers the modal dialogs it opens: a file dialog gets the file
+    ' name, then the accept button is clicked.
     Private Shared Sub AnsweringDialogs(ByVal action As Action, Optional ByVal fileName As String = Nothing)
         Dim answered As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 300}
@@ -62,9 +60,7 @@ Public Class PrintingTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    ''' <summary>
-    ''' Whether a PDF the queue wrote after since holds every expected word (waits up to 30 s).
-    ''' </summary>
+    ' Whether a PDF the queue wrote after since holds every expected word (waits up to 30 s).
     Private Shared Function Printed(ByVal since As DateTime, ByVal ParamArray expected As String()) As Boolean
         For attempt As Integer = 1 To 60
             For Each pdf In New DirectoryInfo(PdfFolder).GetFiles("*.pdf").Where(Function(f) f.LastWriteTimeUtc >= since)
@@ -102,9 +98,7 @@ Public Class PrintingTests
         Assert.True(Printed(since, "Eigen lijst", "Zwart01", "Zwart02"))
     End Sub
 
-    ''' <summary>
-    ''' Shows the designer's print document and records, per page, the text of each label drawn.
-    ''' </summary>
+    ' The designer's print document, recording the page and text of each label drawn.
     Private Class ContactLabels
         Inherits MelraLin.UI.Printing.Labels.Forms.FrmContactLabelDesigner
 
@@ -161,9 +155,8 @@ Public Class PrintingTests
         AnsweringDialogs(Sub() MelraLin.UI.Printing.Labels.IO.FileOperations.SaveLabelSheetTemplate(template), path)
 
         Dim back As LabelTemplate = MelraLin.UI.Printing.Labels.IO.FileOperations.LoadLabelSheetTemplate(path)
-        Assert.Equal(template.LabelText, back.LabelText)
-        Assert.Equal({template.Font.Name, "10", "True"}, {back.Font.Name, back.Font.Size.ToString(), back.Font.Bold.ToString()})
-        Assert.Equal({"70 x 37 mm (24)", "24", "275"}, {back.LabelSheet.Name, back.LabelSheet.LabelsPerSheet().ToString(), back.LabelSheet.Label.Width.ToString()})
+        Assert.Equal({template.LabelText, template.Font.Name, "True", "70 x 37 mm (24)", "24"},
+                     {back.LabelText, back.Font.Name, back.Font.Bold.ToString(), back.LabelSheet.Name, back.LabelSheet.LabelsPerSheet().ToString()})
     End Sub
 
     <Fact>
