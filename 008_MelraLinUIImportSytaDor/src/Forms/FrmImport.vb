@@ -327,6 +327,9 @@ Public Class FrmImport
         If e.Cancelled Then
             MessageBox.Show(My.Resources.LanguageRecourse.ImportCancelledMessage, My.Resources.LanguageRecourse.MessageboxInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, My.Resources.LanguageRecourse.MessageboxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
         Else
             MessageBox.Show(My.Resources.LanguageRecourse.ImportCompleteMessage, My.Resources.LanguageRecourse.MessageboxInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -343,8 +346,8 @@ Public Class FrmImport
             ' Tell user if the addressbook is being readed
             BgwImporter.ReportProgress(1, ImportStates.OpeningAddressbook)
 
-            ' Let's open the temporary addressbook
-            MelraLin.Lib.Database.Connection.OpenDatabase(AddressbookPathTemp)
+            ' Let's open the temporary addressbook; the version is checked below, so any version opens
+            MelraLin.Lib.Database.Connection.OpenDatabaseForMaintenance(AddressbookPathTemp)
 
             ' Read the version number
             AddressbookVersion = MelraLin.Lib.Database.Properties.DatabaseVersion
@@ -642,7 +645,7 @@ Public Class FrmImport
                     Entity.Gender = Domain.Enums.Gender.Female
 
                 Case Else
-                    Entity.Gender = Domain.Enums.Gender.Unknown
+                    Entity.Gender = Domain.Enums.Gender.NA
             End Select
 
             Entity.BirthPlace = Contact.Birdplace
