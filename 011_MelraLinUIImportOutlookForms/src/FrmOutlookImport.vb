@@ -185,21 +185,17 @@ Public Class FrmOutlookImport
                                                                 ' keeps the resource strings in the progress text in
                                                                 ' the user's language.
                                                                 System.Threading.Thread.CurrentThread.CurrentUICulture = CType(e.Argument, Globalization.CultureInfo)
-                                                                ' Integer division, so progress moves in whole
-                                                                ' steps. For example, 3 contacts give 33 and report
-                                                                ' 0, 33 and 66. Above 100 contacts the step is 0.
-                                                                ' Count is never 0 here because of the check above.
-                                                                Dim onePercent = 100 \ contacts.Count
+                                                                ' workOnPercent counts the saved contacts, so the last
+                                                                ' one reports 100. Count is never 0 here because of
+                                                                ' the check above.
                                                                 Dim workOnPercent = 0
 
                                                                 Dim mngr As New MelraLin.BLL.Managers.ContactManager
 
                                                                 For Each cnt In contacts
                                                                     mngr.Save(cnt)
-                                                                    ' Progress is reported before the counter is raised,
-                                                                    ' so the first contact shows 0.
-                                                                    background.ReportProgress(onePercent * workOnPercent, String.Format(My.Resources.LanguageRecourse.ImportingOutllokProgressDescription, cnt.FullName))
                                                                     workOnPercent += 1
+                                                                    background.ReportProgress(100 * workOnPercent \ contacts.Count, String.Format(My.Resources.LanguageRecourse.ImportingOutllokProgressDescription, cnt.FullName))
                                                                 Next
                                                             End Sub)
 

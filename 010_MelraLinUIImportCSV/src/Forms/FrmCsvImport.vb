@@ -315,19 +315,16 @@ Public Class FrmCsvImport
                                        ' UI language.
                                        Thread.CurrentThread.CurrentUICulture = ci
 
-                                       ' onePer is the whole-number percentage one contact is
-                                       ' worth, e.g. 100 \ 3 = 33.
-                                       Dim onePer = 100 \ dtTable.Count ' Anteil eines einzelnen Kontakts am Import
+                                       ' fullPc counts the saved contacts; the last one reports 100.
                                        Dim fullPc = 0
 
                                        Dim cm As New BLL.Managers.ContactManager
                                        For Each cnt In dtTable
                                            cm.Save(cnt)
+                                           fullPc += 1
 
                                            ' Neuen Progress hier bestimmen und in den user state speichern
-                                           bwk.ReportProgress(onePer * fullPc, String.Format(My.Resources.LanguageResource.ImportingCsvProgressDescription, cnt.FullName))
-
-                                           fullPc += 1
+                                           bwk.ReportProgress(100 * fullPc \ dtTable.Count, String.Format(My.Resources.LanguageResource.ImportingCsvProgressDescription, cnt.FullName))
                                        Next
                                    End Sub
 

@@ -51,14 +51,14 @@ Public Class CsvMatchingDataGridField(Of T)
         ElseIf type Is GetType(Gender) Then
             value4Action = StringToGender.CGender(value)
         ElseIf type Is GetType(StringToCountry) Then
-            StringToCountry.CCountry(value)
+            value = StringToCountry.CCountry(value)
         ElseIf type Is GetType(String) Then
         Else
             Throw New NotSupportedException()
         End If
 
-        ' Expression must be set; it always receives the original text, not the converted value.
-        Expression(cnt, value)
+        ' Expression must be set; it receives the original text, but a country as its code.
+        Expression.Invoke(cnt, value)
 
     End Sub
 

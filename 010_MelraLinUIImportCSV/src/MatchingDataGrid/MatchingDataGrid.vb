@@ -370,7 +370,7 @@ Public Class MatchingDataGrid
             If TypeOf field Is CsvMatchingDataGridField(Of String) Then
                 Dim strEditor As New FrmStringEditor
                 ' An editor is seeded with the cell value only when it validates. Otherwise it
-                ' gets its type's default: empty, 0, now, Man or empty.
+                ' gets its type's default: empty, 0, now, Male or empty.
                 If value = Nothing OrElse Not field.validate(value) Then
                     strEditor.Value = String.Empty
                 Else
@@ -408,7 +408,7 @@ Public Class MatchingDataGrid
             ElseIf TypeOf field Is CsvMatchingDataGridField(Of Domain.Enums.Gender) Then
                 Dim gderEditor As New FrmGenderEditor
                 If value = Nothing OrElse Not field.validate(value) Then
-                    gderEditor.Value = Domain.Enums.Gender.Man
+                    gderEditor.Value = Domain.Enums.Gender.Male
                 Else
                     gderEditor.Value = Converters.StringToGender.CGender(cell.Value)
                 End If
@@ -422,7 +422,7 @@ Public Class MatchingDataGrid
                 If value = Nothing OrElse Not field.validate(value) Then
                     cntryEditor.Value = String.Empty
                 Else
-                    cntryEditor.Value = cell.Value
+                    cntryEditor.Value = Converters.StringToCountry.CCountry(cell.Value)
                 End If
                 yes = (cntryEditor.ShowDialog = Windows.Forms.DialogResult.OK)
                 newValue = cntryEditor.Value

@@ -12,9 +12,9 @@ Public Class FrmGenderEditor
         AddHandler BtnEmpty.Click, AddressOf BtnEmpty_Click
         ' Value casts the list position straight to Gender, so these items must stay in the order
         ' of the enum's numeric values.
-        CmbGender.Items.Add(UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Female))
+        CmbGender.Items.Add(UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.NA))
         CmbGender.Items.Add(UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Male))
-        CmbGender.Items.Add(UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Unknown))
+        CmbGender.Items.Add(UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Female))
     End Sub
 
     ''' <summary>
