@@ -18,18 +18,16 @@ Public Class FrmOutlookImport
         InitializeComponent()
 
         'Add columns to contact Table
-        LstContacts.AddColumn(EntityColumns.ColumName)
-        LstContacts.AddColumn(EntityColumns.COLContactClassificationName, 16)
-        LstContacts.AddColumn(EntityColumns.COLContactMailLanguage, 16)
-        LstContacts.AddColumn(EntityColumns.COLContactGender, 16)
+        LstContacts.AddColumn(EntityColumns.Contact_FullName)
+        LstContacts.AddColumn(EntityColumns.Categorizable_List, 16)
+        LstContacts.AddColumn(EntityColumns.Contact_Gender_Image, 16)
 
-        LstContacts.AddColumn(EntityColumns.ComContactEmail1, 175)
-        LstContacts.AddColumn(EntityColumns.ComContactPhoneWork, 100)
-        LstContacts.AddColumn(EntityColumns.ComContactPhoneHome, 100)
-        LstContacts.AddColumn(EntityColumns.ComContactCellPhone, 100)
-        LstContacts.AddColumn(EntityColumns.COLContactCreatedAt, 75)
-        LstContacts.AddColumn(EntityColumns.COLContactUpdatedAt, 75)
-        LstContacts.AddColumn(EntityColumns.TagName, 175)
+        LstContacts.AddColumn(EntityColumns.Contact_Email_Address, 175)
+        LstContacts.AddColumn(EntityColumns.Contact_Job_Phone, 100)
+        LstContacts.AddColumn(EntityColumns.Contact_Phone, 100)
+        LstContacts.AddColumn(EntityColumns.Contact_Mobile, 100)
+        ' The contact table has no columns for the mail language, the created and updated dates
+        ' or the tags, so those are not shown.
 
         LstContacts.LoadColumns()
 
