@@ -608,7 +608,7 @@ Public Class FrmImport
     ''' through the maps filled by the earlier steps.
     ''' </summary>
     Private Sub ReadContacts()
-        Dim tagCollection As List(Of Domain.Entities.Tag) = New TagManager().GetTags()
+        Dim tagCollection As IEnumerable(Of Domain.Entities.Tag) = New TagManager().GetTags()
 
         Dim Contacts As MelraLin.Lib.Contacts.ContactCollection = MelraLin.Lib.Contacts.ContactSelections.selectAll()
         Dim manager As New ContactManager
@@ -656,11 +656,13 @@ Public Class FrmImport
             Entity.Website = Contact.Website
             Entity.IsFavorite = Contact.IsFavorite
 
-            ' Convert comment
-            RtfConverter.Rtf = Contact.Comments
-            ' Assigning Rtf and reading Text strips the formatting, so only the plain comment is
-            ' stored.
-            Entity.Comment = RtfConverter.Text
+            ' Convert comment (a contact without one keeps none: an empty Rtf is refused)
+            If Not String.IsNullOrEmpty(Contact.Comments) Then
+                RtfConverter.Rtf = Contact.Comments
+                ' Assigning Rtf and reading Text strips the formatting, so only the plain comment is
+                ' stored.
+                Entity.Comment = RtfConverter.Text
+            End If
 
             ' Convert groups to tags
             For Each Group As MelraLin.Lib.Groups.Group In Contact.getGroups()
