@@ -73,9 +73,16 @@ Public Class ReaderController
 
             If Not String.IsNullOrWhiteSpace(oc.CompanyName) Then
                 If Not companies.ContainsKey(oc.CompanyName) Then companies.Add(oc.CompanyName, New Company With {.Name = oc.CompanyName})
-                cnt.Jobs.Add(New Job With {.Company = companies(oc.CompanyName), .Title = oc.JobTitle, .Department = oc.Department, .Phone = oc.BusinessTelephoneNumber})
+                ' A job needs a title; a blank one gets the default.
+                Dim title As String = If(String.IsNullOrWhiteSpace(oc.JobTitle), Global.MelraLin.UI.Import.Outlook.Forms.My.Resources.LanguageRecourse.ImportJobDefaultTitle, oc.JobTitle)
+                cnt.Jobs.Add(New Job With {.Company = companies(oc.CompanyName), .Title = title, .Department = oc.Department, .Phone = oc.BusinessTelephoneNumber})
             End If
 
+            ' The first e-mail (Outlook's primary one), the home address and the job are the
+            ' defaults, so the table shows them before the contacts are saved.
+            cnt.DefaultEmail = cnt.Emails.FirstOrDefault()
+            cnt.DefaultAddress = cnt.Addresses.FirstOrDefault()
+            cnt.DefaultJob = cnt.Jobs.FirstOrDefault()
             If ImportTag IsNot Nothing Then cnt.Tags.Add(ImportTag)
 
             Contacts.Add(cnt)

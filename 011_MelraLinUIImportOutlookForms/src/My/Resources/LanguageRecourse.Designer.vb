@@ -41,6 +41,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property ImportJobDefaultTitle() As String
+            Get
+                Return ResourceManager.GetString("ImportJobDefaultTitle", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property ImportTitle() As String
             Get
                 Return ResourceManager.GetString("ImportTitle", resourceCulture)
