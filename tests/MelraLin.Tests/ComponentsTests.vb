@@ -13,7 +13,7 @@ Imports Xunit
 ''' UI.Components (005) on a new address book: entity tables, the search dialog, the group tree
 ''' and the picture box that crops. Run under xvfb.
 ''' </summary>
-<Collection("AddressBook")>
+<Collection("AddressBookFile")>
 Public Class ComponentsTests
 
     Private Shared Sub NewBookWithContacts()

@@ -327,6 +327,9 @@ Public Class FrmImport
         If e.Cancelled Then
             MessageBox.Show(My.Resources.LanguageRecourse.ImportCancelledMessage, My.Resources.LanguageRecourse.MessageboxInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, My.Resources.LanguageRecourse.MessageboxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
         Else
             MessageBox.Show(My.Resources.LanguageRecourse.ImportCompleteMessage, My.Resources.LanguageRecourse.MessageboxInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -343,8 +346,8 @@ Public Class FrmImport
             ' Tell user if the addressbook is being readed
             BgwImporter.ReportProgress(1, ImportStates.OpeningAddressbook)
 
-            ' Let's open the temporary addressbook
-            MelraLin.Lib.Database.Connection.OpenDatabase(AddressbookPathTemp)
+            ' Let's open the temporary addressbook; the version is checked below, so any version opens
+            MelraLin.Lib.Database.Connection.OpenDatabaseForMaintenance(AddressbookPathTemp)
 
             ' Read the version number
             AddressbookVersion = MelraLin.Lib.Database.Properties.DatabaseVersion
@@ -605,7 +608,7 @@ Public Class FrmImport
     ''' through the maps filled by the earlier steps.
     ''' </summary>
     Private Sub ReadContacts()
-        Dim tagCollection As List(Of Domain.Entities.Tag) = New TagManager().GetTags()
+        Dim tagCollection As IEnumerable(Of Domain.Entities.Tag) = New TagManager().GetTags()
 
         Dim Contacts As MelraLin.Lib.Contacts.ContactCollection = MelraLin.Lib.Contacts.ContactSelections.selectAll()
         Dim manager As New ContactManager
@@ -642,7 +645,7 @@ Public Class FrmImport
                     Entity.Gender = Domain.Enums.Gender.Female
 
                 Case Else
-                    Entity.Gender = Domain.Enums.Gender.Unknown
+                    Entity.Gender = Domain.Enums.Gender.NA
             End Select
 
             Entity.BirthPlace = Contact.Birdplace
@@ -653,11 +656,13 @@ Public Class FrmImport
             Entity.Website = Contact.Website
             Entity.IsFavorite = Contact.IsFavorite
 
-            ' Convert comment
-            RtfConverter.Rtf = Contact.Comments
-            ' Assigning Rtf and reading Text strips the formatting, so only the plain comment is
-            ' stored.
-            Entity.Comment = RtfConverter.Text
+            ' Convert comment (a contact without one keeps none: an empty Rtf is refused)
+            If Not String.IsNullOrEmpty(Contact.Comments) Then
+                RtfConverter.Rtf = Contact.Comments
+                ' Assigning Rtf and reading Text strips the formatting, so only the plain comment is
+                ' stored.
+                Entity.Comment = RtfConverter.Text
+            End If
 
             ' Convert groups to tags
             For Each Group As MelraLin.Lib.Groups.Group In Contact.getGroups()
