@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.MelraLin.UI.Forms.FrmMain
+            Me.MainForm = Global.MelraLin.UI.Forms.App.FrmMain
         End Sub
     End Class
 End Namespace

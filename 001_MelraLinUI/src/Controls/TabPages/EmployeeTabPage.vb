@@ -115,7 +115,7 @@ Namespace Controls.TabPages
             If EntityFormPool Is Nothing Then
                 empFrm = New FrmEmployee(e.Object)
             Else
-                empFrm = EntityFormPool.NewEntityBaseForm(Of Employee, FrmEmployee)(e.Object)
+                empFrm = CType(EntityFormPool.NewEntityBaseForm(e.Object), FrmEmployee)
             End If
 
             ' ParentCompany and the saved handler must be set before Show or ShowDialog.

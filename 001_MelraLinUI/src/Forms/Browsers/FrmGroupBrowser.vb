@@ -74,7 +74,7 @@ Public Class FrmGroupBrowser
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
                     favCritirea.Operator = Operators.EQUALS
-                    favCritirea.Field(Of Entities.Contact, Boolean)(Function(x) x.IsFavorite)
+                    favCritirea.Field(Of Domain.Entities.Contact, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteContactsName
@@ -93,7 +93,7 @@ Public Class FrmGroupBrowser
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
                     favCritirea.Operator = Operators.EQUALS
-                    favCritirea.Field(Of Entities.Company, Boolean)(Function(x) x.IsFavorite)
+                    favCritirea.Field(Of Domain.Entities.Company, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteCompaniesName
@@ -112,12 +112,12 @@ Public Class FrmGroupBrowser
                     Dim bdayCritirea As New Critirea(Of Integer)
                     bdayCritirea.SingleValue = 7
                     bdayCritirea.Operator = Operators.DATE_COMING
-                    bdayCritirea.Field(Of Entities.Contact, DateTime)(Function(x) x.Anniversary)
+                    bdayCritirea.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.Anniversary)
 
                     ' This rule filters on BirthDate with IsEmpty, so it needs no value.
                     Dim annivCriteria As New Critirea(Of DateTime)
                     annivCriteria.Operator = Operators.NULL
-                    annivCriteria.Field(Of Entities.Contact, DateTime)(Function(x) x.BirthDate)
+                    annivCriteria.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.BirthDate)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserBirthdayCalenderName

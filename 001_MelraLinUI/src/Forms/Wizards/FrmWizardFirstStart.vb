@@ -27,7 +27,7 @@ Public Class FrmWizardFirstStart
         AddHandler LnkVisitWebsite.LinkClicked, Sub() Process.Start("http://www.contactsoftware.example")
 
         'Disable the welcome wizard in the persistent configuration
-        Settings.Configuration.ApplicationShowWelcomeWizard = False
+        UI.Settings.Configuration.ApplicationShowWelcomeWizard = False
 
         'Disable the prev button
         BtnPrev.Enabled = False
@@ -65,7 +65,7 @@ Public Class FrmWizardFirstStart
     Private Sub ProcessData()
 
         'Enable or disable automatic update
-        Settings.Configuration.ApplicationAutoUpdateStartup = ChkUpdateOnStart.Checked
+        UI.Settings.Configuration.ApplicationAutoUpdateStartup = ChkUpdateOnStart.Checked
 
         'Create new addressbook
         Addressbook.NewAddressBook(TxtPanLocation.Text)

@@ -1,7 +1,7 @@
 Namespace Panels.App
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class PanTreeView
-    Inherits MelraLin.UI.Panels.Base.PanBase
+    Inherits MelraLin.UI.Panels.PanBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

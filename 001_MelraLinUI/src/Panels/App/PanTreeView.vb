@@ -19,7 +19,7 @@ Public Class PanTreeView
 
 #Region "Ctor"
 
-    Public Sub New(ByRef frmPool As Forms.EntityFormManager, ByVal panelPool As Panels.Entities.EntityListManager)
+    Public Sub New(ByRef frmPool As EntityFormManager, ByVal panelPool As Panels.Entities.EntityListManager)
         MyBase.New(frmPool, panelPool)
         InitializeComponent()
 
@@ -412,7 +412,7 @@ Public Class PanTreeView
 
         ' Recargo el EntityListBase con grupos cambiados
         If TypeOf (frmGroupEntityBase.Entity) Is EntityGroup Then
-            Dim enPanel As MelraLin.UI.Panels.Base.PanBase
+            Dim enPanel As MelraLin.UI.Panels.PanBase
             ' Open entity lists for this group are reloaded so they show the saved changes.
             ' Nothing means there is no list to reload.
             enPanel = EntityPanelPool.NewEntityList(frmGroupEntityBase.Entity)
@@ -437,7 +437,7 @@ Public Class PanTreeView
     End Sub
 
     Private Sub TreGroups_GroupNodeClick(ByVal sender As Object, ByVal e As MelraLin.BLL.Events.GroupEventArgs) Handles TreGroups.GroupNodeClick
-        Dim enPanel As MelraLin.UI.Panels.Base.PanBase
+        Dim enPanel As MelraLin.UI.Panels.PanBase
         enPanel = Me.EntityPanelPool.NewEntityList(e.Entity)
 
         If enPanel IsNot Nothing Then enPanel.BringToFront()

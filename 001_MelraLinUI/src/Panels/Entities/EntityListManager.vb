@@ -33,11 +33,11 @@ Namespace Panels.Entities
 
 #Region "Properties"
 
-    Public Property EntityFromPool() As UI.Panels.Entities.EntityFormManager
+    Public Property EntityFromPool() As EntityFormManager
       Get
         Return _frmPool
       End Get
-      Set(ByVal value As UI.Panels.Entities.EntityFormManager)
+      Set(ByVal value As EntityFormManager)
         _frmPool = value
       End Set
     End Property
@@ -228,7 +228,7 @@ Namespace Panels.Entities
       End If
     End Sub
 
-    Public Function GetVisibleMainPanel() As UI.Panels.Entities.PanBase
+    Public Function GetVisibleMainPanel() As UI.Panels.PanBase
       Dim pan As PanBase = Nothing
       Dim panList = New List(Of PanBase)(_panelViewList)
       panList.AddRange(_panelGroupMap.Values)

@@ -47,7 +47,7 @@ Public Class StringIn
         ' Order is kept.
         Me.c.ClearValues()
 
-        For Each str In Me.Values
+        For Each str As String In Me.Values
             Me.c.Values.Add(str)
         Next
     End Sub
