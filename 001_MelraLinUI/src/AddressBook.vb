@@ -203,7 +203,7 @@ Public Class AddressBook
         ' DatabaseLocation equals Path at this point, so the stored recent entry is the path just
         ' opened.
         If Settings.Configuration.ApplicationStoreRecentlyOpenedAddressbooks Then
-            Settings.RecentlyOpened.insertPath(Database.Settings.DatabaseLocation, Settings.RecentlyOpened.LastOpendTypes.Opened)
+            Settings.RecentlyOpened.insertPath(Database.Settings.DatabaseLocation, Settings.RecentlyOpened.LastOpendTypes.Database)
         End If
         OnAfterOpenAddressBook()
 
@@ -266,7 +266,8 @@ Public Class AddressBook
             progressForm.Text = My.Resources.CommonLanguage.NewAddressbookProgressTitle
             progressForm.StartPosition = FormStartPosition.CenterScreen
 
-
+            ' A fresh worker per call, so the handlers added below never pile up on an older one.
+            NewAdressbookBackgroundWorker = New System.ComponentModel.BackgroundWorker
             AddHandler NewAdressbookBackgroundWorker.ProgressChanged, _
                 Sub(sender As Object, e As ProgressChangedEventArgs)
                     progressForm.Progress = e.ProgressPercentage
@@ -325,7 +326,7 @@ Public Class AddressBook
     End Sub
 #Region "Background Worker"
     ''' <summary>
-    ''' One worker serves every creation. Its DoWork handler is bound through WithEvents, while the
+    ''' Each creation gets a new worker. Its DoWork handler is bound through WithEvents, while the
     ''' progress and completion handlers are added per call in NewAddressBook.
     ''' </summary>
     Private WithEvents NewAdressbookBackgroundWorker As New System.ComponentModel.BackgroundWorker

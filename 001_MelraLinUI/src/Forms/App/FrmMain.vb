@@ -231,7 +231,7 @@ Public Class FrmMain
         Configuration.ApplicationTreeviewWidth = CInt(DocMain.DockLeftPortion * 1000000)
 
         Configuration.ApplicationSummarySplitterDistance = DockSummary.SummaryTab.PictureSplitter.SplitterDistance
-        Configuration.ApplicationTreeviewAutoHidewWidth = CInt(DockTreeview.AutoHidePortion)
+        Configuration.ApplicationTreeviewAutoHidewWidth = DockTreeview.AutoHidePortion
         ' The dock state is read from the tree view only. On load it is applied to the whole
         ' shared pane.
         Configuration.ApplicationTreeviewDockState = DockTreeview.DockState

@@ -186,10 +186,10 @@ Partial Public Class PanCompanyList
         ' Locating and single e-mail work on one company's tag, so these items appear only for
         ' exactly one selected row.
         CmsCompanyLocalize.Visible = LstCompanies.SelectedItems.Count = 1
-        CmsCompanyLocalize.Addresses = LstCompanies.SelectedItems(0).Tag
+        If LstCompanies.SelectedItems.Count = 1 Then CmsCompanyLocalize.Addresses = LstCompanies.SelectedItems(0).Tag
 
         CmsCompanyEmail.Visible = LstCompanies.SelectedItems.Count = 1
-        CmsCompanyEmail.Emails = LstCompanies.SelectedItems(0).Tag
+        If LstCompanies.SelectedItems.Count = 1 Then CmsCompanyEmail.Emails = LstCompanies.SelectedItems(0).Tag
 
         ' The bulk-mail entry covers every other selection count.
         CmsCompanyEmailMultiple.Visible = LstCompanies.SelectedItems.Count <> 1

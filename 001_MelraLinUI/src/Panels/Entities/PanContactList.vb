@@ -218,10 +218,10 @@ Public Class PanContactList
         Me.CmsContactRemoveFromView.Visible = Me.IsCustomList
 
         Me.CmsContactLocalize.Visible = Me.LstContacts.SelectedItems.Count = 1
-        Me.CmsContactLocalize.Addresses = Me.LstContacts.SelectedItems(0).Tag
+        If Me.LstContacts.SelectedItems.Count = 1 Then Me.CmsContactLocalize.Addresses = Me.LstContacts.SelectedItems(0).Tag
 
         Me.CmsContactEmail.Visible = Me.LstContacts.SelectedItems.Count = 1
-        Me.CmsContactEmail.Emails = Me.LstContacts.SelectedItems(0).Tag
+        If Me.LstContacts.SelectedItems.Count = 1 Then Me.CmsContactEmail.Emails = Me.LstContacts.SelectedItems(0).Tag
         Me.CmsContactEmailMultiple.Visible = Me.LstContacts.SelectedItems.Count <> 1
 
         Me.CmsContactPrint.Entities = Me.LstContacts.GetSelectedEntities()
