@@ -35,6 +35,18 @@ Namespace My.Resources
             End Set
         End Property
 
+        Friend ReadOnly Property AboutTitle() As String
+            Get
+                Return ResourceManager.GetString("AboutTitle", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property AboutVersion() As String
+            Get
+                Return ResourceManager.GetString("AboutVersion", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property AddCategoryBoxDefault() As String
             Get
                 Return ResourceManager.GetString("AddCategoryBoxDefault", resourceCulture)
@@ -449,6 +461,48 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property EntityBrowserAddressDescription() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserAddressDescription", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserCategoryEntities() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserCategoryEntities", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserCategoryOther() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserCategoryOther", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserCompanyDescription() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserCompanyDescription", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserContactDescription() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserContactDescription", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserPictureDescription() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserPictureDescription", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property EntityBrowserTitle() As String
+            Get
+                Return ResourceManager.GetString("EntityBrowserTitle", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property EntityPanelContextMenuClose() As String
             Get
                 Return ResourceManager.GetString("EntityPanelContextMenuClose", resourceCulture)
@@ -602,6 +656,12 @@ Namespace My.Resources
         Friend ReadOnly Property IconsImageChangeToLarge() As String
             Get
                 Return ResourceManager.GetString("IconsImageChangeToLarge", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property IntegrityCheckTitle() As String
+            Get
+                Return ResourceManager.GetString("IntegrityCheckTitle", resourceCulture)
             End Get
         End Property
 
