@@ -6,7 +6,7 @@ Namespace Forms
 Public Class FrmSplashScreen
     Inherits Form
 
-    Private WithEvents TmrClose As New Timer With {.Interval = 2000}
+    Private WithEvents TmrClose As New System.Windows.Forms.Timer With {.Interval = 2000}
 
     Public Sub New()
         Me.FormBorderStyle = FormBorderStyle.FixedSingle
