@@ -70,7 +70,7 @@ Public Partial Class FrmApplicationSettings
     ''' This overload matches the EventHandler signature so it can be attached directly with
     ''' AddHandler.
     ''' </summary>
-    Public Sub MarkDirty(ByVal sender As Object, ByVal e As EventArgs) Implements Validate.IDirty.MarkDirty
+    Public Sub MarkDirty(ByVal sender As Object, ByVal e As EventArgs)
         MarkDirty()
     End Sub
 
