@@ -253,9 +253,17 @@ Public Class PlainTheme
 
         Private ReadOnly Property HasPin As Boolean
             Get
-                Return Not DockPane.IsFloat AndAlso DockPane.IsDockStateValid(DockHelper.ToggleAutoHideState(DockPane.DockState))
+                Return Not DockPane.IsFloat AndAlso DockPane.IsDockStateValid(DockHelper.ToggleAutoHideState(DockPane.DockState)) AndAlso PinWanted(DockPane.ActiveContent)
             End Get
         End Property
+
+        ''' <summary>
+        ''' A content hides the pin with an AutoHideButtonVisible property set to False (the program's panels have one).
+        ''' </summary>
+        Private Shared Function PinWanted(c As IDockContent) As Boolean
+            Dim p = If(c Is Nothing, Nothing, c.GetType.GetProperty("AutoHideButtonVisible"))
+            Return p Is Nothing OrElse CBool(p.GetValue(c, Nothing))
+        End Function
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             If e.Button = MouseButtons.Left Then

@@ -67,6 +67,11 @@ Namespace Panels
 #Region " Properties "
 
         ''' <summary>
+        ''' Whether the pane caption shows the auto-hide (pin) button while this panel is the active one.
+        ''' </summary>
+        Public Property AutoHideButtonVisible As Boolean = True
+
+        ''' <summary>
         ''' Manages the entityforms
         ''' </summary>
         Public Property EntityFormPool() As EntityFormManager

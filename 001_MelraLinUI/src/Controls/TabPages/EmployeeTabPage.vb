@@ -54,15 +54,15 @@ Namespace Controls.TabPages
             LstJob.Dock = DockStyle.Fill
 
 
-            LstJob.AddColumn(Enums.EntityColumns.ID)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyCompanyName, 120, True)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyJobTitle, 130, True)
-            LstJob.AddColumn(Enums.EntityColumns.FirstName, 110, True)
-            LstJob.AddColumn(Enums.EntityColumns.LastName, 85, True)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyDepartment, 150, True, True)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyPhone, 90, True)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyFax, 90, True)
-            LstJob.AddColumn(Enums.EntityColumns.PersonCompanyEmail, 150, True)
+            LstJob.AddColumn(Enums.EntityColumns.Job_Id)
+            LstJob.AddColumn(Enums.EntityColumns.Contact_Company_Name, 120, True)
+            LstJob.AddColumn(Enums.EntityColumns.Job_Title, 130, True)
+            LstJob.AddColumn(Enums.EntityColumns.Contact_Firstname, 110, True)
+            LstJob.AddColumn(Enums.EntityColumns.Contact_Lastname, 85, True)
+            LstJob.AddColumn(Enums.EntityColumns.Job_Department, 150, True, True)
+            LstJob.AddColumn(Enums.EntityColumns.Job_Phone, 90, True)
+            LstJob.AddColumn(Enums.EntityColumns.Contact_Company_Fax, 90, True)
+            LstJob.AddColumn(Enums.EntityColumns.Email_Address, 150, True)
             LstJob.LoadColumns()
 
             ' Job Position List: Toolbar

@@ -50,8 +50,8 @@ Namespace Controls.TabPages
             LstTags.Parent = Me
             LstTags.Dock = DockStyle.Fill
 
-            LstTags.AddColumn(Enums.EntityColumns.ID)
-            LstTags.AddColumn(Enums.EntityColumns.Tag, 200, True, True)
+            LstTags.AddColumn(Enums.EntityColumns.Tag_Id)
+            LstTags.AddColumn(Enums.EntityColumns.Tag_Name, 200, True, True)
             LstTags.LoadColumns()
 
             ' Toolbar

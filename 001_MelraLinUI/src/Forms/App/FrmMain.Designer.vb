@@ -188,7 +188,7 @@ Partial Class FrmMain
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        Me.DocMain.Skin = DockPanelSkin1
+        Me.DocMain.Theme = New Global.MelraLin.Stubs.Docking.PlainTheme(DockPanelSkin1)
         '
         'StaMain
         '

@@ -127,14 +127,14 @@ Public Class FrmGroupBrowser
                         .Critiria.Add(bdayCritirea)
                         .IconId = iconBLL.GetIcon(BLL.Settings.Configuration.DefaultCakeIconId).Id
                         'set default columns
-                        .Columns.Add(New EntityColumn(EntityColumns.BirthDayDate, 250))
-                        .Columns.Add(New EntityColumn(EntityColumns.DisplayName, 80))
-                        .Columns.Add(New EntityColumn(EntityColumns.BirthDate, 120))
-                        .Columns.Add(New EntityColumn(EntityColumns.Anniversary, 120))
-                        .Columns.Add(New EntityColumn(EntityColumns.Email, 200))
-                        .Columns.Add(New EntityColumn(EntityColumns.Phone, 150))
-                        .Columns.Add(New EntityColumn(EntityColumns.Mobile, 150))
-                        .SortColumn = EntityColumns.Anniversary
+                        .Columns.Add(New EntityColumn(EntityColumns.General_Image, 250))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_FullName, 80))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_BirthDate, 120))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Anniversary, 120))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Email_Address, 200))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Phone, 150))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Mobile, 150))
+                        .SortColumn = EntityColumns.Contact_Anniversary
                         .SortOrder = System.ComponentModel.ListSortDirection.Ascending
                         .EnableCustomView = True
                     End With

@@ -93,7 +93,7 @@ Namespace Forms.Entities
 
             ' A Nothing result means the record no longer exists. It is replaced with a blank
             ' contact so LoadEntity never receives Nothing.
-            Me.Contact = ent.Clone(Of Contact)(New ContactManager)
+            Me.Contact = ent.Clone(New ContactManager)
 
             If Me.Contact Is Nothing Then
                 Me.Contact = New Contact

@@ -20,7 +20,7 @@ Public Class FrmEmail
         StatusStripItems.Insert(1, StaEntityBaseTimesUsed)
         ' Nothing from Clone means the record no longer exists; a blank Email is used instead so
         ' LoadEntity always gets an object.
-        Email = ent.Clone(Of Email)(New EmailManager)
+        Email = ent.Clone(New EmailManager)
 
         If Email Is Nothing Then
             'Handle case where user has made this entity redundant

@@ -21,7 +21,7 @@ Public Class FrmJob
 
         ' Nothing from Clone means the record no longer exists; a blank Job is used instead so
         ' LoadEntity always gets an object.
-        Job = ent.Clone(Of Job)(New JobManager)
+        Job = ent.Clone(New JobManager)
 
         If Job Is Nothing Then
             'Handle case where user has made this entity redundant

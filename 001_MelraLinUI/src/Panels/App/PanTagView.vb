@@ -73,7 +73,7 @@ Public Class PanTagView
             LstTags.BackColor = Color.White
         End If
 
-        For Each tag In list
+        For Each tag As Tag In list
             Dim listItem As New ListViewItem()
             listItem.Text = tag.Name
             ' Index 0 is the single tag image added in the constructor.
@@ -132,7 +132,7 @@ Public Class PanTagView
         Dim result As EntityGroup = GetNewGroup()
 
         Dim sb As New System.Text.StringBuilder()
-        For Each tag In tags
+        For Each tag As Tag In tags
             sb.Append(tag.Name)
 
             ' Compares by reference to the last element, giving "A; B; C" with no trailing

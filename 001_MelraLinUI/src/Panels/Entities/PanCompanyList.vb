@@ -84,7 +84,7 @@ Partial Public Class PanCompanyList
         LstCompanies.TableModel.Rows.Clear()
         LstCompanies.ClearColumns()
         ' The image column always comes first, ahead of the configured columns.
-        LstCompanies.AddColumn(EntityColumns.Company_Image)
+        LstCompanies.AddColumn(EntityColumns.General_Image)
         LstCompanies.AddColumn(Columns)
         LstCompanies.LoadColumns()
 

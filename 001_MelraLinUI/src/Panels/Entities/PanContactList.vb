@@ -73,7 +73,7 @@ Public Class PanContactList
     Public Overrides Sub LoadColumns()
         Me.LstContacts.TableModel.Rows.Clear()
         Me.LstContacts.ClearColumns()
-        Me.LstContacts.AddColumn(EntityColumns.IconImage)
+        Me.LstContacts.AddColumn(EntityColumns.General_Image)
         Me.LstContacts.AddColumn(Me.Columns)
         Me.LstContacts.LoadColumns()
     End Sub

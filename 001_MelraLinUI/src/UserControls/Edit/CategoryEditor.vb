@@ -30,12 +30,12 @@ Public Class CategoryEditor
         InitializeComponent()
         AddHandler TxtSearch.TextChanged, AddressOf SearchStringChanged
 
-        LstAvailableCats.AddColumn(EntityColumns.Name)
-        LstAvailableCats.AddColumn(EntityColumns.IconDefaultKey, 200, True, True)
+        LstAvailableCats.AddColumn(EntityColumns.Category_Name)
+        LstAvailableCats.AddColumn(EntityColumns.General_Image, 200, True, True)
         LstAvailableCats.LoadColumns()
 
-        LstSelectedCats.AddColumn(EntityColumns.Name)
-        LstSelectedCats.AddColumn(EntityColumns.IconDefaultKey, 200, True, True)
+        LstSelectedCats.AddColumn(EntityColumns.Category_Name)
+        LstSelectedCats.AddColumn(EntityColumns.General_Image, 200, True, True)
         LstSelectedCats.LoadColumns()
     End Sub
 

@@ -18,14 +18,14 @@ Public Class ColumnEditor
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        LstAvailableColumns.AddColumn(Enums.EntityColumns.TagName)
-        LstAvailableColumns.AddColumn(Enums.EntityColumns.DisplayName, 200)
+        LstAvailableColumns.AddColumn(Enums.EntityColumns.General_Image)
+        LstAvailableColumns.AddColumn(Enums.EntityColumns.Column_Field, 200)
         LstAvailableColumns.LoadColumns()
 
         ' A width of 16 keeps the tag column narrow in the selected list.
-        LstSelectedColumns.AddColumn(Enums.EntityColumns.TagName, 16)
-        LstSelectedColumns.AddColumn(Enums.EntityColumns.DisplayName, 200)
-        LstSelectedColumns.AddColumn(Enums.EntityColumns.SortOrder, 100)
+        LstSelectedColumns.AddColumn(Enums.EntityColumns.General_Image, 16)
+        LstSelectedColumns.AddColumn(Enums.EntityColumns.Column_Field, 200)
+        LstSelectedColumns.AddColumn(Enums.EntityColumns.Column_IsSortColumn, 100)
         LstSelectedColumns.LoadColumns()
 
     End Sub

@@ -43,7 +43,7 @@ Public Class ContactPersonalEditor
             'Load Gender list
             CmbGender.Items.Add(Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Male))
             CmbGender.Items.Add(Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Female))
-            CmbGender.Items.Add(Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.Unknown))
+            CmbGender.Items.Add(Common.Helpers.EnumHelper.GetLocalizedEnumString(Domain.Enums.Gender.NA))
 
         End If
 
@@ -220,7 +220,7 @@ Public Class ContactPersonalEditor
         ElseIf CmbGender.SelectedIndex = 1 Then
             _contact.Gender = Domain.Enums.Gender.Female
         ElseIf CmbGender.SelectedIndex = 2 Then
-            _contact.Gender = Domain.Enums.Gender.Unknown
+            _contact.Gender = Domain.Enums.Gender.NA
         End If
     End Sub
 #End Region

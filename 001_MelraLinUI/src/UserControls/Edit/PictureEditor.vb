@@ -45,11 +45,11 @@ Public Class PictureEditor
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        LstPictures.AddColumn(EntityColumns.ID)
-        LstPictures.AddColumn(EntityColumns.PictureImageSmall, 16, True)
-        LstPictures.AddColumn(EntityColumns.Name, 150, True)
-        LstPictures.AddColumn(EntityColumns.MimeType, 100)
-        LstPictures.AddColumn(EntityColumns.Size, 75, True)
+        LstPictures.AddColumn(EntityColumns.Picture_Id)
+        LstPictures.AddColumn(EntityColumns.General_Image, 16, True)
+        LstPictures.AddColumn(EntityColumns.Picture_Name, 150, True)
+        LstPictures.AddColumn(EntityColumns.Picture_Extension, 100)
+        LstPictures.AddColumn(EntityColumns.Picture_Size, 75, True)
         ' Build the table only after all columns are added.
         LstPictures.LoadColumns()
 

@@ -23,13 +23,13 @@ Public Class TagEditor
         AddHandler TxtSearch.TextChanged, AddressOf SearchStringChanged
 
         'Columns toevoegen voor LstAvailableTags
-        LstAvailableTags.AddColumn(EntityColumns.Image)
-        LstAvailableTags.AddColumn(EntityColumns.TagText, 200, True, True)
+        LstAvailableTags.AddColumn(EntityColumns.General_Image)
+        LstAvailableTags.AddColumn(EntityColumns.Tag_Name, 200, True, True)
         LstAvailableTags.LoadColumns()
 
         'Columns toevoegen voor LstSelectedTags
-        LstSelectedTags.AddColumn(EntityColumns.Image)
-        LstSelectedTags.AddColumn(EntityColumns.TagText, 200, True, True)
+        LstSelectedTags.AddColumn(EntityColumns.General_Image)
+        LstSelectedTags.AddColumn(EntityColumns.Tag_Name, 200, True, True)
         LstSelectedTags.LoadColumns()
     End Sub
 

@@ -18,14 +18,14 @@ Public Class AddressManager
 
     Public Sub New()
         Me.InitializeComponent()
-        LstAddress.AddColumn(EntityColumns.Default)
-        LstAddress.AddColumn(EntityColumns.adress, 150, True)
-        LstAddress.AddColumn(EntityColumns.adress_nummer, 75, True)
-        LstAddress.AddColumn(EntityColumns.postcode, 100, True)
-        LstAddress.AddColumn(EntityColumns.plaats, 125, True, True)
-        LstAddress.AddColumn(EntityColumns.provincie, 125, True)
-        LstAddress.AddColumn(EntityColumns.land, 125, True)
-        LstAddress.AddColumn(EntityColumns.adres_type, 175, True)
+        LstAddress.AddColumn(EntityColumns.Address_Is_Used)
+        LstAddress.AddColumn(EntityColumns.Address_Street, 150, True)
+        LstAddress.AddColumn(EntityColumns.Address_Number, 75, True)
+        LstAddress.AddColumn(EntityColumns.Address_Postal, 100, True)
+        LstAddress.AddColumn(EntityColumns.Address_City, 125, True, True)
+        LstAddress.AddColumn(EntityColumns.Address_Region, 125, True)
+        LstAddress.AddColumn(EntityColumns.Address_Country, 125, True)
+        LstAddress.AddColumn(EntityColumns.Address_AdditionalInfo, 175, True)
         LstAddress.LoadColumns()
     End Sub
 

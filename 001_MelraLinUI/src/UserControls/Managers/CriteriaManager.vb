@@ -21,10 +21,10 @@ Public Class CriteriaManager
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        LstCriteria.AddColumn(EntityColumns.CriteriaSort)
-        LstCriteria.AddColumn(EntityColumns.CriteriaField, 150, True, True)
-        LstCriteria.AddColumn(EntityColumns.CriteriaOperator, 90)
-        LstCriteria.AddColumn(EntityColumns.CriteriaValue, 250)
+        LstCriteria.AddColumn(EntityColumns.Criteria_Id)
+        LstCriteria.AddColumn(EntityColumns.Criteria_Field, 150, True, True)
+        LstCriteria.AddColumn(EntityColumns.Criteria_Operator, 90)
+        LstCriteria.AddColumn(EntityColumns.Criteria_Values, 250)
         LstCriteria.LoadColumns()
 
     End Sub

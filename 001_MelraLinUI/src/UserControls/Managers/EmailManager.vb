@@ -16,9 +16,9 @@ Public Class EmailManager
       ' This call is required by the designer.
       InitializeComponent()
 
-      LstEmails.AddColumn(EntityColumns.Type)
-      LstEmails.AddColumn(EntityColumns.Email, 200, True, True)
-      LstEmails.AddColumn(EntityColumns.Default, 220, True)
+      LstEmails.AddColumn(EntityColumns.General_Image)
+      LstEmails.AddColumn(EntityColumns.Email_Address, 200, True, True)
+      LstEmails.AddColumn(EntityColumns.Email_Description, 220, True)
 
       ' Columns must all be added before LoadColumns builds them.
       LstEmails.LoadColumns()

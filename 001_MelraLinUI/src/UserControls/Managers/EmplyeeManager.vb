@@ -40,13 +40,13 @@ Public Class EmplyeeManager
     End Sub
 #End Region
     Public Sub InitializeColumns()
-        LstJob.AddColumn(EntityColumns.Base_Name)
-        LstJob.AddColumn(EntityColumns.Employee_Firstname, 110, True)
-        LstJob.AddColumn(EntityColumns.Employee_Lastname, 85, True)
-        LstJob.AddColumn(EntityColumns.Employee_Zipcode, 150, True, True)
-        LstJob.AddColumn(EntityColumns.Address_Address, 150, True)
+        LstJob.AddColumn(EntityColumns.General_Image)
+        LstJob.AddColumn(EntityColumns.Contact_Firstname, 110, True)
+        LstJob.AddColumn(EntityColumns.Contact_Lastname, 85, True)
+        LstJob.AddColumn(EntityColumns.Address_Postal, 150, True, True)
+        LstJob.AddColumn(EntityColumns.Address_Street, 150, True)
         LstJob.AddColumn(EntityColumns.Address_City, 75, True)
-        LstJob.AddColumn(EntityColumns.Address_Email, 100, True)
+        LstJob.AddColumn(EntityColumns.Email_Address, 100, True)
         LstJob.LoadColumns()
     End Sub
 #Region "Properties"

@@ -50,11 +50,11 @@ Public Class JobManager
 #Region " Methods "
 
     Public Sub InitializeColumns()
-        LstJob.AddColumn(EntityColumns.Icon)
-        LstJob.AddColumn(EntityColumns.Description, 200, True, True)
-        LstJob.AddColumn(EntityColumns.Contact, 150, True)
-        LstJob.AddColumn(EntityColumns.Address, 75, True)
-        LstJob.AddColumn(EntityColumns.City, 100, True)
+        LstJob.AddColumn(EntityColumns.General_Image)
+        LstJob.AddColumn(EntityColumns.Job_Description, 200, True, True)
+        LstJob.AddColumn(EntityColumns.Company_Name, 150, True)
+        LstJob.AddColumn(EntityColumns.Company_Address_Street, 75, True)
+        LstJob.AddColumn(EntityColumns.Company_Address_City, 100, True)
         LstJob.LoadColumns()
     End Sub
 
