@@ -101,7 +101,8 @@ Public Class ContactPersonalEditor
             If _contact.BirthDate <> Nothing Then
                 TxtBirthday.Text = _contact.BirthDate.ToString("dd-MM-yyyy")
             Else
-                TxtBirthday.Text = Nothing
+                ' Empty, not Nothing: Mono's MaskedTextBox throws on Nothing once a mask is set.
+                TxtBirthday.Text = String.Empty
             End If
 
         End If
