@@ -74,7 +74,7 @@ Public Class FrmGroupBrowser
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
                     favCritirea.Operator = Operators.EQUALS
-                    favCritirea.Field(Of Entities.Contact, Boolean)(Function(x) x.IsFavorite)
+                    favCritirea.Field(Of Domain.Entities.Contact, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteContactsName
@@ -93,7 +93,7 @@ Public Class FrmGroupBrowser
                     Dim favCritirea As New Critirea(Of Boolean)
                     favCritirea.SingleValue = True
                     favCritirea.Operator = Operators.EQUALS
-                    favCritirea.Field(Of Entities.Company, Boolean)(Function(x) x.IsFavorite)
+                    favCritirea.Field(Of Domain.Entities.Company, Boolean)(Function(x) x.IsFavorite)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteCompaniesName
@@ -112,12 +112,12 @@ Public Class FrmGroupBrowser
                     Dim bdayCritirea As New Critirea(Of Integer)
                     bdayCritirea.SingleValue = 7
                     bdayCritirea.Operator = Operators.DATE_COMING
-                    bdayCritirea.Field(Of Entities.Contact, DateTime)(Function(x) x.Anniversary)
+                    bdayCritirea.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.Anniversary)
 
                     ' This rule filters on BirthDate with IsEmpty, so it needs no value.
                     Dim annivCriteria As New Critirea(Of DateTime)
                     annivCriteria.Operator = Operators.NULL
-                    annivCriteria.Field(Of Entities.Contact, DateTime)(Function(x) x.BirthDate)
+                    annivCriteria.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.BirthDate)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserBirthdayCalenderName
@@ -127,14 +127,14 @@ Public Class FrmGroupBrowser
                         .Critiria.Add(bdayCritirea)
                         .IconId = iconBLL.GetIcon(BLL.Settings.Configuration.DefaultCakeIconId).Id
                         'set default columns
-                        .Columns.Add(New EntityColumn(EntityColumns.BirthDayDate, 250))
-                        .Columns.Add(New EntityColumn(EntityColumns.DisplayName, 80))
-                        .Columns.Add(New EntityColumn(EntityColumns.BirthDate, 120))
-                        .Columns.Add(New EntityColumn(EntityColumns.Anniversary, 120))
-                        .Columns.Add(New EntityColumn(EntityColumns.Email, 200))
-                        .Columns.Add(New EntityColumn(EntityColumns.Phone, 150))
-                        .Columns.Add(New EntityColumn(EntityColumns.Mobile, 150))
-                        .SortColumn = EntityColumns.Anniversary
+                        .Columns.Add(New EntityColumn(EntityColumns.General_Image, 250))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_FullName, 80))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_BirthDate, 120))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Anniversary, 120))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Email_Address, 200))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Phone, 150))
+                        .Columns.Add(New EntityColumn(EntityColumns.Contact_Mobile, 150))
+                        .SortColumn = EntityColumns.Contact_Anniversary
                         .SortOrder = System.ComponentModel.ListSortDirection.Ascending
                         .EnableCustomView = True
                     End With
