@@ -695,6 +695,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property MessageMigrationFailed() As String
+            Get
+                Return ResourceManager.GetString("MessageMigrationFailed", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property MessageBoxError() As String
             Get
                 Return ResourceManager.GetString("MessageBoxError", resourceCulture)
