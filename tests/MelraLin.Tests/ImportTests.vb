@@ -46,7 +46,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub HostListsTheThreeImports()
-        Dim names = New UI.Import.ImportController().LoadPlugins(AppDomain.CurrentDomain.BaseDirectory).Select(Function(x) x.Name)
+        Dim names = New UI.Import.ImportController().LoadPlugins(IO.Path.GetDirectoryName(GetType(ImportTests).Assembly.Location)).Select(Function(x) x.Name)
         Assert.Equal({"CSV file", "Outlook contacts", "SytaDor address book"}, names.OrderBy(Function(x) x))
     End Sub
 
