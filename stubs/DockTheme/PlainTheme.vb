@@ -214,7 +214,17 @@ Public Class PlainTheme
 
         Protected Overrides Sub OnRefreshChanges()
             Invalidate()
+            ' A document shown or activated by code (not by a tab click) is made the panel's active
+            ' document the same way as OnMouseDown does.
+            Dim c = DockPane.ActiveContent
+            If _syncing OrElse Not IsDocument OrElse c Is Nothing OrElse DockPane.DockPanel.ActiveDocument Is c Then Return
+            _syncing = True
+            DockPane.DockPanel.SuspendLayout(True)
+            c.DockHandler.Activate()
+            DockPane.DockPanel.ResumeLayout(True, True)
+            _syncing = False
         End Sub
+        Private _syncing As Boolean
     End Class
 
     Private Shared Sub DrawCross(g As Graphics, r As Rectangle, pen As Pen)
