@@ -280,7 +280,7 @@ Public Class AddressBook
                     If CType(e.Result, Boolean) Then
                         OnAfterNewAddressBookCreated()
                     End If
-                    progressForm.Dispose()
+                    progressForm.Close()
                 End Sub
 
             ' ReportProgress throws InvalidOperationException unless this is True, so it has to be
@@ -289,8 +289,10 @@ Public Class AddressBook
             NewAdressbookBackgroundWorker.RunWorkerAsync(path)
             ' RunWorkerAsync is called before ShowDialog. The modal loop then handles
             ' ProgressChanged and RunWorkerCompleted on the UI thread, and ShowDialog returns once
-            ' the completed handler disposes the form.
+            ' the completed handler closes the form (closed, not disposed, so the window below is
+            ' enabled again).
             progressForm.ShowDialog()
+            progressForm.Dispose()
         End If
     End Sub
 
