@@ -75,8 +75,8 @@ Public Class FieldMergeContacts
                     ' This runs on the UI thread once DoWork ends, whether DoWork finished or
                     ' threw. Closing pg is what returns ShowDialog below.
                     AddHandler bg.RunWorkerCompleted, Sub()
-                                                          ' The processor's Export already calls Quit at its
-                                                          ' end, so Quit runs twice for one export.
+                                                          ' The processor's Export leaves Word running; this
+                                                          ' ends it.
                                                           exp.Quit()
                                                           pg.Close()
                                                           FileOperations.OpenDirectory(target)
@@ -96,6 +96,9 @@ Public Class FieldMergeContacts
 
 End Class
 
+' The other version of ContactFieldMergeProcessor, built on a WordFieldMerge base that no
+' package serves; the one built is Processors/FieldMerge/ContactFieldMergeProcessor.vb.
+#If WORDFIELDMERGE Then
 Namespace Processors.FieldMerge
     ''' <summary>
     ''' This class will be used to Export Contacts by using field merge
@@ -145,3 +148,4 @@ Namespace Processors.FieldMerge
 
     End Class
 End Namespace
+#End If

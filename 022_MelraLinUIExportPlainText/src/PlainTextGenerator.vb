@@ -43,10 +43,9 @@ Public Class PlainTextGenerator
 #Region "Export"
 
     Public Overloads Sub Export(ByVal ents As IEnumerable(Of Contact), ByVal o As Options.ContactOptions)
-        ' Integer division: an empty sequence throws DivideByZeroException here, before any file
-        ' is written. For 3 records the step is 33, so progress reads 0, 33, 66 and this class
-        ' never reports 100. Above 100 records the step is 0 and progress stays at 0.
-        Dim progressStep As Int32 = 100 \ ents.Count
+        ' For 3 records the step is 33.3, so progress reads 0, 33, 67 and this class never
+        ' reports 100. An empty sequence gives Infinity, but the loop never reads it.
+        Dim progressStep As Double = 100 / ents.Count
 
         Dim counter As Int32
 
@@ -58,7 +57,7 @@ Public Class PlainTextGenerator
             Dim sb As New StringBuilder
 
             'fire progress event
-            RaiseEvent ProgressChanged(Me, New System.ComponentModel.ProgressChangedEventArgs(progressStep * counter, String.Format("{0} ({1} / {2})", ent.ToString, counter, ents.Count)))
+            RaiseEvent ProgressChanged(Me, New System.ComponentModel.ProgressChangedEventArgs(CInt(progressStep * counter), String.Format("{0} ({1} / {2})", ent.ToString, counter, ents.Count)))
 
             'create data
             Try
@@ -139,9 +138,8 @@ Public Class PlainTextGenerator
     End Sub
 
     Public Overloads Sub Export(ByVal ents As IEnumerable(Of Company), ByVal o As Options.CompanyOptions)
-        ' Same division as the contact overload: empty input throws and more than 100 records
-        ' gives a step of 0.
-        Dim progressStep As Int32 = 100 \ ents.Count
+        ' Same step as the contact overload.
+        Dim progressStep As Double = 100 / ents.Count
 
         Dim counter As Int32
 
@@ -151,7 +149,7 @@ Public Class PlainTextGenerator
             Dim sb As New StringBuilder
 
             'fire progress event
-            RaiseEvent ProgressChanged(Me, New System.ComponentModel.ProgressChangedEventArgs(progressStep * counter, String.Format("{0} ({1} / {2})", ent.ToString, counter, ents.Count)))
+            RaiseEvent ProgressChanged(Me, New System.ComponentModel.ProgressChangedEventArgs(CInt(progressStep * counter), String.Format("{0} ({1} / {2})", ent.ToString, counter, ents.Count)))
 
             'create data
             Try
@@ -169,7 +167,7 @@ Public Class PlainTextGenerator
                     sb.AppendLine(FormatLine(EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Comment), ent.Comment, Me.Padding))
                 End If
 
-                If o.IncludeAllEmplyees Then
+                If o.IncludeAllEmails Then
                     AddSeperatorLine(sb, 1)
 
                     sb.AppendLine(My.Resources.LanguageRecourse.AllEmails)

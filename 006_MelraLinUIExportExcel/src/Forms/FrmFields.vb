@@ -31,6 +31,8 @@ Public Class FrmFields(Of T As EntityBase)
         For Each control As Control In GbxQuickSelections.Controls
             If TypeOf control Is CheckBox Then
                 AddHandler DirectCast(control, CheckBox).CheckedChanged, AddressOf CheckBoxClicked
+                ' A box the designer shows ticked selects its fields now, as a click would.
+                If DirectCast(control, CheckBox).Checked Then CheckBoxClicked(control, EventArgs.Empty)
             End If
         Next
     End Sub

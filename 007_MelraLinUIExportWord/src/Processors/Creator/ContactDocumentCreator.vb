@@ -155,23 +155,23 @@ Public Class ContactToWordConvertor
         wT1.wDoc = wdoc
         wT2.wDoc = wdoc
 
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.FullName), ent.FullName))             'Vollständiger Name
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Initials), ent.GetInitials))                 'Initialien
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Title), ent.Title))         'Titel
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.FullName), ent.FullName))             'Vollständiger Name
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Initials), ent.GetInitials))                 'Initialien
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Title), ent.Title))         'Titel
         ' Nothing here is Date's default value. An unset birthday writes empty birthday and age
         ' rows instead of an age computed from that default.
         If Not ent.BirthDate = Nothing Then
-            wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Date)(Function(x) x.BirthDate), ent.BirthDate.ToLongDateString))        'Geburtstag
-            wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Integer)(Function(x) x.Age), ent.Age))                               'Alter
+            wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Date)(Function(x) x.BirthDate), ent.BirthDate.ToLongDateString))        'Geburtstag
+            wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Integer)(Function(x) x.Age), ent.Age))                               'Alter
         Else
-            wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Date)(Function(x) x.BirthDate), Nothing))        'Geburtstag
-            wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Integer)(Function(x) x.Age), Nothing))                               'Alter
+            wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Date)(Function(x) x.BirthDate), Nothing))        'Geburtstag
+            wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Integer)(Function(x) x.Age), Nothing))                               'Alter
         End If
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Gender)(Function(x) x.Gender), Common.Helpers.EnumHelper.GetLocalizedEnumString(ent.Gender)))         'Geschlecht
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Nationality), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.Nationality)))      'Nationality
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BirthPlace), ent.BirthPlace))               'Geburtsort
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BirthCountry), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.BirthCountry)))        'Geburtsland
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BankAccount), ent.BankAccount))                                  'Bankverbindung
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Gender)(Function(x) x.Gender), UI.Common.Helpers.EnumHelper.GetLocalizedEnumString(ent.Gender)))         'Geschlecht
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Nationality), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.Nationality)))      'Nationality
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BirthPlace), ent.BirthPlace))               'Geburtsort
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BirthCountry), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.BirthCountry)))        'Geburtsland
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.BankAccount), ent.BankAccount))                                  'Bankverbindung
         ' An empty row separates the personal rows from the address rows that follow in the same
         ' table.
         wT1.Values.Add(New KeyValuePair(Of String, String)(Nothing, Nothing))
@@ -181,24 +181,24 @@ Public Class ContactToWordConvertor
         ' table is inserted.
         addConv.InsertPage(wdoc, ent.DefaultAddress, wT1)
 
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Phone), ent.Phone))                                           'Telefon
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Mobile), ent.Mobile))                                           'Telefon mobil
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Phone), ent.Phone))                                           'Telefon
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Mobile), ent.Mobile))                                           'Telefon mobil
         ' A missing default email still writes the label row, with an empty value.
         If Not ent.DefaultEmail Is Nothing Then
-            wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Email)(Function(x) x.DefaultEmail), ent.DefaultEmail.Email))                        'Email
+            wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Email)(Function(x) x.DefaultEmail), ent.DefaultEmail.Email))                        'Email
         Else
-            wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Email)(Function(x) x.DefaultEmail), Nothing))
+            wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, Email)(Function(x) x.DefaultEmail), Nothing))
         End If
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Fax), ent.Fax))                                               'Fax
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.IM), ent.IM))                                                   'IM
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Website), ent.Website))                                        'Website
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Fax), ent.Fax))                                               'Fax
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.IM), ent.IM))                                                   'IM
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Website), ent.Website))                                        'Website
 
         'content in a tables
         If includeComment Then
             ' When the comment is included, wT1 gets an extra empty row and the comment itself
             ' goes into wT2.
             wT1.Values.Add(New KeyValuePair(Of String, String)(Nothing, Nothing))
-            wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Comment), ent.Comment))                                       'Kommentar
+            wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Comment), ent.Comment))                                       'Kommentar
         End If
 
         pContact.AddParagraphAtEnd()
@@ -232,14 +232,14 @@ Public Class AddressToWordConvertor
         ' This also sets the document on a table passed in by the caller.
         wT.wDoc = wdoc
 
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Street), ent.Street))                   'Strasse
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Number), ent.Number))                   'Hausnummer
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Postal), ent.Postal))                   'PLZ
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.City), ent.City))                         'Stadt
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Region), ent.Region))                      'Region
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Country), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.Country)))        'Land
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.PostOffice), ent.PostOffice))      'Post office
-        wT.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.AdditionalInfo), ent.AdditionalInfo))    'Addition information
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Street), ent.Street))                   'Strasse
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Number), ent.Number))                   'Hausnummer
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Postal), ent.Postal))                   'PLZ
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.City), ent.City))                         'Stadt
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Region), ent.Region))                      'Region
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.Country), CountryInfo.Helpers.CountryHelper.GetCountryByCode(ent.Country)))        'Land
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.PostOffice), ent.PostOffice))      'Post office
+        wT.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Address, String)(Function(x) x.AdditionalInfo), ent.AdditionalInfo))    'Addition information
 
         If extendTable Is Nothing Then
             wT.AddTableAtEnd()
@@ -273,9 +273,9 @@ Public Class CompanyToWordConvertor
         wT1.wDoc = wdoc
         wT2.wDoc = wdoc
 
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Name), ent.Name))             'Name
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Branche), ent.Branche))       'Branche
-        wT1.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Description), ent.Description))   'Description
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Name), ent.Name))             'Name
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Branche), ent.Branche))       'Branche
+        wT1.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Description), ent.Description))   'Description
         wT1.Values.Add(New KeyValuePair(Of String, String)(Nothing, Nothing))
 
         Dim addConv As New AddressToWordConvertor
@@ -285,14 +285,14 @@ Public Class CompanyToWordConvertor
             extendTable = wT2
         End If
 
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Phone), ent.Phone))            'Phone
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Phone), ent.Phone))            'Phone
         If Not ent.DefaultEmail Is Nothing Then
-            wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, Email)(Function(x) x.DefaultEmail), ent.DefaultEmail.Email))   'Email
+            wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, Email)(Function(x) x.DefaultEmail), ent.DefaultEmail.Email))   'Email
         Else
-            wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, Email)(Function(x) x.DefaultEmail), Nothing))
+            wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, Email)(Function(x) x.DefaultEmail), Nothing))
         End If
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Fax), ent.Fax))                  'Fax
-        wT2.Values.Add(New KeyValuePair(Of String, String)(Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Website), ent.Website))           'Website
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Fax), ent.Fax))                  'Fax
+        wT2.Values.Add(New KeyValuePair(Of String, String)(UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(Of Company, String)(Function(x) x.Website), ent.Website))           'Website
 
         pCompany.AddParagraphAtEnd()
         ' Unlike the address convertor, this inserts wT1 even when the caller passed it in.

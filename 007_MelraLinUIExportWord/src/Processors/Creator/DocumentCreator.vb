@@ -19,6 +19,13 @@ Public MustInherit Class DocumentCreator
     End Sub
 
     ''' <summary>
+    ''' Ends the page at the end of the document, so what is added next starts a new page.
+    ''' </summary>
+    Protected Sub InsertPageBreak(ByVal wDoc As Microsoft.Office.Interop.Word.Document)
+        wDoc.Content.Paragraphs.Add().Range.InsertBreak(Microsoft.Office.Interop.Word.WdBreakType.wdPageBreak)
+    End Sub
+
+    ''' <summary>
     ''' Add an header with the given name
     ''' </summary>
     ''' <param name="title">Hader Title</param>
