@@ -30,7 +30,7 @@ Public Class CommentEditor
     End Property
 
     Dim _readOnly As Boolean = False
-    <ComponentModel.Browsable(True)> Public Property [ReadOnly]() As Boolean
+    <System.ComponentModel.Browsable(True)> Public Property [ReadOnly]() As Boolean
         Get
             Return _readOnly
         End Get
@@ -43,7 +43,7 @@ Public Class CommentEditor
     End Property
 
     Dim _hideToolbar As Boolean = False
-    <ComponentModel.Browsable(True)> Public Property HideToolbar() As Boolean
+    <System.ComponentModel.Browsable(True)> Public Property HideToolbar() As Boolean
         Get
             Return _hideToolbar
         End Get
@@ -67,7 +67,7 @@ Public Class CommentEditor
     Private Sub ProcessLink(ByVal link As String)
         ' Only these prefixes go to the browser handler. Anything else falls through to the
         ' warning.
-        If (link.StartsWith("www.") Or link.StartsWith("http:/")) Then
+        If (link.StartsWith("www.") Or link.StartsWith("http:/") Or link.StartsWith("https:/")) Then
             Dim extUrl As New MelraLin.UI.Common.Extern.URL(MelraLin.UI.Settings.Configuration.ApplicationMessageApplicationURL)
             extUrl.externUrl(link)
         ElseIf (link.StartsWith("mailto:")) Then
