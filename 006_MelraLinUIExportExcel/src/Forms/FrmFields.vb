@@ -77,11 +77,12 @@ Public Class FrmFields(Of T As EntityBase)
         Dim checkBox As CheckBox = DirectCast(sender, CheckBox)
         Dim fieldList As List(Of ExportField(Of T)) = checkboxFieldListDict(checkBox)
         Dim selected As Boolean = checkBox.Checked
+        ' Indeterminate only shows a part of the group ticked in the list; it selects nothing.
+        If checkBox.CheckState = CheckState.Indeterminate Then Return
 
         ' Select all fields
         For Each item As ListViewItem In LstFields.Items
             If fieldList.Contains(DirectCast(item.Tag, ExportField(Of T))) Then
-                ' Checked is also True for Indeterminate, so that state ticks the whole group.
                 item.Checked = selected
             End If
         Next
