@@ -9,14 +9,6 @@ Imports MelraLin.UI.Export
 Imports Xunit
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
-''' <summary>
-''' Mono's forms do not bear dialogs on two threads at once: these run alone.
-''' </summary>
-<CollectionDefinition("Export", DisableParallelization:=True)>
-Public Class ExportCollection
-End Class
-
-<Collection("Export")>
 Public Class ExportTests
 
     Shared Sub New()
@@ -50,7 +42,7 @@ Public Class ExportTests
                     host.CreateControl()
                     SynchronizationContext.SetSynchronizationContext(New ControlContext(host))
                     Dim ctrl As New ExportController(Of T)(ents)
-                    Dim plugin = ctrl.LoadPlugins(AppDomain.CurrentDomain.BaseDirectory).Single(Function(p) p.GetType().Name = typeName)
+                    Dim plugin = ctrl.LoadPlugins(Path.GetDirectoryName(GetType(ExportTests).Assembly.Location)).Single(Function(p) p.GetType().Name = typeName)
                     Dim pending As New Queue(Of Action(Of Form))(answers)
                     Dim answered As New HashSet(Of Form)
                     Dim timer As New Windows.Forms.Timer With {.Interval = 50}
@@ -78,7 +70,7 @@ Public Class ExportTests
             End Sub) With {.IsBackground = True}
         th.SetApartmentState(ApartmentState.STA)
         th.Start()
-        Assert.True(th.Join(60000), "the export did not end" & String.Join("|", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Text)))
+        Assert.True(th.Join(60000), "the export did not end")
         If failure IsNot Nothing Then Throw New Exception(failure.ToString())
     End Sub
 
