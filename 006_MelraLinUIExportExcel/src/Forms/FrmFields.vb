@@ -31,6 +31,8 @@ Public Class FrmFields(Of T As EntityBase)
         For Each control As Control In GbxQuickSelections.Controls
             If TypeOf control Is CheckBox Then
                 AddHandler DirectCast(control, CheckBox).CheckedChanged, AddressOf CheckBoxClicked
+                ' A box the designer shows ticked selects its fields now, as a click would.
+                If DirectCast(control, CheckBox).Checked Then CheckBoxClicked(control, EventArgs.Empty)
             End If
         Next
     End Sub
@@ -75,11 +77,12 @@ Public Class FrmFields(Of T As EntityBase)
         Dim checkBox As CheckBox = DirectCast(sender, CheckBox)
         Dim fieldList As List(Of ExportField(Of T)) = checkboxFieldListDict(checkBox)
         Dim selected As Boolean = checkBox.Checked
+        ' Indeterminate only shows a part of the group ticked in the list; it selects nothing.
+        If checkBox.CheckState = CheckState.Indeterminate Then Return
 
         ' Select all fields
         For Each item As ListViewItem In LstFields.Items
             If fieldList.Contains(DirectCast(item.Tag, ExportField(Of T))) Then
-                ' Checked is also True for Indeterminate, so that state ticks the whole group.
                 item.Checked = selected
             End If
         Next
