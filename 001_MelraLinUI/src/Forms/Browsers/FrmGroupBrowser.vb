@@ -80,8 +80,7 @@ Public Class FrmGroupBrowser
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteContactsName
                         .EnableRulesFilter = True
                         .Critiria.Add(favCritirea)
-                        ' The configured icon must exist, since its Id is read directly.
-                        .IconId = iconBLL.GetIcon(BLL.Settings.Configuration.DefaultFavoriteGroupIconId).Id
+                        .IconId = BLL.Settings.Configuration.DefaultFavoriteGroupIconId
                     End With
                     result = newGroup
 
@@ -99,7 +98,7 @@ Public Class FrmGroupBrowser
                         .Name = My.Resources.CommonLanguage.GroupBrowserFavoriteCompaniesName
                         .EnableRulesFilter = True
                         .Critiria.Add(favCritirea)
-                        .IconId = iconBLL.GetIcon(BLL.Settings.Configuration.DefaultFavoriteGroupIconId).Id
+                        .IconId = BLL.Settings.Configuration.DefaultFavoriteGroupIconId
                     End With
                     result = newGroup
 
@@ -114,18 +113,18 @@ Public Class FrmGroupBrowser
                     bdayCritirea.Operator = Operators.DATE_COMING
                     bdayCritirea.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.Anniversary)
 
-                    ' This rule filters on BirthDate with IsEmpty, so it needs no value.
+                    ' This rule keeps contacts whose BirthDate is not empty, so it needs no value.
                     Dim annivCriteria As New Critirea(Of DateTime)
-                    annivCriteria.Operator = Operators.NULL
+                    annivCriteria.Operator = Operators.NOT_NULL
                     annivCriteria.Field(Of Domain.Entities.Contact, DateTime)(Function(x) x.BirthDate)
 
                     With newGroup
                         .Name = My.Resources.CommonLanguage.GroupBrowserBirthdayCalenderName
                         .EnableRulesFilter = True
-                        ' The IsEmpty rule goes into the list before the window rule.
+                        ' The not-empty rule goes into the list before the window rule.
                         .Critiria.Add(annivCriteria)
                         .Critiria.Add(bdayCritirea)
-                        .IconId = iconBLL.GetIcon(BLL.Settings.Configuration.DefaultCakeIconId).Id
+                        .IconId = BLL.Settings.Configuration.DefaultCakeIconId
                         'set default columns
                         .Columns.Add(New EntityColumn(EntityColumns.General_Image, 250))
                         .Columns.Add(New EntityColumn(EntityColumns.Contact_FullName, 80))
@@ -161,7 +160,7 @@ Public Class FrmGroupBrowser
 
 
         BrowsableItems.Add(New BrowseItem(My.Resources.CommonLanguage.GroupBrowserContactGroupTitle, My.Resources.CommonLanguage.GroupBrowserContactGroupDescription, My.Resources.CommonLanguage.GroupBrowserCategoryGroups) With {.Image = GetImageOrDefault(BLL.Settings.Configuration.DefaultContactGroupIconId), .Tag = GroupTypes.ContactGroup})
-        BrowsableItems.Add(New BrowseItem(My.Resources.CommonLanguage.GroupBrowserCompanyGroupTitle, My.Resources.CommonLanguage.GroupBrowserContactGroupDescription, My.Resources.CommonLanguage.GroupBrowserCategoryGroups) With {.Image = GetImageOrDefault(BLL.Settings.Configuration.DefaultCompanyGroupIconId), .Tag = GroupTypes.CompanyGroup})
+        BrowsableItems.Add(New BrowseItem(My.Resources.CommonLanguage.GroupBrowserCompanyGroupTitle, My.Resources.CommonLanguage.GroupBrowserCompanyGroupDescription, My.Resources.CommonLanguage.GroupBrowserCategoryGroups) With {.Image = GetImageOrDefault(BLL.Settings.Configuration.DefaultCompanyGroupIconId), .Tag = GroupTypes.CompanyGroup})
         BrowsableItems.Add(New BrowseItem(My.Resources.CommonLanguage.GroupBrowserFavoriteContactsTitle, My.Resources.CommonLanguage.GroupBrowserFavoriteContactsDescription, My.Resources.CommonLanguage.GroupBrowserCategoryGroups) With {.Image = GetImageOrDefault(BLL.Settings.Configuration.DefaultFavoriteGroupIconId), .Tag = GroupTypes.ContactGroupFavorites})
         BrowsableItems.Add(New BrowseItem(My.Resources.CommonLanguage.GroupBrowserFavoriteCompaniesTitle, My.Resources.CommonLanguage.GroupBrowserFavoriteCompaniesDescription, My.Resources.CommonLanguage.GroupBrowserCategoryGroups) With {.Image = GetImageOrDefault(BLL.Settings.Configuration.DefaultFavoriteGroupIconId), .Tag = GroupTypes.CompanyGroupFavorites})
 

@@ -19,9 +19,9 @@ Public Class FrmDeleteMultiple
     Public Sub New(entityTextList As IList(Of String))
         Me.New()
         Me.EntityText = entityTextList
-        ' The list is bound for display only; its SelectionMode of None stops items from being
-        ' picked.
-        Me.LstEntities.DataSource = entityTextList
+        ' The list is filled for display only; its SelectionMode of None stops items from being
+        ' picked (binding a DataSource selects the first item, which Mono refuses in that mode).
+        Me.LstEntities.Items.AddRange(entityTextList.ToArray)
         Me.BtnNo.Focus()
     End Sub
 #End Region

@@ -64,6 +64,7 @@ Public Class FrmAddress
         If MyBase.NewEntity Then
             Address = New Address
             LoadEntity()
+            Return True
         End If
     End Function
 
@@ -76,6 +77,7 @@ Public Class FrmAddress
             Address.Street = Address.Street & Space(1) & My.Resources.CommonLanguage.EntityBaseFormClone
             LoadEntity()
             Address.MarkDirty()
+            Return True
         End If
     End Function
 

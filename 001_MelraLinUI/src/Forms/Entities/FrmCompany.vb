@@ -145,6 +145,7 @@ Partial Public Class FrmCompany
 
             Me.LoadEntity()
 
+            Return True
         End If
 
     End Function
@@ -164,6 +165,7 @@ Partial Public Class FrmCompany
             'Mark the entity dirty
             Me.Company.MarkDirty()
 
+            Return True
         End If
 
     End Function

@@ -123,6 +123,7 @@ Namespace Forms.Entities
             If MyBase.NewEntity Then
                 Me.Contact = New Contact
                 LoadEntity()
+                Return True
             End If
         End Function
 
@@ -135,6 +136,7 @@ Namespace Forms.Entities
                 LoadEntity()
                 ' The dirty flag is set only after LoadEntity has run.
                 Me.Contact.MarkDirty()
+                Return True
             End If
         End Function
 

@@ -88,6 +88,7 @@ Public Class FrmEmployee
         If MyBase.NewEntity Then
             Me.Employee = New Employee()
             Me.LoadEntity()
+            Return True
         End If
     End Function
 

@@ -346,7 +346,7 @@ Public Class FrmEntity
             ResetTabControl()
         End If
 
-        OnEntityNew()
+        OnEntityClone()
         Return state
     End Function
 

@@ -90,6 +90,7 @@ Public Class FrmPicture
         If MyBase.NewEntity Then
             Picture = New Picture
             LoadEntity()
+            Return True
         End If
 
     End Function
@@ -103,6 +104,7 @@ Public Class FrmPicture
             Picture.Name = Picture.Name & Space(1) & My.Resources.CommonLanguage.EntityBaseFormClone
             LoadEntity()
             Picture.MarkDirty()
+            Return True
         End If
 
     End Function

@@ -575,6 +575,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property GroupBrowserCompanyGroupDescription() As String
+            Get
+                Return ResourceManager.GetString("GroupBrowserCompanyGroupDescription", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property GroupBrowserCompanyGroupTitle() As String
             Get
                 Return ResourceManager.GetString("GroupBrowserCompanyGroupTitle", resourceCulture)

@@ -75,7 +75,7 @@ Public Class ContactPersonalEditor
     Public Sub LoadContact() Handles Me.ContactChanged
         If Not (_contact Is Nothing) Then
             'Personal Details
-            CmbTitle.Items.AddRange(Titles.Titles.ToArray)
+            If CmbTitle.Items.Count = 0 Then CmbTitle.Items.AddRange(Titles.Titles.ToArray)
 
             TxtFirstname.Text = _contact.Firstname
             TxtMiddlename.Text = _contact.Middlename
@@ -173,7 +173,7 @@ Public Class ContactPersonalEditor
             TxtAge.Text = 0
 
         Else
-            _contact.BirthDate = DateTime.Parse(TxtBirthday.Text)
+            _contact.BirthDate = DateTime.ParseExact(TxtBirthday.Text, "dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture)
             TxtAge.Text = _contact.Age
 
             ' The flag is cleared here so later validations do not jump to the next control.
@@ -193,10 +193,10 @@ Public Class ContactPersonalEditor
             ' The flag is set before ValidateText, because that call raises
             ' TypeValidationCompleted, which reads the flag.
             GotoNextControlAfterValidation = True
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         ElseIf Me.TxtBirthday.Text = BIRTHDAY_EMPTY_VAL Then
             'It happens that when del too much chars and click on control, validatetext needs to be done manually
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         End If
 
         ' Any key in the box hides the warning, so it disappears once the user starts correcting.
@@ -209,9 +209,20 @@ Public Class ContactPersonalEditor
         If TxtBirthday.Text.Length = BIRTHDAY_FULL_LENGHT Then
             ' KeyUp runs after the character is in the text, so the length includes the last digit
             ' typed.
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's MaskedTextBox neither validates (ValidateText throws) nor raises
+    ''' TypeValidationCompleted, so the date is checked here as "dd-MM-yyyy" and the handler called,
+    ''' also when the box loses focus.
+    ''' </summary>
+    Private Sub ValidateBirthday() Handles TxtBirthday.Validated
+        Dim value As Date
+        Dim valid As Boolean = TxtBirthday.MaskCompleted AndAlso Date.TryParseExact(TxtBirthday.Text, "dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, value)
+        TxtBirthday_TypeValidationCompleted(TxtBirthday, New TypeValidationEventArgs(GetType(Date), valid, If(valid, CObj(value), Nothing), Nothing))
     End Sub
 
     Private Sub CmbGender_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGender.SelectedIndexChanged

@@ -57,7 +57,7 @@ Partial Class EmailEditor
         'TxtEmail
         '
         resources.ApplyResources(Me.TxtEmail, "TxtEmail")
-        Me.TxtEmail.MaximumSize = New System.Drawing.Size(200, 4)
+        Me.TxtEmail.MaximumSize = New System.Drawing.Size(200, 0)
         Me.TxtEmail.Name = "TxtEmail"
         '
         'LblEmail

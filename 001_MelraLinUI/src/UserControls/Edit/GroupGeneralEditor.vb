@@ -69,6 +69,7 @@ Public Class GroupGeneralEditor
 
     Private Sub LoadIcons(ByVal selectedIconId As Integer)
         CmbIcon.Items.Clear()
+        CmbIcon.ImageList.Images.Clear()
 
         Dim iconList = (New BLL.Managers.IconManager).GetIconList
         Dim selectedItem As ComboBoxImageItem = Nothing

@@ -88,6 +88,11 @@ Public Class EmplyeeManager
 #End Region
 #Region "Actions"
     Private Sub SearchEntity()
+        ' An employee for an existing contact: the contact is picked, then the employee form opens.
+        Dim frm As New MelraLin.UI.Components.Forms.Search.FrmContactSearch
+        If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
+            OpenEntity(New Employee With {.Contact = frm.SelectedEntity})
+        End If
     End Sub
     Public Sub AddEntity()
         OpenEntity(Nothing)
@@ -150,8 +155,7 @@ Public Class EmplyeeManager
         OpenEntity(Nothing)
     End Sub
     Private Sub TlbAddressAddExisting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobAddExisting.Click
-        ' With no selection this opens a blank new employee.
-        OpenEntity(SelectedEmployee)
+        SearchEntity()
     End Sub
 
     Private Sub AddressManager_SelectedAddressChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SelectedEmployeeChanged

@@ -109,7 +109,11 @@ Public Class JobManager
     End Sub
 
     Private Sub SearchEntity()
-
+        ' A job for an existing company: the company is picked, then the job form opens for it.
+        Dim frm As New MelraLin.UI.Components.Forms.Search.FrmCompanySearch
+        If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
+            OpenEntity(New Job With {.Company = frm.SelectedEntity})
+        End If
     End Sub
 
     Public Sub AddEntity()
@@ -186,8 +190,7 @@ Public Class JobManager
         OpenEntity(Nothing)
     End Sub
     Private Sub TlbAddressAddExisting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobAddExisting.Click
-        ' With no selection this opens a new job.
-        OpenEntity(Me.SelectedJob)
+        SearchEntity()
     End Sub
 
 
