@@ -164,6 +164,10 @@ Partial Public Class FrmCompany
 
             'Mark the entity dirty
             Me.Company.MarkDirty()
+            ' The copy has no links of its own yet, so every list is saved for it.
+            For Each lst As Domain.Validate.IDirty In New Domain.Validate.IDirty() {Company.Addresses, Company.Emails, Company.Employees, Company.Categories, Company.Tags}
+                lst.MarkDirty()
+            Next
 
             Return True
         End If

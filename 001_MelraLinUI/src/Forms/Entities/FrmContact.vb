@@ -136,6 +136,10 @@ Namespace Forms.Entities
                 LoadEntity()
                 ' The dirty flag is set only after LoadEntity has run.
                 Me.Contact.MarkDirty()
+                ' The copy has no links of its own yet, so every list is saved for it.
+                For Each lst As Domain.Validate.IDirty In New Domain.Validate.IDirty() {Contact.Addresses, Contact.Emails, Contact.Jobs, Contact.Categories, Contact.Tags}
+                    lst.MarkDirty()
+                Next
                 Return True
             End If
         End Function
