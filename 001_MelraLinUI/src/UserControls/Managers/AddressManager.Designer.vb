@@ -52,13 +52,13 @@ Partial Class AddressManager
         '
         'TlbAddressNew
         '
-        Me.TlbAddressNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressNew, "TlbAddressNew")
         Me.TlbAddressNew.Name = "TlbAddressNew"
         '
         'TlbAddressAddExisting
         '
-        Me.TlbAddressAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressAddExisting, "TlbAddressAddExisting")
         Me.TlbAddressAddExisting.Name = "TlbAddressAddExisting"
         '
@@ -69,13 +69,13 @@ Partial Class AddressManager
         '
         'TlbAddressRemove
         '
-        Me.TlbAddressRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressRemove, "TlbAddressRemove")
         Me.TlbAddressRemove.Name = "TlbAddressRemove"
         '
         'TlbAddressRemoveAll
         '
-        Me.TlbAddressRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressRemoveAll, "TlbAddressRemoveAll")
         Me.TlbAddressRemoveAll.Name = "TlbAddressRemoveAll"
         '
@@ -86,7 +86,7 @@ Partial Class AddressManager
         '
         'TlbAddressEdit
         '
-        Me.TlbAddressEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressEdit, "TlbAddressEdit")
         Me.TlbAddressEdit.Name = "TlbAddressEdit"
         '
@@ -97,7 +97,7 @@ Partial Class AddressManager
         '
         'TlbAddressSetDefault
         '
-        Me.TlbAddressSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbAddressSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbAddressSetDefault, "TlbAddressSetDefault")
         Me.TlbAddressSetDefault.Name = "TlbAddressSetDefault"
         '

@@ -49,7 +49,7 @@ Partial Class CriteriaManager
         '
         'TlbCriteriaNew
         '
-        Me.TlbCriteriaNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbCriteriaNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbCriteriaNew, "TlbCriteriaNew")
         Me.TlbCriteriaNew.Name = "TlbCriteriaNew"
         '
@@ -60,13 +60,13 @@ Partial Class CriteriaManager
         '
         'TlbCriteriaRemove
         '
-        Me.TlbCriteriaRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbCriteriaRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbCriteriaRemove, "TlbCriteriaRemove")
         Me.TlbCriteriaRemove.Name = "TlbCriteriaRemove"
         '
         'TlbCriteriaRemoveAll
         '
-        Me.TlbCriteriaRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbCriteriaRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbCriteriaRemoveAll, "TlbCriteriaRemoveAll")
         Me.TlbCriteriaRemoveAll.Name = "TlbCriteriaRemoveAll"
         '
@@ -77,7 +77,7 @@ Partial Class CriteriaManager
         '
         'TlbCriteriaEdit
         '
-        Me.TlbCriteriaEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbCriteriaEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         resources.ApplyResources(Me.TlbCriteriaEdit, "TlbCriteriaEdit")
         Me.TlbCriteriaEdit.Name = "TlbCriteriaEdit"
         '

@@ -21,7 +21,7 @@ Public Class CriteriaManager
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        LstCriteria.AddColumn(EntityColumns.Criteria_Id)
+        LstCriteria.AddColumn(EntityColumns.General_Image)
         LstCriteria.AddColumn(EntityColumns.Criteria_Field, 150, True, True)
         LstCriteria.AddColumn(EntityColumns.Criteria_Operator, 90)
         LstCriteria.AddColumn(EntityColumns.Criteria_Values, 250)

@@ -59,13 +59,13 @@ Partial Class EmailManager
       'TlbEmailsNew
       '
       resources.ApplyResources(Me.TlbEmailsNew, "TlbEmailsNew")
-      Me.TlbEmailsNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.TlbEmailsNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
       Me.TlbEmailsNew.Name = "TlbEmailsNew"
       '
       'TlbEmailsAddExisting
       '
       resources.ApplyResources(Me.TlbEmailsAddExisting, "TlbEmailsAddExisting")
-      Me.TlbEmailsAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.TlbEmailsAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
       Me.TlbEmailsAddExisting.Name = "TlbEmailsAddExisting"
       '
       'TlbEmailsSep1
@@ -76,7 +76,7 @@ Partial Class EmailManager
       'TlbEmailsRemove
       '
       resources.ApplyResources(Me.TlbEmailsRemove, "TlbEmailsRemove")
-      Me.TlbEmailsRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.TlbEmailsRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
       Me.TlbEmailsRemove.Name = "TlbEmailsRemove"
       '
       'TlbEmailsSep2
@@ -87,7 +87,7 @@ Partial Class EmailManager
       'TlbEmailsEdit
       '
       resources.ApplyResources(Me.TlbEmailsEdit, "TlbEmailsEdit")
-      Me.TlbEmailsEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.TlbEmailsEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
       Me.TlbEmailsEdit.Name = "TlbEmailsEdit"
       '
       'TlbEmailsSep3
@@ -98,7 +98,7 @@ Partial Class EmailManager
       'TlbEmailsSetDefault
       '
       resources.ApplyResources(Me.TlbEmailsSetDefault, "TlbEmailsSetDefault")
-      Me.TlbEmailsSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.TlbEmailsSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
       Me.TlbEmailsSetDefault.Name = "TlbEmailsSetDefault"
       '
       'LstEmails

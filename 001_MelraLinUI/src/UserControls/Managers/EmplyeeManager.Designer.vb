@@ -51,13 +51,13 @@ Partial Class EmplyeeManager
         'TlbJobNew
         '
         resources.ApplyResources(Me.TlbJobNew, "TlbJobNew")
-        Me.TlbJobNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobNew.Name = "TlbJobNew"
         '
         'TlbJobAddExisting
         '
         resources.ApplyResources(Me.TlbJobAddExisting, "TlbJobAddExisting")
-        Me.TlbJobAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobAddExisting.Name = "TlbJobAddExisting"
         '
         'TlbJobSep1
@@ -68,13 +68,13 @@ Partial Class EmplyeeManager
         'TlbJobRemove
         '
         resources.ApplyResources(Me.TlbJobRemove, "TlbJobRemove")
-        Me.TlbJobRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobRemove.Name = "TlbJobRemove"
         '
         'TlbJobRemoveAll
         '
         resources.ApplyResources(Me.TlbJobRemoveAll, "TlbJobRemoveAll")
-        Me.TlbJobRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobRemoveAll.Name = "TlbJobRemoveAll"
         '
         'TlbJobSep2
@@ -85,7 +85,7 @@ Partial Class EmplyeeManager
         'TlbJobEdit
         '
         resources.ApplyResources(Me.TlbJobEdit, "TlbJobEdit")
-        Me.TlbJobEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobEdit.Name = "TlbJobEdit"
         '
         'ImgImage

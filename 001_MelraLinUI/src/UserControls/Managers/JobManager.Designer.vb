@@ -53,13 +53,13 @@ Partial Class JobManager
         'TlbJobNew
         '
         resources.ApplyResources(Me.TlbJobNew, "TlbJobNew")
-        Me.TlbJobNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobNew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobNew.Name = "TlbJobNew"
         '
         'TlbJobAddExisting
         '
         resources.ApplyResources(Me.TlbJobAddExisting, "TlbJobAddExisting")
-        Me.TlbJobAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobAddExisting.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobAddExisting.Name = "TlbJobAddExisting"
         '
         'TlbJobSep1
@@ -70,13 +70,13 @@ Partial Class JobManager
         'TlbJobRemove
         '
         resources.ApplyResources(Me.TlbJobRemove, "TlbJobRemove")
-        Me.TlbJobRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobRemove.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobRemove.Name = "TlbJobRemove"
         '
         'TlbJobRemoveAll
         '
         resources.ApplyResources(Me.TlbJobRemoveAll, "TlbJobRemoveAll")
-        Me.TlbJobRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobRemoveAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobRemoveAll.Name = "TlbJobRemoveAll"
         '
         'TlbJobSep2
@@ -87,7 +87,7 @@ Partial Class JobManager
         'TlbJobEdit
         '
         resources.ApplyResources(Me.TlbJobEdit, "TlbJobEdit")
-        Me.TlbJobEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobEdit.Name = "TlbJobEdit"
         '
         'ImgImage
@@ -118,7 +118,7 @@ Partial Class JobManager
         'TlbJobSetDefault
         '
         resources.ApplyResources(Me.TlbJobSetDefault, "TlbJobSetDefault")
-        Me.TlbJobSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TlbJobSetDefault.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.ImageAndText
         Me.TlbJobSetDefault.Name = "TlbJobSetDefault"
         '
         'TlbJobSep3
