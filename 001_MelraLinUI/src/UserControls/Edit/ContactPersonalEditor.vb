@@ -24,6 +24,11 @@ Public Class ContactPersonalEditor
     ''' valid date.
     ''' </summary>
     Dim GotoNextControlAfterValidation As Boolean = False
+    ''' <summary>
+    ''' Set when the box text changes after LoadContact, so leaving an unchanged box does not set
+    ''' the birth date again (which marks the contact dirty).
+    ''' </summary>
+    Dim BirthdayEdited As Boolean = False
 
     Public Sub New()
 
@@ -104,6 +109,7 @@ Public Class ContactPersonalEditor
                 ' Empty, not Nothing: Mono's MaskedTextBox throws on Nothing once a mask is set.
                 TxtBirthday.Text = String.Empty
             End If
+            BirthdayEdited = False
 
         End If
 
@@ -217,12 +223,21 @@ Public Class ContactPersonalEditor
     ''' <summary>
     ''' Mono's MaskedTextBox neither validates (ValidateText throws) nor raises
     ''' TypeValidationCompleted, so the date is checked here as "dd-MM-yyyy" and the handler called,
-    ''' also when the box loses focus.
+    ''' also when the box loses focus after an edit.
     ''' </summary>
-    Private Sub ValidateBirthday() Handles TxtBirthday.Validated
+    Private Sub ValidateBirthday()
+        BirthdayEdited = False
         Dim value As Date
         Dim valid As Boolean = TxtBirthday.MaskCompleted AndAlso Date.TryParseExact(TxtBirthday.Text, "dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, value)
         TxtBirthday_TypeValidationCompleted(TxtBirthday, New TypeValidationEventArgs(GetType(Date), valid, If(valid, CObj(value), Nothing), Nothing))
+    End Sub
+
+    Private Sub TxtBirthday_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBirthday.TextChanged
+        BirthdayEdited = True
+    End Sub
+
+    Private Sub TxtBirthday_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBirthday.Validated
+        If BirthdayEdited Then ValidateBirthday()
     End Sub
 
     Private Sub CmbGender_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGender.SelectedIndexChanged
