@@ -76,7 +76,7 @@ Partial Public Class FrmAutoUpdate
 
     Delegate Sub ChangeTextsSafe(ByVal length As Long, ByVal position As Integer, ByVal percent As Integer, ByVal speed As Double)
     Public Sub ChangeTexts(ByVal length As Long, ByVal position As Integer, ByVal percent As Integer, ByVal speed As Double)
-        Me.LblProgress.Text = String.Format(My.Resources.CommonLanguage.AutoUpdateProgressString, Math.Round(position / 1024, 2), Math.Round(length / 1024, 2), Me.PrbProgress.Value)
+        Me.LblProgress.Text = String.Format(My.Resources.CommonLanguage.AutoUpdateProgressString, Math.Round(position / 1024, 2), Math.Round(length / 1024, 2), percent)
         Me.PrbProgress.Value = percent
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class FrmAutoUpdate
 
             position += amount
 
-            Dim percent As Int16 = (CLng(position) * 100) / length
+            Dim percent As Int16 = If(length > 0, (CLng(position) * 100) / length, 0)
             Me.Invoke(progress, length, position, percent, speed)
 
             If amount = 0 Then
