@@ -67,6 +67,12 @@ Public Class ServerTests
             File.WriteAllText(Path.Combine(folder, "releases.xml"), "<MelraLin7>" & older & "</MelraLin7>")
             controller.CheckForUpdates()
             Assert.False(controller.NewVersionAvailable)
+            Assert.NotNull(controller.NewVersionInformation)
+
+            ' an unreachable server: no list at all, so no "most recent version" message either
+            server.Stop()
+            controller.CheckForUpdates()
+            Assert.Null(controller.NewVersionInformation)
         Finally
             server.Stop()
             Environment.SetEnvironmentVariable("MELRALIN_SERVER", Nothing)

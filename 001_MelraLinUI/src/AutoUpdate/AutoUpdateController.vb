@@ -61,8 +61,8 @@ Public Class AutoUpdateController
             Dim fu = New FrmAutoUpdate(NewVersionInformation)
             AddHandler fu.CloseApplication, AddressOf CloseApplication
             Return fu.ShowDialog(Parent)
-        Elseif Silent = False Then
-            'if not in silent mode then show say that there is no new version
+        Elseif Silent = False AndAlso NewVersionInformation IsNot Nothing Then
+            'if not in silent mode then show say that there is no new version (after a failed check the error was shown)
             MessageBox.Show(My.Resources.CommonLanguage.AutoUpdateMostRecentVersion,
                             My.Resources.CommonLanguage.MessageBoxMessage, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
@@ -101,7 +101,7 @@ Public Class AutoUpdateController
         'or has been replaced with something else)
         Dim versions As New List(Of VersionInformation)
         If doc Is Nothing Then
-            Return versions
+            Return Nothing
         End If
         Dim releaseNodes As XmlNodeList = doc.SelectNodes("/MelraLin7/release")
         If releaseNodes.Count = 0 Then
@@ -150,6 +150,7 @@ Public Class AutoUpdateController
                 rxml.Load(reader)
             End Using
         Catch ex As Exception
+            rxml = Nothing
             If Silent = False Then
                 MessageBox.Show(My.Resources.CommonLanguage.AutoUpdateErrorDownloading & vbNewLine & vbNewLine & ex.Message, My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
