@@ -145,6 +145,7 @@ Partial Public Class FrmCompany
 
             Me.LoadEntity()
 
+            Return True
         End If
 
     End Function
@@ -163,7 +164,12 @@ Partial Public Class FrmCompany
 
             'Mark the entity dirty
             Me.Company.MarkDirty()
+            ' The copy has no links of its own yet, so every list is saved for it.
+            For Each lst As Domain.Validate.IDirty In New Domain.Validate.IDirty() {Company.Addresses, Company.Emails, Company.Employees, Company.Categories, Company.Tags}
+                lst.MarkDirty()
+            Next
 
+            Return True
         End If
 
     End Function
