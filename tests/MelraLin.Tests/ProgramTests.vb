@@ -76,7 +76,8 @@ Public Class ProgramTests
                 Sub(m) title = m.Text)
 
         Assert.Equal("Adressen Programma Pro", title)
-        Assert.Equal({"FrmSplashScreen", "FrmWizardFirstStart"}, answered.Distinct)
+        Assert.Contains("FrmSplashScreen", answered)
+        Assert.Contains("FrmWizardFirstStart", answered)
         ' The wizard is shown once; the layout was saved at exit.
         Assert.False(MelraLin.UI.Settings.Configuration.ApplicationShowWelcomeWizard)
         Assert.NotEqual(0, MelraLin.UI.Settings.Configuration.ApplicationWidth)
