@@ -74,11 +74,17 @@ Public Class ExportTests
         If failure IsNot Nothing Then Throw New Exception(failure.ToString())
     End Sub
 
-    Private Class ControlContext
+    Friend Class ControlContext
         Inherits SynchronizationContext
         Private ReadOnly _host As Control
         Public Sub New(host As Control)
             _host = host
+        End Sub
+        ''' <summary>Makes the workers started on this thread report back to it (see RunExport).</summary>
+        Friend Shared Sub Install()
+            Dim host As New Control()
+            host.CreateControl()
+            SetSynchronizationContext(New ControlContext(host))
         End Sub
         Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
             _host.BeginInvoke(d, state)

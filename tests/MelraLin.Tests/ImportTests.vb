@@ -52,6 +52,8 @@ Public Class ImportTests
 
     <Fact>
     Public Sub CsvRowsAreParsedMatchedAndInsertedWithTheImportTag()
+        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
+        ExportTests.ControlContext.Install()
         Dim csv As String = Path.Combine(NewBook(), "contacts.csv")
         File.WriteAllText(csv, "Jan;Jansen;1985-03-07;Male;Netherlands" & vbLf & """Piet""x;Bad;1990-01-01;Male;NL" & vbLf & "Klaas;Vaak;not a date;Female;be" & vbLf)
 
@@ -85,6 +87,8 @@ Public Class ImportTests
 
     <Fact>
     Public Sub SytaDorBookOfVersion3ArrivesInANewBook()
+        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
+        ExportTests.ControlContext.Install()
         Dim gex As String = Path.Combine(NewBook(), "old.gex")
         ' 009's shared connection is left disposed by CloseDatabase(True), and CreateDatabase would
         ' close it again: start and end with none.

@@ -90,6 +90,8 @@ Public Class ProgramTests
 
     Private Shared Function NewBook(book As AddressBook) As String
         Dim file As String = Path.Combine(TempDir(), "book.agg")
+        ' The seeding worker reports back to this thread (Mono's context posts to the first thread that made one).
+        ExportTests.ControlContext.Install()
         book.NewAddressBook(file)
         Return file
     End Function
