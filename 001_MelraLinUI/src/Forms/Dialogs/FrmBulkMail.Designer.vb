@@ -127,6 +127,7 @@ Partial Class FrmBulkMail
         '
         resources.ApplyResources(Me.NudAddressesPerMail, "NudAddressesPerMail")
         Me.NudAddressesPerMail.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.NudAddressesPerMail.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NudAddressesPerMail.Name = "NudAddressesPerMail"
         Me.NudAddressesPerMail.Value = New Decimal(New Integer() {60, 0, 0, 0})
         '

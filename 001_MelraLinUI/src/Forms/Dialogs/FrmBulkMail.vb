@@ -93,7 +93,7 @@ Public Class FrmBulkMail
 
     Private Function OpenInDefaultMailApp(MailType As MailTypes) As Boolean
         Try
-            ' The spinner allows 0 to 1000 and defaults to 60. At 60, 130 addresses open three
+            ' The spinner allows 1 to 1000 and defaults to 60. At 60, 130 addresses open three
             ' messages with 60, 60 and 10 addresses.
             Dim MailTexts As IEnumerable(Of String) = Me.GetEmailListGrouped(CInt(Me.NudAddressesPerMail.Value))
             Dim MailExtern As New MelraLin.UI.Common.Extern.Mail(False)
@@ -124,7 +124,7 @@ Public Class FrmBulkMail
     ''' </summary>
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
 
-        If Me.Emails.Count = 0 Then
+        If Me.Emails.Count(Function(emls As IEmailable) emls.DefaultEmail IsNot Nothing) = 0 Then
             MessageBox.Show(My.Resources.CommonLanguage.MassMailOpenNoAddressesFound, My.Resources.CommonLanguage.MessageBoxMessage, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         End If

@@ -32,10 +32,10 @@ Public Class FrmQuickAddTag
         ' are saved; other ITagable items are skipped.
         For Each entity As ITagable In Entities
             If TypeOf entity Is Contact Then
-                entity.Tags.AddRange(SelectedTags)
+                entity.Tags.AddRange(SelectedTags.Where(Function(t As Tag) Not entity.Tags.Contains(t)).ToList())
                 contactManager.Save(CType(entity, Contact))
             ElseIf TypeOf entity Is Company Then
-                entity.Tags.AddRange(SelectedTags)
+                entity.Tags.AddRange(SelectedTags.Where(Function(t As Tag) Not entity.Tags.Contains(t)).ToList())
                 companyManager.Save(CType(entity, Company))
             End If
         Next

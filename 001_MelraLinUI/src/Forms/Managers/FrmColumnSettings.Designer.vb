@@ -165,6 +165,7 @@ Partial Class FrmColumnSettings
         Me.Controls.Add(Me.StaColumn)
         Me.Controls.Add(Me.TlbColumn)
         Me.MinimizeBox = False
+        Me.KeyPreview = True
         Me.Name = "FrmColumnSettings"
         Me.TlbColumn.ResumeLayout(False)
         Me.TlbColumn.PerformLayout()

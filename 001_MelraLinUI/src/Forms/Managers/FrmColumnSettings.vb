@@ -64,8 +64,7 @@ Public Class FrmColumnSettings
         StaColumnIsDirty.Visible = MelraLin.BLL.Settings.ColumnSettings.IsDirty()
     End Sub
 
-    Private Sub BtnCancel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BtnCancel.KeyDown
-        ' These shortcuts only fire while the Cancel button has focus.
+    Private Sub FrmColumnSettings_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Control And e.KeyCode = Keys.S Then
             SaveColumns()
         ElseIf e.KeyCode = Keys.F5 Then

@@ -300,7 +300,7 @@ Public Class FrmIconManager
     Private Function GetIconRow(ByVal ent As Icon) As ListViewItem
         Dim row As ListViewItem = Nothing
         For i As Integer = 0 To LstIcons.Items.Count - 1
-            If LstIcons.Items(i).Tag Is IconEntityBase Then
+            If LstIcons.Items(i).Tag Is ent Then
                 row = LstIcons.Items(i)
                 Exit For
             End If

@@ -106,8 +106,8 @@ Public Class FrmAddressbookSettings
         Configuration.AddressbookLogo = PicLogo.Image
     End Sub
 
-    Dim LOGO_MAX_WIDTH As Integer
-    Dim LOGO_MAX_HEIGHT As Integer
+    Dim LOGO_MAX_WIDTH As Integer = 400
+    Dim LOGO_MAX_HEIGHT As Integer = 200
     ''' <summary>
     ''' Cancelling the file dialog leaves the current logo unchanged and the form clean.
     ''' </summary>

@@ -225,6 +225,7 @@ Public Class ColumnEditor
             Dim index As Integer = Columns.IndexOf(CType(row.Tag, EntityColumn))
 
             Dim newIndex As Integer = index - 1
+            If newIndex < 0 Then Exit For
             ' The collection and the table are moved with the same indices so row order keeps
             ' matching Columns order.
             Columns.Move(index, newIndex)
@@ -241,6 +242,7 @@ Public Class ColumnEditor
             Dim index As Integer = Columns.IndexOf(CType(row.Tag, EntityColumn))
 
             Dim newIndex As Integer = index + 1
+            If newIndex >= Columns.Count Then Exit For
             Columns.Move(index, newIndex)
             LstSelectedColumns.MoveRow(index, newIndex)
             LstSelectedColumns.TableModel.Selections.AddCell(row.Index, 0)

@@ -17,7 +17,7 @@ Public Class BooleanGeneral
 #Region "Properties"
 
     <Attributes.LocCategory("General")> _
-    <Attributes.LocDescription("QueryDateGeneral")> _
+    <Attributes.LocDescription("QueryBooleanGeneral")> _
     <Attributes.LocDisplayName("Value")> _
     Public Property Value() As Boolean
 
