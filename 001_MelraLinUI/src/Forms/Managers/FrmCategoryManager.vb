@@ -101,7 +101,8 @@ Public Class FrmCategoryManager
                 ' The row is found by the Category reference, so it must be removed while Category
                 ' is still set.
                 GetCategoryRow(Category).Remove()
-                Categories.Remove(Category)
+                ' Removed by reference: new, unsaved categories all have Id 0 and compare equal.
+                CType(Categories, IList(Of Category)).RemoveAt(Categories.ToList().FindIndex(Function(c As Category) c Is Category))
                 Category = Nothing
                 RefreshToolBarState()
             End If

@@ -151,7 +151,8 @@ Public Class FrmIconManager
                 row.Remove()
 
                 'Remove from the collection
-                Icons.Remove(IconEntityBase)
+                ' Removed by reference: new, unsaved icons all have Id 0 and compare equal.
+                CType(Icons, IList(Of Icon)).RemoveAt(Icons.ToList().FindIndex(Function(i As Icon) i Is IconEntityBase))
                 IconEntityBase = Nothing
                 RefreshToolBarState()
             End If

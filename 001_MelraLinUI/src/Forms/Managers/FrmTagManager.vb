@@ -93,7 +93,8 @@ Public Class FrmTagManager
             GetTagRow(TagEntityBase).Remove()
             ' Removing from Tags puts the tag in RemovedItems, which SaveTags deletes from the
             ' store.
-            Tags.Remove(TagEntityBase)
+            ' Removed by reference: new, unsaved tags all have Id 0 and compare equal.
+            CType(Tags, IList(Of Tag)).RemoveAt(Tags.ToList().FindIndex(Function(t As Tag) t Is TagEntityBase))
             TagEntityBase = Nothing
             RefreshToolBarState()
         End If
