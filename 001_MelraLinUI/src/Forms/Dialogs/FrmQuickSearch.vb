@@ -265,7 +265,7 @@ Public Class FrmQuickSearch
         Dim pool As PanContactList = CType(CType(Me.CmbContactsView.SelectedItem, ComboBoxImageItem).Tag, PanContactList)
 
 
-        Dim query = pool.Entities
+        Dim query As IEnumerable(Of Contact) = pool.Entities
 
         If Not String.IsNullOrWhiteSpace(Me.TxtContactsFirstname.Text) Then
             ' Both sides are lowered so the Like match ignores case, and "%" becomes "*" to mirror
@@ -295,7 +295,7 @@ Public Class FrmQuickSearch
 
         Dim pool As PanCompanyList = CType(CType(Me.CmbCompaniesView.SelectedItem, ComboBoxImageItem).Tag, PanCompanyList)
 
-        Dim query = pool.Entities()
+        Dim query As IEnumerable(Of Company) = pool.Entities()
 
         If Not String.IsNullOrWhiteSpace(Me.TxtCompanyName.Text) Then
             query = query.Where(Function(x) x.Name IsNot Nothing AndAlso _
