@@ -24,6 +24,11 @@ Public Class ContactPersonalEditor
     ''' valid date.
     ''' </summary>
     Dim GotoNextControlAfterValidation As Boolean = False
+    ''' <summary>
+    ''' Set when the box text changes after LoadContact, so leaving an unchanged box does not set
+    ''' the birth date again (which marks the contact dirty).
+    ''' </summary>
+    Dim BirthdayEdited As Boolean = False
 
     Public Sub New()
 
@@ -75,7 +80,7 @@ Public Class ContactPersonalEditor
     Public Sub LoadContact() Handles Me.ContactChanged
         If Not (_contact Is Nothing) Then
             'Personal Details
-            CmbTitle.Items.AddRange(Titles.Titles.ToArray)
+            If CmbTitle.Items.Count = 0 Then CmbTitle.Items.AddRange(Titles.Titles.ToArray)
 
             TxtFirstname.Text = _contact.Firstname
             TxtMiddlename.Text = _contact.Middlename
@@ -104,6 +109,7 @@ Public Class ContactPersonalEditor
                 ' Empty, not Nothing: Mono's MaskedTextBox throws on Nothing once a mask is set.
                 TxtBirthday.Text = String.Empty
             End If
+            BirthdayEdited = False
 
         End If
 
@@ -173,7 +179,7 @@ Public Class ContactPersonalEditor
             TxtAge.Text = 0
 
         Else
-            _contact.BirthDate = DateTime.Parse(TxtBirthday.Text)
+            _contact.BirthDate = DateTime.ParseExact(TxtBirthday.Text, "dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture)
             TxtAge.Text = _contact.Age
 
             ' The flag is cleared here so later validations do not jump to the next control.
@@ -193,10 +199,10 @@ Public Class ContactPersonalEditor
             ' The flag is set before ValidateText, because that call raises
             ' TypeValidationCompleted, which reads the flag.
             GotoNextControlAfterValidation = True
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         ElseIf Me.TxtBirthday.Text = BIRTHDAY_EMPTY_VAL Then
             'It happens that when del too much chars and click on control, validatetext needs to be done manually
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         End If
 
         ' Any key in the box hides the warning, so it disappears once the user starts correcting.
@@ -209,9 +215,29 @@ Public Class ContactPersonalEditor
         If TxtBirthday.Text.Length = BIRTHDAY_FULL_LENGHT Then
             ' KeyUp runs after the character is in the text, so the length includes the last digit
             ' typed.
-            TxtBirthday.ValidateText()
+            ValidateBirthday()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's MaskedTextBox neither validates (ValidateText throws) nor raises
+    ''' TypeValidationCompleted, so the date is checked here as "dd-MM-yyyy" and the handler called,
+    ''' also when the box loses focus after an edit.
+    ''' </summary>
+    Private Sub ValidateBirthday()
+        BirthdayEdited = False
+        Dim value As Date
+        Dim valid As Boolean = TxtBirthday.MaskCompleted AndAlso Date.TryParseExact(TxtBirthday.Text, "dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, value)
+        TxtBirthday_TypeValidationCompleted(TxtBirthday, New TypeValidationEventArgs(GetType(Date), valid, If(valid, CObj(value), Nothing), Nothing))
+    End Sub
+
+    Private Sub TxtBirthday_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBirthday.TextChanged
+        BirthdayEdited = True
+    End Sub
+
+    Private Sub TxtBirthday_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBirthday.Validated
+        If BirthdayEdited Then ValidateBirthday()
     End Sub
 
     Private Sub CmbGender_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGender.SelectedIndexChanged
