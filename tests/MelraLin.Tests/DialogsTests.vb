@@ -192,7 +192,7 @@ Public Class DialogsTests
         Threading.SynchronizationContext.SetSynchronizationContext(context)
         Using frm As New Managers.FrmColumnSettings()
             BLL.Settings.ColumnSettings.ContactDefaults.Columns.Clear()
-            BLL.Settings.ColumnSettings.ContactDefaults.Columns.Add(New EntityColumn(EntityColumns.Contact_Phone, 50))
+            BLL.Settings.ColumnSettings.ContactDefaults.Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 50))
             frm.TabColumn.SelectedTab = frm.TabColumnContactDefault
             AnswerYes(Sub() Run(frm, "RestoreDefaults"))
             For i As Integer = 1 To 100
