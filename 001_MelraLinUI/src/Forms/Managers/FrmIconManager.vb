@@ -151,7 +151,8 @@ Public Class FrmIconManager
                 row.Remove()
 
                 'Remove from the collection
-                Icons.Remove(IconEntityBase)
+                ' Removed by reference: new, unsaved icons all have Id 0 and compare equal.
+                CType(Icons, IList(Of Icon)).RemoveAt(Icons.ToList().FindIndex(Function(i As Icon) i Is IconEntityBase))
                 IconEntityBase = Nothing
                 RefreshToolBarState()
             End If
@@ -300,7 +301,7 @@ Public Class FrmIconManager
     Private Function GetIconRow(ByVal ent As Icon) As ListViewItem
         Dim row As ListViewItem = Nothing
         For i As Integer = 0 To LstIcons.Items.Count - 1
-            If LstIcons.Items(i).Tag Is IconEntityBase Then
+            If LstIcons.Items(i).Tag Is ent Then
                 row = LstIcons.Items(i)
                 Exit For
             End If
