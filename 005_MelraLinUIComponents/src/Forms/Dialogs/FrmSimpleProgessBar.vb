@@ -29,6 +29,25 @@ Public Class FrmSimpleProgessBar
         End Set
     End Property
 
+    Private _closeRequested As Boolean
+
+    ''' <summary>
+    ''' A worker may end before ShowDialog has shown the form (Mono pumps its messages while
+    ''' showing); such a Close is kept and done once the form is shown.
+    ''' </summary>
+    Public Shadows Sub Close()
+        If Visible AndAlso IsHandleCreated Then
+            MyBase.Close()
+        Else
+            _closeRequested = True
+        End If
+    End Sub
+
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        MyBase.OnShown(e)
+        If _closeRequested Then MyBase.Close()
+    End Sub
+
     Public Property Progress As Integer
         Get
             Return _prbProgress.Value
