@@ -9,14 +9,26 @@ Public Class FileOperations
     ''' Opens a written file with the program the system associates with it.
     ''' </summary>
     Public Shared Sub OpenFile(ByVal path As String)
-        Process.Start(path)
+        Open(path)
     End Sub
 
     ''' <summary>
     ''' Shows a folder in the system's file browser.
     ''' </summary>
     Public Shared Sub OpenDirectory(ByVal path As String)
-        Process.Start(path)
+        Open(path)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's shell execute does not reach the desktop's handler, so on Linux xdg-open is asked
+    ''' directly.
+    ''' </summary>
+    Private Shared Sub Open(ByVal path As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", ControlChars.Quote & path & ControlChars.Quote) With {.UseShellExecute = False})
+        Else
+            Process.Start(path)
+        End If
     End Sub
 
     ''' <summary>
