@@ -295,7 +295,7 @@ Public Class FrmIconManager
         End If
     End Sub
     ''' <summary>
-    ''' This matches rows by reference against the selected icon, not the argument. It returns
+    ''' This matches rows by reference against the argument. It returns
     ''' Nothing when no row holds it.
     ''' </summary>
     Private Function GetIconRow(ByVal ent As Icon) As ListViewItem
@@ -315,6 +315,7 @@ Public Class FrmIconManager
         ' The image is replaced at the row's existing index, so the indexes of other rows stay
         ' valid.
         IconImages.Images.Item(row.ImageIndex) = category.Icon
+        LstIcons.Invalidate()
     End Sub
 
 #End Region
