@@ -80,12 +80,29 @@ Public Class ExportTests
         Public Sub New(host As Control)
             _host = host
         End Sub
-        ''' <summary>Makes the workers started on this thread report back to it (see RunExport).</summary>
-        Friend Shared Sub Install()
+        ''' <summary>
+        ''' Makes the workers started on this thread report back to it (see RunExport) until the
+        ''' result is disposed; new controls do not replace the context meanwhile.
+        ''' </summary>
+        Friend Shared Function Install() As IDisposable
+            Dim previous As SynchronizationContext = Current
+            WindowsFormsSynchronizationContext.AutoInstall = False
             Dim host As New Control()
             host.CreateControl()
             SetSynchronizationContext(New ControlContext(host))
-        End Sub
+            Return New Restore(previous)
+        End Function
+        Private Class Restore
+            Implements IDisposable
+            Private ReadOnly _previous As SynchronizationContext
+            Public Sub New(previous As SynchronizationContext)
+                _previous = previous
+            End Sub
+            Public Sub Dispose() Implements IDisposable.Dispose
+                SetSynchronizationContext(_previous)
+                WindowsFormsSynchronizationContext.AutoInstall = True
+            End Sub
+        End Class
         Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
             _host.BeginInvoke(d, state)
         End Sub

@@ -52,8 +52,6 @@ Public Class ImportTests
 
     <Fact>
     Public Sub CsvRowsAreParsedMatchedAndInsertedWithTheImportTag()
-        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
-        ExportTests.ControlContext.Install()
         Dim csv As String = Path.Combine(NewBook(), "contacts.csv")
         File.WriteAllText(csv, "Jan;Jansen;1985-03-07;Male;Netherlands" & vbLf & """Piet""x;Bad;1990-01-01;Male;NL" & vbLf & "Klaas;Vaak;not a date;Female;be" & vbLf)
 
@@ -63,7 +61,8 @@ Public Class ImportTests
         Dim table As DataTable = parser.ParseCsv()
         Assert.Equal({2L}, malformed)
 
-        Using frm As New UI.Import.CSV.Forms.FrmCsvImport
+        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
+        Using ctx = ExportTests.ControlContext.Install(), frm As New UI.Import.CSV.Forms.FrmCsvImport
             frm.Show()
             frm.MatchingDataGrid1.DataSource = table
             Application.DoEvents()
@@ -87,8 +86,6 @@ Public Class ImportTests
 
     <Fact>
     Public Sub SytaDorBookOfVersion3ArrivesInANewBook()
-        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
-        ExportTests.ControlContext.Install()
         Dim gex As String = Path.Combine(NewBook(), "old.gex")
         ' 009's shared connection is left disposed by CloseDatabase(True), and CreateDatabase would
         ' close it again: start and end with none.
@@ -106,7 +103,7 @@ Public Class ImportTests
         group.addMember(anna.getId)
         [Lib].Database.Connection.CloseDatabase(True)
 
-        Using frm As New UI.Import.SytaDor.Forms.FrmImport
+        Using ctx = ExportTests.ControlContext.Install(), frm As New UI.Import.SytaDor.Forms.FrmImport
             GetType(UI.Import.SytaDor.Forms.FrmImport).GetField("_AddressbookPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, gex)
             frm.Show()
             frm.BtnImport.Enabled = True

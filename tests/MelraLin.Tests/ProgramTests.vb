@@ -91,8 +91,9 @@ Public Class ProgramTests
     Private Shared Function NewBook(book As AddressBook) As String
         Dim file As String = Path.Combine(TempDir(), "book.agg")
         ' The seeding worker reports back to this thread (Mono's context posts to the first thread that made one).
-        ExportTests.ControlContext.Install()
-        book.NewAddressBook(file)
+        Using ExportTests.ControlContext.Install()
+            book.NewAddressBook(file)
+        End Using
         Return file
     End Function
 
