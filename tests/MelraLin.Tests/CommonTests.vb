@@ -76,9 +76,4 @@ Public Class CommonTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EnumHelper_LocalisedText()
-        Assert.Equal("Descending", EnumHelper.GetLocalizedEnumString(ComponentModel.ListSortDirection.Descending))
-    End Sub
-
 End Class

@@ -28,12 +28,7 @@ Public Class ComponentsTests
     Private Shared Sub WaitLoaded(Of T As Class)(ByVal table As EntityTable(Of T), ByVal load As Action)
         Dim finished As Boolean = False
         AddHandler table.LoadingFinished, Sub() finished = True
-        ' The loader reports to the context it starts on; Mono's WinForms context posts to the
-        ' thread that first made a control, which a parallel test may own.
-        Dim previous As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
-        Threading.SynchronizationContext.SetSynchronizationContext(New Threading.SynchronizationContext())
         load()
-        Threading.SynchronizationContext.SetSynchronizationContext(previous)
         Dim sw As Stopwatch = Stopwatch.StartNew()
         Do Until finished OrElse sw.Elapsed.TotalSeconds > 20
             Application.DoEvents()
@@ -46,7 +41,7 @@ Public Class ComponentsTests
         Return table.TableModel.Rows.Select(Function(r) r.Cells(index).Text).ToArray()
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub ContactTableShowsTheBookInTheAskedColumnsAndOrder()
         NewBookWithContacts()
         Dim view As New ContactGroup With {.SortColumn = EntityColumns.Contact_Lastname, .SortOrder = ListSortDirection.Descending}
@@ -74,7 +69,7 @@ Public Class ComponentsTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ContactSearchFindsAContactByPartOfItsNameAndHandsItBack()
         NewBookWithContacts()
         Using frm As New FrmContactSearch()
@@ -92,7 +87,7 @@ Public Class ComponentsTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub GroupTreeLoadsDirectoriesAndGroupsWithTheirChildren()
         NewBookWithContacts()
         Dim groups As New GroupManager()
@@ -121,7 +116,7 @@ Public Class ComponentsTests
         End Sub
     End Class
 
-    <Fact>
+    <UiFact>
     Public Sub PictureBoxSelectableCropsTheSelectedRectangle()
         Dim bmp As New Bitmap(10, 10)
         bmp.SetPixel(3, 4, Color.Red)

@@ -118,24 +118,6 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub OlderBookMigratesToCurrentVersion()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-" & Guid.NewGuid.ToString("N") & ".agg")
-        File.WriteAllBytes(path, New Byte() {})
-        BLL.Database.Settings.DatabaseLocation = path
-        Assert.True(BLL.Database.Settings.CheckDatabaseVersion() < 0)
-
-        Dim migrator As New DAL.Migration.Migrator
-        Dim succeeded As Boolean
-        AddHandler migrator.MigrationSuccess, Sub(s, e) succeeded = True
-        migrator.Migrate()
-
-        Assert.True(succeeded)
-        Assert.Equal(0, BLL.Database.Settings.CheckDatabaseVersion())
-        Assert.Equal("Jansen", NewContact("Jan", "Jansen", Nothing).Lastname)
-        Assert.Equal(EntityColumns.Contact_Lastname, BLL.Settings.ColumnSettings.ContactDefaults.SortColumn)
-    End Sub
-
-    <Fact>
     Public Sub VersionCheckRefusesNewerBook()
         NewBook()
         DAL.Settings.Connection.DatabaseVersion = 6

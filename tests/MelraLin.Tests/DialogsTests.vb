@@ -48,7 +48,7 @@ Public Class DialogsTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CriteriaFormBuildsTheCritireaOfTheChosenFieldOperatorAndParameters()
         Using frm As New Criteria.FrmContactCriteria()
             frm.CmbField.SelectedItem = EntityHelper.GetLocalizedEntityString(Of Contact, String)(Function(x) x.Lastname)
@@ -70,15 +70,13 @@ Public Class DialogsTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub QuickSearchFindsCompaniesInTheBookAndThenInTheOpenList()
         NewOptions()
         NewBook()
         For Each c In {"Acme|Bakery", "Acme Tools|Metal", "Bolt|Metal"}
             Call New CompanyManager().Save(New Company With {.Name = c.Split("|"c)(0), .Branche = c.Split("|"c)(1)})
         Next
-        Dim previous = Threading.SynchronizationContext.Current
-        Threading.SynchronizationContext.SetSynchronizationContext(New Threading.SynchronizationContext())
         Using host As New Form, dock As New WeifenLuo.WinFormsUI.Docking.DockPanel With {.Dock = DockStyle.Fill}
             dock.Theme = New MelraLin.Stubs.Docking.PlainTheme()
             host.Controls.Add(dock)
@@ -98,39 +96,12 @@ Public Class DialogsTests
             Dim inList = CType(pool.GetAllLists().Last(), UI.Panels.Entities.PanCompanyList)
             Assert.Equal({"Acme Tools"}, inList.Entities().Select(Function(c) c.Name).ToArray())
         End Using
-        Threading.SynchronizationContext.SetSynchronizationContext(previous)
     End Sub
 
-    ''' <summary>
-    ''' Runs posted callbacks on this thread from a timer, so a background worker reports back into
-    ''' the modal loop here (Mono's own context posts to the thread that first made a control).
-    ''' </summary>
-    Private Class PumpedContext
-        Inherits Threading.SynchronizationContext
-        Implements IDisposable
-        Private ReadOnly queue As New Concurrent.ConcurrentQueue(Of Action)
-        Private WithEvents pump As New Timer With {.Interval = 20, .Enabled = True}
-        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
-            queue.Enqueue(Sub() d(state))
-        End Sub
-        Private Sub Pump_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles pump.Tick
-            Dim a As Action = Nothing
-            While queue.TryDequeue(a)
-                a()
-            End While
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            pump.Dispose()
-        End Sub
-    End Class
-
-    <Fact>
+    <UiFact>
     Public Sub FirstStartWizardCreatesAndOpensTheBook()
         NewOptions()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-wizard-" & Guid.NewGuid.ToString("N") & ".agg")
-        Dim previous = Threading.SynchronizationContext.Current
-        Dim context As New PumpedContext()
-        Threading.SynchronizationContext.SetSynchronizationContext(context)
         UI.My.MyProject.Application.DefaultAddressbookDir = IO.Path.GetTempPath()
         Using w As New Wizards.FrmWizardFirstStart With {.Addressbook = New UI.AddressBook()}
             w.TxtPanLocation.Text = path
@@ -144,15 +115,13 @@ Public Class DialogsTests
             Run(w, "ButtonNextClicked")
             Assert.Equal(DialogResult.OK, w.DialogResult)
         End Using
-        Threading.SynchronizationContext.SetSynchronizationContext(previous)
-        context.Dispose()
         Assert.True(IO.File.Exists(path))
         Assert.Equal(path, BLL.Database.Settings.DatabaseLocation)
         Assert.Equal("Club", BLL.Settings.Configuration.AddressbookName)
         Assert.Equal("Ann", BLL.Settings.Configuration.AddressbookAdministrator)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub TagAndCategoryManagersRenameAndDelete()
         NewBook()
         Using frm As New Managers.FrmTagManager()
@@ -180,19 +149,15 @@ Public Class DialogsTests
         Assert.Equal({"Green"}, New CategoryManager().GetCategories().Select(Function(c) c.Name).ToArray())
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ColumnSettingsRestoreTheDefaultColumns()
         NewBook()
         BLL.Settings.ColumnSettings.Refresh()
         ' A bare new book holds no columns; the company tab must pass its check too.
         BLL.Settings.ColumnSettings.RestoreCompanyDefaults()
-        ' The editors' tables load in the background and report back through this context.
-        Dim previous = Threading.SynchronizationContext.Current
-        Dim context As New PumpedContext()
-        Threading.SynchronizationContext.SetSynchronizationContext(context)
+        BLL.Settings.ColumnSettings.ContactDefaults.Columns.Clear()
+        BLL.Settings.ColumnSettings.ContactDefaults.Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 50))
         Using frm As New Managers.FrmColumnSettings()
-            BLL.Settings.ColumnSettings.ContactDefaults.Columns.Clear()
-            BLL.Settings.ColumnSettings.ContactDefaults.Columns.Add(New EntityColumn(EntityColumns.Contact_Lastname, 50))
             frm.TabColumn.SelectedTab = frm.TabColumnContactDefault
             AnswerYes(Sub() Run(frm, "RestoreDefaults"))
             For i As Integer = 1 To 100
@@ -203,8 +168,6 @@ Public Class DialogsTests
             ' Saved only when every editor passes its check; a refused save stays dirty.
             Assert.False(BLL.Settings.ColumnSettings.IsDirty())
         End Using
-        Threading.SynchronizationContext.SetSynchronizationContext(previous)
-        context.Dispose()
         BLL.Settings.ColumnSettings.Refresh()
         Assert.Equal({EntityColumns.Contact_Lastname, EntityColumns.Contact_Firstname, EntityColumns.Contact_Middlename, EntityColumns.Contact_Phone, EntityColumns.Contact_Email_Address},
                      BLL.Settings.ColumnSettings.ContactDefaults.Columns.Select(Function(c) c.Field).ToArray())

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 Imports ClosedXML.Excel
 Imports DocumentFormat.OpenXml
 Imports DocumentFormat.OpenXml.Packaging
@@ -27,86 +26,34 @@ Public Class ExportTests
     End Function
 
     ''' <summary>
-    ''' Runs the plug-in typeName on ents as ExportController does, on a thread with a message loop,
-    ''' answering the dialogs in the order they open; the progress form closes by itself.
+    ''' Runs the plug-in typeName on ents as ExportController does, answering the dialogs in the order
+    ''' they open; the progress form closes by itself.
     ''' </summary>
     Private Shared Sub RunExport(Of T As EntityBase)(typeName As String, ents As T(), ParamArray answers As Action(Of Form)())
         Dim failure As Exception = Nothing
-        Dim th As New Thread(
-            Sub()
-                ' Mono's WindowsFormsSynchronizationContext posts to the first thread that made one, so
-                ' the worker's completion comes back here through a context of this thread's own.
-                WindowsFormsSynchronizationContext.AutoInstall = False
-                Try
-                    Dim host As New Control()
-                    host.CreateControl()
-                    SynchronizationContext.SetSynchronizationContext(New ControlContext(host))
-                    Dim ctrl As New ExportController(Of T)(ents)
-                    Dim plugin = ctrl.LoadPlugins(Path.GetDirectoryName(GetType(ExportTests).Assembly.Location)).Single(Function(p) p.GetType().Name = typeName)
-                    Dim pending As New Queue(Of Action(Of Form))(answers)
-                    Dim answered As New HashSet(Of Form)
-                    Dim timer As New Windows.Forms.Timer With {.Interval = 50}
-                    AddHandler timer.Tick,
-                        Sub()
-                            For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                If f.Visible AndAlso Not f.InvokeRequired AndAlso f.GetType().Name <> "FrmSimpleProgessBar" AndAlso answered.Add(f) Then
-                                    Try
-                                        pending.Dequeue()(f)
-                                    Catch ex As Exception
-                                        failure = New Exception("Answering " & f.Text, ex)
-                                        f.Close()
-                                    End Try
-                                End If
-                            Next
-                        End Sub
-                    timer.Start()
-                    ctrl.Export(plugin)
-                    timer.Stop()
-                Catch ex As Exception
-                    failure = ex
-                Finally
-                    WindowsFormsSynchronizationContext.AutoInstall = True
-                End Try
-            End Sub) With {.IsBackground = True}
-        th.SetApartmentState(ApartmentState.STA)
-        th.Start()
-        Assert.True(th.Join(60000), "the export did not end")
-        If failure IsNot Nothing Then Throw New Exception(failure.ToString())
+        Dim ctrl As New ExportController(Of T)(ents)
+        Dim plugin = ctrl.LoadPlugins(Path.GetDirectoryName(GetType(ExportTests).Assembly.Location)).Single(Function(p) p.GetType().Name = typeName)
+        Dim pending As New Queue(Of Action(Of Form))(answers)
+        Dim answered As New HashSet(Of Form)
+        Using timer As New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                        If f.Visible AndAlso Not f.InvokeRequired AndAlso f.GetType().Name <> "FrmSimpleProgessBar" AndAlso answered.Add(f) Then
+                            Try
+                                pending.Dequeue()(f)
+                            Catch ex As Exception
+                                failure = New Exception("Answering " & f.Text, ex)
+                                f.Close()
+                            End Try
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            ctrl.Export(plugin)
+        End Using
+        If failure IsNot Nothing Then Throw failure
     End Sub
-
-    Friend Class ControlContext
-        Inherits SynchronizationContext
-        Private ReadOnly _host As Control
-        Public Sub New(host As Control)
-            _host = host
-        End Sub
-        ''' <summary>
-        ''' Makes the workers started on this thread report back to it (see RunExport) until the
-        ''' result is disposed; new controls do not replace the context meanwhile.
-        ''' </summary>
-        Friend Shared Function Install() As IDisposable
-            Dim previous As SynchronizationContext = Current
-            WindowsFormsSynchronizationContext.AutoInstall = False
-            Dim host As New Control()
-            host.CreateControl()
-            SetSynchronizationContext(New ControlContext(host))
-            Return New Restore(previous)
-        End Function
-        Private Class Restore
-            Implements IDisposable
-            Private ReadOnly _previous As SynchronizationContext
-            Public Sub New(previous As SynchronizationContext)
-                _previous = previous
-            End Sub
-            Public Sub Dispose() Implements IDisposable.Dispose
-                SetSynchronizationContext(_previous)
-                WindowsFormsSynchronizationContext.AutoInstall = True
-            End Sub
-        End Class
-        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
-            _host.BeginInvoke(d, state)
-        End Sub
-    End Class
 
     Private Shared Function Ctl(Of C As Control)(f As Form, name As String) As C
         Return DirectCast(f.Controls.Find(name, True).Single(), C)
@@ -145,7 +92,7 @@ Public Class ExportTests
         Return {acme, New Company With {.Name = "Globex", .Branche = "Energy", .Phone = "456"}}
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub ContactsToCsv_HeaderAndALinePerContact()
         Dim dir = NewFolder()
         Dim header As String = Nothing
@@ -166,7 +113,7 @@ Public Class ExportTests
         Assert.Equal({header, "Ann,Smith,", "Bob,Jones,"}, File.ReadAllLines(IO.Directory.GetFiles(dir).Single()))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CompaniesToExcel_TheTickedCompanyFieldsInARowPerCompany()
         Dim dir = NewFolder()
         RunExport("ExportCompaniesExcel", Companies(), ClickOk, FileAnswer(Path.Combine(dir, "companies.xlsx")))
@@ -181,7 +128,7 @@ Public Class ExportTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub ContactsToWord_ADocumentPerContact()
         Dim dir = NewFolder()
         RunExport("ExportContactsWord", Contacts(), ClickOk, FolderAnswer(dir))
@@ -196,7 +143,7 @@ Public Class ExportTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CompaniesFieldMerge_FillsTheTemplatesFields()
         Dim dir = NewFolder()
         Dim template = Path.Combine(NewFolder(), "letter.dotx")
@@ -216,7 +163,7 @@ Public Class ExportTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CompaniesToPlainText_ATextFilePerCompanyWithAllEmails()
         Dim dir = NewFolder()
         RunExport("ExportCompaniesPlainText", Companies(), ClickOk, FolderAnswer(dir))

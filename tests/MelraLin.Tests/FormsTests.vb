@@ -28,7 +28,7 @@ Public Class FormsTests
         Return c
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub ContactFormSavesContactWithAddressEmailAndJob()
         NewBook()
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
@@ -60,7 +60,7 @@ Public Class FormsTests
         Threading.Thread.CurrentThread.CurrentCulture = culture
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CloningAContactSavesANewRecordWithTheSameData()
         NewBook()
         Dim original As New Contact With {.Firstname = "Jan", .Lastname = "Jansen"}
@@ -87,7 +87,7 @@ Public Class FormsTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DeleteManagerDeletesTwoContactsAfterYes()
         NewBook()
         Dim a = SavedContact("A", Nothing, False), b = SavedContact("B", Nothing, False), c = SavedContact("C", Nothing, False)
@@ -108,7 +108,7 @@ Public Class FormsTests
         Assert.Equal({"C"}, New ContactManager().GetContacts().Select(Function(x) x.Firstname))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub BirthdayCalendarAndFavouritesGroupsListTheirContacts()
         NewBook()
         SavedContact("Soon", Date.Today.AddDays(3).AddYears(-30), False)

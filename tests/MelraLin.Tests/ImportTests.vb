@@ -50,7 +50,7 @@ Public Class ImportTests
         Assert.Equal({"CSV file", "Outlook contacts", "SytaDor address book"}, names.OrderBy(Function(x) x))
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub CsvRowsAreParsedMatchedAndInsertedWithTheImportTag()
         Dim csv As String = Path.Combine(NewBook(), "contacts.csv")
         File.WriteAllText(csv, "Jan;Jansen;1985-03-07;Male;Netherlands" & vbLf & """Piet""x;Bad;1990-01-01;Male;NL" & vbLf & "Klaas;Vaak;not a date;Female;be" & vbLf)
@@ -61,8 +61,7 @@ Public Class ImportTests
         Dim table As DataTable = parser.ParseCsv()
         Assert.Equal({2L}, malformed)
 
-        ' The forms' workers report back to this thread (Mono's context posts to the first thread that made one).
-        Using ctx = ExportTests.ControlContext.Install(), frm As New UI.Import.CSV.Forms.FrmCsvImport
+        Using frm As New UI.Import.CSV.Forms.FrmCsvImport
             frm.Show()
             frm.MatchingDataGrid1.DataSource = table
             Application.DoEvents()
@@ -84,7 +83,7 @@ Public Class ImportTests
         Assert.Equal(saved(0).Tags.Single().Id, saved(1).Tags.Single().Id)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub SytaDorBookOfVersion3ArrivesInANewBook()
         Dim gex As String = Path.Combine(NewBook(), "old.gex")
         ' 009's shared connection is left disposed by CloseDatabase(True), and CreateDatabase would
@@ -103,7 +102,7 @@ Public Class ImportTests
         group.addMember(anna.getId)
         [Lib].Database.Connection.CloseDatabase(True)
 
-        Using ctx = ExportTests.ControlContext.Install(), frm As New UI.Import.SytaDor.Forms.FrmImport
+        Using frm As New UI.Import.SytaDor.Forms.FrmImport
             GetType(UI.Import.SytaDor.Forms.FrmImport).GetField("_AddressbookPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, gex)
             frm.Show()
             frm.BtnImport.Enabled = True

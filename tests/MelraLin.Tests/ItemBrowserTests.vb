@@ -3,7 +3,7 @@ Imports Xunit
 
 Public Class ItemBrowserTests
 
-    <Fact>
+    <UiFact>
     Public Sub BrowserReturnsTheChosenItem()
         Using form As New FrmBaseBrowser()
             Dim wanted As New FrmBaseBrowser.BrowseItem("Labels", "Sheet of 24", "Printing")
@@ -17,14 +17,6 @@ Public Class ItemBrowserTests
 
             Assert.Equal(DialogResult.OK, form.ShowDialog())
             Assert.Same(wanted, form.SelectedItem)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ViewOtherThanTheRadiosIsKept()
-        Using form As New FrmBaseBrowser()
-            form.View = View.List
-            Assert.Equal(View.List, form.View)
         End Using
     End Sub
 

@@ -12,7 +12,7 @@ Imports Xunit
 ''' <summary>
 ''' The printing plug-ins (016 reports, 012 labels on sheets, 017 label printer) on records built
 ''' here. Printing and previews need a printer: the CUPS PDF queue (scripts/printer-queue.sh; PDFs
-''' in $PDF_OUT, default /tmp/melralin-pdf). Without an installed printer those tests return at once.
+''' in $PDF_OUT, default /tmp/melralin-pdf).
 ''' </summary>
 Public Class PrintingTests
 
@@ -74,9 +74,8 @@ Public Class PrintingTests
         Return False
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub AddressAndPhoneListsAndCustomReportPrintTheRecords()
-        If PrinterSettings.InstalledPrinters.Count = 0 Then Return
         TempFolder()
         Dim since As DateTime = DateTime.UtcNow.AddSeconds(-1)
 
@@ -130,9 +129,8 @@ Public Class PrintingTests
         End Class
     End Class
 
-    <Fact>
+    <UiFact>
     Public Sub LabelSheetFromTheEmbeddedFileTakesItsLabelsPerPageWithTheFilledText()
-        If PrinterSettings.InstalledPrinters.Count = 0 Then Return
         TempFolder()
         Using designer As New ContactLabels
             designer.Entities = Contacts(25)
@@ -148,7 +146,7 @@ Public Class PrintingTests
         End Using
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub LabelFileIsSavedAndLoadedAgain()
         Dim path As String = System.IO.Path.Combine(TempFolder(), "adres.lbl")
         Dim template As New LabelTemplate With {.LabelSheet = EmbeddedSheet("DECAdry.xml", "70 x 37"), .LabelText = "%CON_FULLNAME%" & vbCrLf & "%CON_ADR_CITY%", .Font = New Font(FontFamily.GenericSerif, 10, FontStyle.Bold)}
@@ -159,7 +157,7 @@ Public Class PrintingTests
                      {back.LabelText, back.Font.Name, back.Font.Bold.ToString(), back.LabelSheet.Name, back.LabelSheet.LabelsPerSheet().ToString()})
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub LabelPrinterReceivesOneFilledLabelPerRecord()
         Dim dir As String = TempFolder()
         Dim labelFile As String = Path.Combine(dir, "adres.label")

@@ -58,7 +58,7 @@ Public Class ProgramTests
         CType(f.Controls.Find(button, True).Single, Button).PerformClick()
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub StartUpOnACleanDataFolderShowsTheMainWindowAfterTheFirstStartWizard()
         Dim a = StartUp("-english")
         Dim dataDir As String = a.DataDir
@@ -90,14 +90,11 @@ Public Class ProgramTests
 
     Private Shared Function NewBook(book As AddressBook) As String
         Dim file As String = Path.Combine(TempDir(), "book.agg")
-        ' The seeding worker reports back to this thread (Mono's context posts to the first thread that made one).
-        Using ExportTests.ControlContext.Install()
-            book.NewAddressBook(file)
-        End Using
+        book.NewAddressBook(file)
         Return file
     End Function
 
-    <Fact>
+    <UiFact>
     Public Sub NewBookIsSeededThenOpensClosesAndOpensAgain()
         UseOptions()
         Dim book As New AddressBook, created, opened As Integer
@@ -124,7 +121,7 @@ Public Class ProgramTests
         Assert.Equal(file, BLL.Database.Settings.DatabaseLocation)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub RecentlyOpenedMenuListsTheLastOpenedBookFirstAndOpensTheChosenOne()
         UseOptions()
         Dim book As New AddressBook
@@ -141,7 +138,7 @@ Public Class ProgramTests
         Assert.Equal(first, chosen)
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub OlderBookGivenWithMinusLIsMigratedThroughTheWizardAndOpened()
         Dim old As String = Path.Combine(TempDir(), "old.agg")
         File.WriteAllBytes(old, New Byte() {})

@@ -79,7 +79,7 @@ Public Class ServerTests
         End Try
     End Sub
 
-    <Fact>
+    <UiFact>
     Public Sub DownloadLandsInTheTempFolderWhole()
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName)
         Directory.CreateDirectory(folder)
