@@ -165,6 +165,14 @@ Public Class ProgramTests
         BLL.Database.Settings.DatabaseLocation = old
         Assert.Equal(0, BLL.Database.Settings.CheckDatabaseVersion())
         Assert.Equal({old}, MelraLin.UI.Settings.RecentlyOpened.getPaths(MelraLin.UI.Settings.RecentlyOpened.LastOpendTypes.Database))
+
+        ' A migration cancelled in its wizard leaves no book open.
+        File.WriteAllBytes(old, New Byte() {})
+        Using t As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.FullName = "MelraLin.UI.Migration.Forms.Wizards.FrmWizardFirstStart").ToList.ForEach(Sub(f) Click(f, "BtnCancel"))
+            Call New Migration.MigrationController With {.Path = old}.Migrate()
+        End Using
+        Assert.False(BLL.Database.Settings.IsOpen)
     End Sub
 
 End Class

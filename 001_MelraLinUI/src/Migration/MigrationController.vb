@@ -17,7 +17,8 @@ Namespace Migration
         Public Sub Migrate()
             DAL.Settings.Connection.DatabaseLocation = Path
             Using wizard As New FrmWizardFirstStart
-                If wizard.ShowDialog() <> DialogResult.OK Then Exit Sub
+                ' The wizard reads the location for its backup path; a cancelled migration leaves no book open.
+                If wizard.ShowDialog() <> DialogResult.OK Then DAL.Settings.Connection.DatabaseLocation = Nothing : Exit Sub
                 File.Copy(Path, wizard.BackupPath, True)
             End Using
 
