@@ -54,6 +54,10 @@ Public Class DataTests
         Assert.Equal(Color.Red.ToArgb, back.Categories.Single.Color.ToArgb)
         Assert.Equal(New Size(4, 3), back.Picture.Size)
         Assert.Equal("Jansen", New CompanyManager().GetCompany(back.DefaultJob.Company.Id).Employees.Single.Contact.Lastname)
+        ' A second change of a saved contact's categories is saved too.
+        c.Categories.Clear()
+        Call New ContactManager().Save(c)
+        Assert.Empty(New ContactManager().GetContact(c.Id).Categories)
 
         BLL.Database.Utilities.DefragmentateDatabase()
         Assert.Equal({"ok"}, BLL.Database.Utilities.IntegrityCheck())

@@ -131,7 +131,8 @@ Namespace Entities
         End Sub
 
         Private Sub Changed()
-            DirtyState = True
+            ' Signals every change, not only the first: the owner marks itself dirty on each one.
+            MarkDirty()
             If Not SuspendEvents Then RaiseEvent CollectionChanged(Me, EventArgs.Empty)
         End Sub
 
