@@ -102,6 +102,11 @@ Namespace Entities
             End Get
         End Property
 
+        ''' <summary>The address as one line of text, e.g. "Main 1, 8011 AB Zwolle"; missing parts are left out.</summary>
+        Public Overrides Function ToString() As String
+            Return String.Join(", ", {Trim(Street & " " & Number), Trim(Postal & " " & City)}.Where(Function(p) p <> ""))
+        End Function
+
     End Class
 
 End Namespace
