@@ -44,6 +44,7 @@ Public Class FormsTests
             frm.Contact.Addresses.Add(New Address With {.Street = "Main 1", .City = "Zwolle"})
             frm.Contact.Emails.Add(New Email With {.Email = "jan@example.org"})
             frm.Contact.Jobs.Add(New Job With {.Title = "Engineer", .Company = New Company With {.Name = "Acme"}})
+            frm.Contact.Picture = New Picture With {.Name = "face", .Picture = New Drawing.Bitmap(4, 3)}
             frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
             Dim titles As Integer = personal.CmbTitle.Items.Count
             frm.ToolStripItems("TlbEntityBaseRefresh").PerformClick()
@@ -56,6 +57,12 @@ Public Class FormsTests
             Assert.Equal("jan@example.org", back.Emails.Single.Email)
             Assert.Equal("Acme", back.Jobs.Single.Company.Name)
             Assert.False(frm.Contact.IsDirty)
+            ' The summary panel shows the field list beside the picture, not a sliver of it.
+            Using pan As New UI.Panels.App.PanSummary(Nothing, Nothing) With {.Size = New Drawing.Size(800, 300)}
+                pan.SummaryTab.Entity = back
+                pan.SummaryTab.LoadSummary()
+                Assert.InRange(pan.SummaryTab.PictureSplitter.SplitterDistance, 200, 800)
+            End Using
         End Using
         Threading.Thread.CurrentThread.CurrentCulture = culture
     End Sub

@@ -138,7 +138,7 @@ Public Class Configuration
 
     Public Shared Property ApplicationSummarySplitterDistance() As Integer
         Get
-            Return GetValue(Of Integer)("SummarySplitterDistance", 0)
+            Return GetValue(Of Integer)("SummarySplitterDistance", 400)
         End Get
         Set(ByVal value As Integer)
             SetValue("SummarySplitterDistance", value)
