@@ -87,6 +87,9 @@ Public Class FrmMain
         DockSummary = New PanSummary(EntityFromPool, EntityPanelPool)
         DockTags = New PanTagView(EntityFromPool, EntityPanelPool)
         DockCats = New PanCategoryView(EntityFromPool, EntityPanelPool)
+        ' A tag or category made in a record form shows in the docked panels once the form is saved.
+        AddHandler EntityFromPool.EntitySaved, AddressOf DockTags.ReloadPanel
+        AddHandler EntityFromPool.EntitySaved, AddressOf DockCats.ReloadPanel
         DockWelcome = New PanWelcome
         DockHome = New PanHome
 
