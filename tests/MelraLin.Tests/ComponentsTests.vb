@@ -101,7 +101,8 @@ Public Class ComponentsTests
         groups.Save(New ContactGroup With {.Name = "Close", .ParentId = root.Id})
         groups.Save(New CompanyGroup With {.Name = "Suppliers"})
 
-        Using tree As New GroupTree()
+        Using pan As New UI.Panels.App.PanTreeView(Nothing, Nothing)
+            Dim tree As GroupTree = pan.TreGroups
             tree.LoadIcons()
             tree.LoadTree()
             Dim friends As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Friends")
@@ -109,6 +110,15 @@ Public Class ComponentsTests
             Assert.Equal({"Close"}, friends.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
             Assert.IsType(Of ContactGroup)(friends.Nodes(0).Tag)
             Assert.Contains(tree.Nodes.Cast(Of TreeNode), Function(n) n.Text = "Suppliers")
+            ' A group renamed in the program's tree keeps its new name in the book; an emptied label keeps the old one.
+            Dim rename = Sub(label As String)
+                             friends.BeginEdit()
+                             tree.Controls.OfType(Of TextBox).Single.Text = label
+                             friends.EndEdit(False)
+                         End Sub
+            rename("Old friends")
+            rename("")
+            Assert.Equal("Old friends", groups.GetGroup(root.Id).Name)
         End Using
     End Sub
 

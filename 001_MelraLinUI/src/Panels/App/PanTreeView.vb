@@ -357,6 +357,17 @@ Public Class PanTreeView
 
     End Sub
 
+    Private Sub TreGroups_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreGroups.AfterLabelEdit
+        ' e.Label is Nothing when the edit is cancelled, so cancelled and empty names keep the old
+        ' name; otherwise the group's manager saves the new one.
+        If String.IsNullOrEmpty(e.Label) Then
+            e.CancelEdit = True
+        Else
+            CType(e.Node.Tag, Group).Name = e.Label
+            Call New GroupManager().Save(CType(e.Node.Tag, Group))
+        End If
+    End Sub
+
     Private Sub CmdTreeviewAddChildDirectory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdTreeviewAddChildDirectory.Click
         AddGroup(New Directory, selectedNode)
     End Sub
