@@ -56,7 +56,7 @@ Public Class Mail
                 End If
 
                 ' open the Mailclient
-                Process.Start(mailAddress)
+                Launcher.Open(mailAddress)
 
             End If
 

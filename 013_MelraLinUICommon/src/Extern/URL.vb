@@ -35,7 +35,7 @@ Public Class URL
                 End If
 
                 ' open the default browser
-                Process.Start(URL)
+                Launcher.Open(URL)
 
             End If
 

@@ -850,20 +850,20 @@ Public Class FrmMain
     Private Sub MnuMainHelpOpenAppDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuMainHelpOpenAppDir.Click
 
         ' Starting a directory path opens it in the shell's file browser.
-        Process.Start(Application.StartupPath)
+        MelraLin.UI.Common.Extern.Launcher.Open(Application.StartupPath)
 
     End Sub
 
     Private Sub MnuMainHelpOpenDataDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuMainHelpOpenDataDir.Click
 
-        Process.Start(My.Application.DataDir)
+        MelraLin.UI.Common.Extern.Launcher.Open(My.Application.DataDir)
 
     End Sub
 
 
     Private Sub MnuMainHelpOpenAddressbookDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuMainHelpOpenAddressbookDir.Click
 
-        Process.Start(Database.Settings.DatabaseDirectory)
+        MelraLin.UI.Common.Extern.Launcher.Open(Database.Settings.DatabaseDirectory)
 
     End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class FrmAutoUpdate
         Else
             If MessageBox.Show(My.Resources.CommonLanguage.AutoUpdateExecuteUpdate, My.Resources.CommonLanguage.MessageBoxQuestion, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 DialogResult = Windows.Forms.DialogResult.OK
-                Process.Start(tempDownloadLocation)
+                MelraLin.UI.Common.Extern.Launcher.Open(tempDownloadLocation)
                 RaiseEvent CloseApplication(Me, New System.EventArgs)
             Else
                 DialogResult = Windows.Forms.DialogResult.Cancel

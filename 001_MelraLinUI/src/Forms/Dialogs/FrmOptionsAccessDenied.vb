@@ -25,7 +25,7 @@ Namespace Forms.Dialogs
         ''' still retry afterwards.
         ''' </summary>
         Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOpenDataDir.Click
-            Process.Start(My.Application.DataDir)
+            MelraLin.UI.Common.Extern.Launcher.Open(My.Application.DataDir)
         End Sub
 
         Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click

@@ -20,7 +20,7 @@ Public Class FrmOptionsReadOnly
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnOpenDataDir.Click
 
         'Start windows explorer, and then select the data directory.
-        Process.Start(My.Application.DataDir)
+        MelraLin.UI.Common.Extern.Launcher.Open(My.Application.DataDir)
 
     End Sub
 

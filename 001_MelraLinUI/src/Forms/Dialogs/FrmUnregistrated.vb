@@ -22,8 +22,8 @@ Public Class FrmUnregistrated
         ' focus.
         AddHandler Me.KeyDown, AddressOf KeyboardKeyDown
 
-        AddHandler LnkAppWebsite.LinkClicked, Sub() Process.Start("http://www.contactbook.example")
-        AddHandler LnkRegistrationForm.LinkClicked, Sub() Process.Start("http://www.contactbook.example")
+        AddHandler LnkAppWebsite.LinkClicked, Sub() MelraLin.UI.Common.Extern.Launcher.Open("http://www.contactbook.example")
+        AddHandler LnkRegistrationForm.LinkClicked, Sub() MelraLin.UI.Common.Extern.Launcher.Open("http://www.contactbook.example")
 
         'Add a random number generator.
         Dim randomNumber As New Random(Now.Second)

@@ -24,7 +24,7 @@ Public Class FrmWizardFirstStart
                                                 TxtPanLocation.Text = newLocation
                                             End If
                                         End Sub
-        AddHandler LnkVisitWebsite.LinkClicked, Sub() Process.Start("http://www.contactsoftware.example")
+        AddHandler LnkVisitWebsite.LinkClicked, Sub() MelraLin.UI.Common.Extern.Launcher.Open("http://www.contactsoftware.example")
 
         'Disable the welcome wizard in the persistent configuration
         UI.Settings.Configuration.ApplicationShowWelcomeWizard = False
