@@ -148,7 +148,7 @@ Public Class ComponentsTests
         End Sub
     End Class
 
-    <Fact>
+    <UiFact>
     Public Sub MapLinkHandsTheAddressToXdgOpen()
         ' A logging xdg-open first on PATH records what the link opens; ExportTests puts its do-nothing
         ' one on PATH once, so that is done first.
