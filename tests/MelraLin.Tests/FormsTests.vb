@@ -61,6 +61,21 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub AddressFormSavesTheCountryTypedInFull()
+        NewBook()
+        UI.Common.CountryInfo.Helpers.CountryHelper.Language = "en"
+        Using frm As New FrmAddress()
+            frm.Show()
+            For Each key As Char In "Netherlands"
+                UI.Common.Helpers.ComboboxFunctions.AutoCompleteLimitToList(frm.CntAddress.CmbCountry, New KeyPressEventArgs(key))
+            Next
+            frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
+            Assert.Equal("Netherlands", frm.CntAddress.CmbCountry.Text)
+            Assert.Equal("NL", New AddressManager().GetAddress(frm.Address.Id).Country)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CloningAContactSavesANewRecordWithTheSameData()
         NewBook()
         Dim original As New Contact With {.Firstname = "Jan", .Lastname = "Jansen"}

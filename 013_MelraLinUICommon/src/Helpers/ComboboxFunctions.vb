@@ -64,6 +64,8 @@ Public Class ComboboxFunctions
             ' Handled keeps the typed character from being inserted a second time.
             cb.SelectedText = ""
             cb.SelectedIndex = intIndexFound
+            ' Mono leaves the text as typed when the index was already selected: fill it again.
+            cb.Text = cb.GetItemText(cb.SelectedItem)
             cb.SelectionStart = strSearchText.Length
             cb.SelectionLength = cb.Text.Length
             e.Handled = True

@@ -26,7 +26,7 @@ Public Class CountryComboBox
     End Sub
 
     Public Function GetSelectedCountryCode() As String
-        Return CountryHelper.GetCodeByCountry(MyBase.Text)
+        Return CountryHelper.GetCodeByCountry(MyBase.GetItemText(MyBase.SelectedItem))
     End Function
 
     Public Sub SetCountryByCode(countryIsoCode As String)
