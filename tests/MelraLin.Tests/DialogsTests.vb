@@ -165,6 +165,7 @@ Public Class DialogsTests
             Prop(frm, "TagEntityBase").SetValue(frm, frm.LstTags.Items(2).Tag)
             ' New tags all have Id 0 and compare equal: the selected one must go, not the first.
             AnswerYes(Sub() Run(frm, "DeleteTag"))
+            Assert.Equal("2", frm.StaTagCount.Text)
             Run(frm, "SaveTags")
         End Using
         Assert.Equal({"Colleagues", "Friends"}, New TagManager().GetTags().Select(Function(t) t.Name).OrderBy(Function(n) n).ToArray())

@@ -83,7 +83,7 @@ Public Class FrmCategoryManager
 
     Protected Function NewCategory() As Boolean Handles TlbCategoryNew.Click
         ' InputBox returns an empty string on Cancel, so cancelling adds nothing.
-        Dim result As String = InputBox(My.Resources.CommonLanguage.AddCategoryBoxTitle, My.Resources.CommonLanguage.AddCategoryBoxMessage, My.Resources.CommonLanguage.AddCategoryBoxDefault)
+        Dim result As String = InputBox(My.Resources.CommonLanguage.AddCategoryBoxMessage, My.Resources.CommonLanguage.AddCategoryBoxTitle, My.Resources.CommonLanguage.AddCategoryBoxDefault)
         If Not String.IsNullOrEmpty(result) Then
             Dim newCat As New Category
             With newCat

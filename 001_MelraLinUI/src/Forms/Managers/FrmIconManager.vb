@@ -123,7 +123,7 @@ Public Class FrmIconManager
     Protected Function NewIcon() As Boolean Handles TlbIconNew.Click
         ' InputBox returns an empty string when cancelled, so cancelling or entering a blank name
         ' adds nothing.
-        Dim iconName As String = InputBox(My.Resources.CommonLanguage.AddIconBoxTitle, My.Resources.CommonLanguage.AddIconBoxMessage, My.Resources.CommonLanguage.AddIconBoxDefault)
+        Dim iconName As String = InputBox(My.Resources.CommonLanguage.AddIconBoxMessage, My.Resources.CommonLanguage.AddIconBoxTitle, My.Resources.CommonLanguage.AddIconBoxDefault)
         If Not String.IsNullOrEmpty(iconName) Then
             'Create a new icon
             Dim iconItem As New Icon

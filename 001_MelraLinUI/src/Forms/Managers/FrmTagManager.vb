@@ -65,7 +65,7 @@ Public Class FrmTagManager
 
     Protected Function NewTag() As Boolean Handles TlbTagNew.Click
         ' InputBox returns an empty string on Cancel, so cancelling adds nothing.
-        Dim TagName = InputBox(CommonLanguage.AddTagBoxTitle, CommonLanguage.AddTagBoxMessage, CommonLanguage.AddTagBoxDefault)
+        Dim TagName = InputBox(CommonLanguage.AddTagBoxMessage, CommonLanguage.AddTagBoxTitle, CommonLanguage.AddTagBoxDefault)
 
         If (Not String.IsNullOrEmpty(TagName)) Then
             Dim ent As New Tag
@@ -95,6 +95,7 @@ Public Class FrmTagManager
             ' store.
             ' Removed by reference: new, unsaved tags all have Id 0 and compare equal.
             CType(Tags, IList(Of Tag)).RemoveAt(Tags.ToList().FindIndex(Function(t As Tag) t Is TagEntityBase))
+            StaTagCount.Text = Tags.Count
             TagEntityBase = Nothing
             RefreshToolBarState()
         End If
