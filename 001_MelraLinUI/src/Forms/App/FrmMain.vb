@@ -535,9 +535,11 @@ Public Class FrmMain
 
             Dim d As New FrmWizardFirstStart With {.Addressbook = Addressbook}
 
-            ' The home panel is reloaded only when the wizard ends with OK.
+            ' The home panel and the title are reloaded only when the wizard ends with OK; the wizard
+            ' names the book after opening it.
             If d.ShowDialog = DialogResult.OK Then
                 DockHome.Reload()
+                UpdateFormTitle()
 
             End If
 
