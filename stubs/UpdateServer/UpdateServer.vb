@@ -84,7 +84,8 @@ Public Class Server
     Private Sub AnswerReleases(context As HttpListenerContext, curversion As String)
         ' Only the leading numbers count: 18.7.0-release-1 or 1.0.0+commit reads as 18.7.0 or 1.0.0.
         Dim current As Version = Nothing
-        If Not Version.TryParse(Text.RegularExpressions.Regex.Match(curversion, "^\d+(\.\d+){1,3}").Value, current) Then
+        Dim leading As String = Text.RegularExpressions.Regex.Match(curversion, "^\d+(\.\d+){0,3}").Value
+        If Not Version.TryParse(If(leading.Contains("."), leading, leading & ".0"), current) Then
             Answer(context, 400, "text/plain", "curversion is not a version: " & curversion)
             Return
         End If
