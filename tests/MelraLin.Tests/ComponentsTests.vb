@@ -3,15 +3,14 @@ Imports MelraLin.BLL.Managers
 Imports MelraLin.Domain.Entities
 Imports MelraLin.Domain.Enums
 Imports MelraLin.Domain.Query
-Imports MelraLin.UI.Components.Controls.ExtendedBasis
 Imports MelraLin.UI.Components.Controls.Tables
 Imports MelraLin.UI.Components.Controls.TreeView
 Imports MelraLin.UI.Components.Forms.Search
 Imports Xunit
 
 ''' <summary>
-''' UI.Components (005) on a new address book: entity tables, the search dialog, the group tree
-''' and the picture box that crops. Run under xvfb.
+''' UI.Components (005) on a new address book: entity tables, the search dialog and the group tree.
+''' Run under xvfb.
 ''' </summary>
 <Collection("AddressBookFile")>
 Public Class ComponentsTests
@@ -104,30 +103,6 @@ Public Class ComponentsTests
             Assert.Equal({"Close"}, friends.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
             Assert.IsType(Of ContactGroup)(friends.Nodes(0).Tag)
             Assert.Contains(tree.Nodes.Cast(Of TreeNode), Function(n) n.Text = "Suppliers")
-        End Using
-    End Sub
-
-    Private Class DraggedPictureBox
-        Inherits PictureBoxSelectable
-        Public Sub Drag(ByVal from As Point, ByVal [to] As Point)
-            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, from.X, from.Y, 0))
-            OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, [to].X, [to].Y, 0))
-            OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, [to].X, [to].Y, 0))
-        End Sub
-    End Class
-
-    <UiFact>
-    Public Sub PictureBoxSelectableCropsTheSelectedRectangle()
-        Dim bmp As New Bitmap(10, 10)
-        bmp.SetPixel(3, 4, Color.Red)
-        Using box As New DraggedPictureBox With {.Image = bmp, .Size = New Size(10, 10), .EnableCropping = True}
-            Dim selected As Size
-            AddHandler box.SelectionChanged, Sub(s, e) selected = e.Size
-            box.Drag(New Point(6, 8), New Point(2, 3))
-            Dim cropped As Bitmap = box.GetCroppedImage()
-            Assert.Equal(New Size(4, 5), selected)
-            Assert.Equal(New Size(4, 5), cropped.Size)
-            Assert.Equal(Color.Red.ToArgb(), cropped.GetPixel(1, 1).ToArgb())
         End Using
     End Sub
 

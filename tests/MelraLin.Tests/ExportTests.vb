@@ -62,7 +62,7 @@ Public Class ExportTests
     Private Shared ReadOnly ClickOk As Action(Of Form) = Sub(f) Ctl(Of Button)(f, "BtnOk").PerformClick()
 
     ''' <summary>Types path into a file dialog and confirms it.</summary>
-    Private Shared Function FileAnswer(path As String) As Action(Of Form)
+    Friend Shared Function FileAnswer(path As String) As Action(Of Form)
         Return Sub(f)
                    Dim dlg = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), ComboBox).Text = path

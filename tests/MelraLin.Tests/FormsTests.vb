@@ -28,6 +28,36 @@ Public Class FormsTests
         Return c
     End Function
 
+    ''' <summary>
+    ''' Runs an action that opens modal dialogs, handing each dialog, as it opens, to the next answer
+    ''' (posted, so an answer may open a dialog in its turn). Used by the dialog tests too.
+    ''' </summary>
+    Friend Shared Sub Answer(ByVal action As Action, ParamArray answers As Action(Of Form)())
+        Dim seen As New List(Of Form), failure As Exception = Nothing
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   ' After a failed answer the dialogs still open are closed, so the action ends.
+                                   If failure IsNot Nothing Then seen.Where(Function(x) Not x.IsDisposed).ToList().ForEach(Sub(x) x.Dispose())
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso Not seen.Contains(x)).ToList()
+                                       seen.Add(f)
+                                       Dim reply = answers.ElementAtOrDefault(seen.Count - 1)
+                                       f.BeginInvoke(Sub()
+                                                         Try
+                                                             reply(f)
+                                                         Catch ex As Exception
+                                                             failure = If(failure, New Exception("Answering " & f.Text, ex))
+                                                             f.Dispose()
+                                                         End Try
+                                                     End Sub)
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Assert.Null(failure)
+        Assert.Equal(answers.Length, seen.Count)
+    End Sub
+
     <UiFact>
     Public Sub ContactFormSavesContactWithAddressEmailAndJob()
         NewBook()
@@ -124,6 +154,97 @@ Public Class FormsTests
                          End Function
             Assert.Equal({"Soon"}, listed(UI.My.Resources.CommonLanguage.GroupBrowserBirthdayCalenderTitle))
             Assert.Equal({"Fav"}, listed(UI.My.Resources.CommonLanguage.GroupBrowserFavoriteContactsTitle))
+        End Using
+    End Sub
+
+    <UiFact>
+    Public Sub CompanyFormSavesCompanyWithAddressEmailAndEmployee()
+        NewBook()
+        Using frm As New FrmCompany()
+            frm.Show()
+            frm.CntCompanyGeneralEditor.TxtName.Text = "Acme"
+            ' A new company's address tab opens the address form; its employee tab saves the company first.
+            Dim tab = Sub(p As TabPage) DirectCast(p.Parent, TabControl).SelectedTab = p
+            Answer(Sub()
+                       tab(frm.TabEntityBaseAddresses)
+                       tab(frm.TabEntityBaseContact)
+                       frm.CntCompanyContactEditor.CntEmails.TlbEmailsNew.PerformClick()
+                       tab(frm.TabEntityEmployees)
+                   End Sub,
+                   Sub(f)
+                       DirectCast(f, FrmAddress).CntAddress.TxtCity.Text = "Zwolle"
+                       DirectCast(f, FrmAddress).ToolStripItems("TlbEntityBaseSaveAndClose").PerformClick()
+                   End Sub,
+                   Sub(f)
+                       f.Controls.OfType(Of TextBox).Single.Text = "info@acme.example"
+                       f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                   End Sub,
+                   Sub(f) f.DialogResult = DialogResult.Yes,
+                   Sub(f)
+                       Dim emp = DirectCast(f, FrmEmployee)
+                       emp.CntEmployeeGeneralEditor.TxtTitle.Text = "Engineer"
+                       emp.CntEmployeeGeneralEditor.BtnContactNew.PerformClick()
+                       emp.ToolStripItems("TlbEntityBaseSaveAndClose").PerformClick()
+                   End Sub,
+                   Sub(f)
+                       DirectCast(f, FrmContact).CntContactPersonal.TxtLastname.Text = "Pietersen"
+                       DirectCast(f, FrmContact).ToolStripItems("TlbEntityBaseSaveAndClose").PerformClick()
+                   End Sub)
+            frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
+
+            Dim back As Company = New CompanyManager().GetCompany(frm.Company.Id)
+            Assert.Equal("Acme", back.Name)
+            Assert.Equal("Zwolle", back.Addresses.Single.City)
+            Assert.Equal("info@acme.example", back.Emails.Single.Email)
+            Assert.Equal({"Engineer Pietersen"}, back.Employees.Select(Function(e) e.Title & " " & e.Contact.Lastname))
+        End Using
+    End Sub
+
+    <UiFact>
+    Public Sub AddressEmailAndPictureFormsSaveTheirRecordsWithACropFromTheEditor()
+        NewBook()
+        Dim address As New Address With {.City = "Zwolle"}
+        Call New AddressManager().Save(address)
+        Using frm As New FrmAddress(address)
+            frm.Show()
+            frm.CntAddress.TxtStreet.Text = "Main"
+            frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
+        End Using
+        Dim saved As Address = New AddressManager().GetAddress(address.Id)
+        Assert.Equal({"Main", "Zwolle"}, {saved.Street, saved.City})
+        Using frm As New FrmEmail()
+            frm.Show()
+            frm.CntEmailEditor.TxtEmail.Text = "jan@example.org"
+            frm.CntEmailEditor.TxtDescription.Text = "Work"
+            frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
+            Assert.Equal("Work", New EmailManager().GetEmail(frm.Email.Id).Description)
+        End Using
+
+        Dim png As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-" & Guid.NewGuid.ToString("N") & ".png")
+        Using bmp As New Bitmap(10, 10)
+            bmp.SetPixel(3, 4, Color.Red)
+            bmp.Save(png, Imaging.ImageFormat.Png)
+        End Using
+        Using frm As New FrmPicture()
+            frm.Show()
+            frm.CntPictureGeneralEditor.TxtName.Text = "Logo"
+            DirectCast(frm.TabEntityBasePicture.Parent, TabControl).SelectedTab = frm.TabEntityBasePicture
+            Answer(Sub() frm.CntPicturePictureEditor.BtnBrowse.PerformClick(), ExportTests.FileAnswer(png))
+            ' In 019's editor the selection tool drags from (6, 8) to (2, 3) and the crop is accepted.
+            Answer(Sub() frm.TlbEntityBaseEditPicture.PerformClick(),
+                   Sub(f)
+                       Dim tools = DirectCast(f.Controls.Find("TlbEditor", True).Single, ToolStrip).Items
+                       tools("TlbEditorSelectPicture").PerformClick()
+                       Dim box = f.Controls.Find("PicSource", True).Single
+                       For Each m In {"OnMouseDown:6:8", "OnMouseMove:2:3", "OnMouseUp:2:3"}.Select(Function(x) x.Split(":"c))
+                           GetType(Control).GetMethod(m(0), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, CInt(m(1)), CInt(m(2)), 0)})
+                       Next
+                       tools("TlbEditorAccept").PerformClick()
+                   End Sub)
+            frm.ToolStripItems("TlbEntityBaseSave").PerformClick()
+            Dim back As Bitmap = New PictureManager().GetPicture(frm.Picture.Id).Picture
+            Assert.Equal(New Size(4, 5), back.Size)
+            Assert.Equal(Color.Red.ToArgb(), back.GetPixel(1, 1).ToArgb())
         End Using
     End Sub
 
