@@ -173,4 +173,78 @@ Public Class DialogsTests
                      BLL.Settings.ColumnSettings.ContactDefaults.Columns.Select(Function(c) c.Field).ToArray())
     End Sub
 
+    <UiFact>
+    Public Sub SettingsFormsKeepTheBooksNameAndLogoCompactAndCheckItAndKeepTheProgramsOptions()
+        NewOptions()
+        NewBook()
+        ' A large record saved and deleted leaves free pages that compacting gives back.
+        Dim junk As New Contact With {.Lastname = New String("x"c, 200000)}
+        Call New ContactManager().Save(junk)
+        Call New ContactManager().Delete(junk.Id)
+        Dim book As New IO.FileInfo(BLL.Database.Settings.DatabaseLocation)
+        Dim before As Long = book.Length
+        Dim logo As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-logo-" & Guid.NewGuid.ToString("N") & ".png")
+        Using bmp As New Bitmap(40, 20)
+            bmp.Save(logo, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim check As String() = Nothing
+        Using frm As New UI.Forms.Settings.FrmAddressbookSettings()
+            frm.Show()
+            frm.TabSettings.SelectedTab = frm.TabSettingsMaintenance
+            FormsTests.Answer(Sub() frm.BtnDefragmentate.PerformClick(), Sub(f) f.Close())
+            FormsTests.Answer(Sub() frm.BtnIntegrity.PerformClick(), Sub(f)
+                                                                         check = f.Controls.OfType(Of TextBox).Single.Lines
+                                                                         f.Close()
+                                                                     End Sub)
+            frm.TabSettings.SelectedTab = frm.TabSettingsGeneral
+            frm.TxtAddressbookName.Text = "Club"
+            FormsTests.Answer(Sub() frm.BtnBrowseLogo.PerformClick(), ExportTests.FileAnswer(logo))
+            frm.BtnOk.PerformClick()
+        End Using
+        book.Refresh()
+        Assert.True(book.Length < before)
+        Assert.Equal({"ok"}, check)
+        Assert.Equal("Club", BLL.Settings.Configuration.AddressbookName)
+        Assert.Equal(New Size(40, 20), BLL.Settings.Configuration.AddressbookLogo.Size)
+
+        Using frm As New UI.Forms.Settings.FrmApplicationSettings()
+            frm.Show()
+            frm.ChkShowSplashscreen.Checked = False
+            frm.TabSettings.SelectedTab = frm.TabSettingsLists
+            frm.BtnTitlesReset.PerformClick()
+            frm.BtnOk.PerformClick()
+        End Using
+        Using frm As New UI.Forms.Settings.FrmApplicationSettings()
+            Assert.False(frm.ChkShowSplashscreen.Checked)
+        End Using
+        Assert.Equal(UI.My.Resources.CommonLanguage.DefaultTitles.Split(";"c), UI.Settings.Titles.Titles.ToArray())
+    End Sub
+
+    <UiFact>
+    Public Sub BulkMailListsTheDefaultAddressesAndQuickAddTagsTwoContacts()
+        NewBook()
+        For Each name In {"Ann", "Bob", "Cas"}
+            Dim c As New Contact With {.Lastname = name}
+            If name <> "Cas" Then c.Emails.Add(New Email With {.Email = name.ToLower() & "@example.org"})
+            Call New ContactManager().Save(c)
+        Next
+        Dim contacts = New ContactManager().GetContacts().OrderBy(Function(c) c.Lastname).ToList()
+        Using frm As New Dialogs.FrmBulkMail With {.Emails = contacts}
+            frm.Show()
+            frm.RdbClipboard.Checked = True
+            ' No dialog may open (one says that no address was found).
+            FormsTests.Answer(AddressOf frm.BtnOk.PerformClick)
+        End Using
+        Assert.Equal("ann@example.org;bob@example.org;", Clipboard.GetText())
+
+        Dim menu As New UI.Controls.ContextMenus.ContextMenuTags With {.Entities = contacts.Take(2).ToList()}
+        FormsTests.Answer(Sub() menu.Items(0).PerformClick(), Sub(f)
+                                                                 Dim q = DirectCast(f, Dialogs.FrmQuickAddTag)
+                                                                 q.CntTagEditor.TxtNewTag.Text = "Club"
+                                                                 q.CntTagEditor.BtnAddNewTag.PerformClick()
+                                                                 q.Button2.PerformClick()
+                                                             End Sub)
+        Assert.Equal({"Club", "Club", ""}, contacts.Select(Function(c) String.Join(",", New ContactManager().GetContact(c.Id).Tags.Select(Function(t) t.Name))))
+    End Sub
+
 End Class

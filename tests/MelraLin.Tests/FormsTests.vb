@@ -38,7 +38,7 @@ Public Class FormsTests
             AddHandler t.Tick, Sub()
                                    ' After a failed answer the dialogs still open are closed, so the action ends.
                                    If failure IsNot Nothing Then seen.Where(Function(x) Not x.IsDisposed).ToList().ForEach(Sub(x) x.Dispose())
-                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso Not seen.Contains(x)).ToList()
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not seen.Contains(x)).ToList()
                                        seen.Add(f)
                                        Dim reply = answers.ElementAtOrDefault(seen.Count - 1)
                                        f.BeginInvoke(Sub()
