@@ -2,9 +2,7 @@ Imports System.Drawing.Printing
 Imports System.IO
 Imports System.Xml
 Imports MelraLin.Domain.Entities
-Imports MelraLin.Printing.Labels.Content
 Imports MelraLin.Printing.Labels.IO
-Imports MelraLin.Printing.Labels.PrintDocuments
 Imports MelraLin.Printing.Labels.Sheets
 Imports MelraLin.UI.Printing.Labels.LabelPrinters
 Imports Xunit
@@ -93,59 +91,31 @@ Public Class PrintingTests
             Dim add = AllControls(designer).OfType(Of ToolStrip).SelectMany(Function(s) s.Items.OfType(Of ToolStripDropDownButton)).First(Function(b) b.Name = "TlbColumnsAdd")
             add.DropDownItems.Cast(Of ToolStripItem).First(Function(i) CType(i.Tag, MelraLin.UI.Printing.Reports.Entities.Column).Name = "LastName").PerformClick()
             AllControls(designer).First(Function(c) c.Name = "TxtTitle").Text = "Eigen lijst"
+            ' Printed as in the program: after the preview has shown the report.
+            designer.Show()
+            designer.Refresh()
             AnsweringDialogs(AddressOf designer.Print)
         End Using
         Assert.True(Printed(since, "Eigen lijst", "Zwart01", "Zwart02"))
     End Sub
 
-    ' The designer's print document, recording the page and text of each label drawn.
-    Private Class ContactLabels
-        Inherits MelraLin.UI.Printing.Labels.Forms.FrmContactLabelDesigner
-
-        Public ReadOnly Drawn As New List(Of KeyValuePair(Of Integer, String))
-        Private _page As Integer
-
-        Public ReadOnly Property Document As LabelDocument
-            Get
-                Return Me.LabelDocument
-            End Get
-        End Property
-
-        Private Sub Recording(ByVal sender As Object, ByVal e As PrintEventArgs) Handles LabelDocument.BeginPrint
-            Me.LabelDocument.Content = Me.LabelDocument.Content.Select(Function(c) CType(New Recorder With {.Inner = c, .Owner = Me}, IContent)).ToList()
-        End Sub
-
-        Private Sub NextPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles LabelDocument.PrintPage
-            Me._page += 1
-        End Sub
-
-        Private Class Recorder
-            Implements IContent
-            Public Inner As IContent
-            Public Owner As ContactLabels
-            Public Sub Draw(ByVal g As Graphics, ByVal bounds As Rectangle) Implements IContent.Draw
-                Owner.Drawn.Add(New KeyValuePair(Of Integer, String)(Owner._page, DirectCast(Inner, TextContent).Text))
-                Inner.Draw(g, bounds)
-            End Sub
-        End Class
-    End Class
-
     <Fact>
     Public Sub LabelSheetFromTheEmbeddedFileTakesItsLabelsPerPageWithTheFilledText()
         If PrinterSettings.InstalledPrinters.Count = 0 Then Return
         TempFolder()
-        Using designer As New ContactLabels
+        Dim since As DateTime = DateTime.UtcNow.AddSeconds(-1)
+        Using designer As New MelraLin.UI.Printing.Labels.Forms.FrmContactLabelDesigner
             designer.Entities = Contacts(25)
             designer.LabelTemplate = New LabelTemplate With {.LabelSheet = EmbeddedSheet("Avery.xml", "L7160"),
                 .LabelText = "%CON_FULLNAME%" & vbCrLf & "%CON_ADR_CITY%%UPPER_ROW%" & vbCrLf & "%CON_ADR_COUNTRY%"}
             AllControls(designer).OfType(Of ComboBox).First(Function(c) c.Name = "CmbLanguage").SelectedIndex = 1
-            designer.Document.PrintController = New PreviewPrintController
-            designer.Document.Print()
-
-            ' 21 labels (3 x 7) on the first page, the other 4 on the second; country names in Dutch.
-            Assert.Equal({21, 4}, designer.Drawn.GroupBy(Function(d) d.Key).Select(Function(g) g.Count()))
-            Assert.Equal("Anna Zwart25" & vbCrLf & "ZWOLLE" & vbCrLf & "Nederland" & vbCrLf, designer.Drawn.Last().Value.Replace(Environment.NewLine, vbCrLf))
+            ' Printed as in the program: after the preview has shown the labels.
+            designer.Show()
+            designer.Refresh()
+            AnsweringDialogs(AddressOf designer.Print)
         End Using
+        ' 21 labels (3 x 7) on the first page, the second starts with the 22nd; country names in Dutch.
+        Assert.True(Printed(since, "Anna Zwart01", ChrW(12) & "Anna Zwart22", "Anna Zwart25" & vbLf & "ZWOLLE" & vbLf & "Nederland"))
     End Sub
 
     <Fact>

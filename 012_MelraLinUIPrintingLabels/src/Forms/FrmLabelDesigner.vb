@@ -75,6 +75,8 @@ Public MustInherit Class FrmLabelDesigner
         printer.Document = Me.LabelDocument
 
         If printer.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            ' Not through the preview's controller, which stays on the document: on the printer.
+            Me.LabelDocument.PrintController = New System.Drawing.Printing.StandardPrintController
             Me.LabelDocument.Print()
         End If
     End Sub
@@ -115,6 +117,8 @@ Public MustInherit Class FrmLabelDesigner
 
         ' Preview
         AddHandler PpcPreview.MouseEnter, AddressOf PpcPreview_MouseEnter
+        ' Mono's preview shows a print-status window that keeps the keyboard after it hides.
+        AddHandler LabelDocument.EndPrint, Sub() Me.Focus()
 
         ' Controls on General
         AddHandler NupOffset.ValueChanged, AddressOf NupOffset_ValueChanged

@@ -109,7 +109,8 @@ Public MustInherit Class FrmReportDesigner
         dlgPrint.UseEXDialog = True
         dlgPrint.AllowSomePages = False
         dlgPrint.Document = PrintDoc
-        If dlgPrint.ShowDialog = DialogResult.OK Then PrintDoc.Print()
+        ' Not through the preview's controller, which stays on the document: on the printer.
+        If dlgPrint.ShowDialog = DialogResult.OK Then PrintDoc.PrintController = New StandardPrintController : PrintDoc.Print()
     End Sub
 #End Region
 #Region "Column menu item handlers"
@@ -206,6 +207,8 @@ Public MustInherit Class FrmReportDesigner
         For Each msg As PrintMessage In PrintDoc.Messages
             If msg.Warning Then LstWarnings.Items.Add(msg.Text, 2) Else LstWarnings.Items.Add(msg.Text, 1)
         Next
+        ' Mono's preview shows a print-status window that keeps the keyboard after it hides.
+        Me.Focus()
     End Sub
 #End Region
 #Region "Toolbar Items"
