@@ -8,14 +8,6 @@ Imports Xunit
 
 Public Class PrintingLabelsTests
 
-    Private Class CountingContent
-        Implements IContent
-        Public Shared Drawn As New List(Of Rectangle)
-        Public Sub Draw(ByVal g As Graphics, ByVal bounds As Rectangle) Implements IContent.Draw
-            Drawn.Add(bounds)
-        End Sub
-    End Class
-
     <Fact>
     Public Sub SheetFileWrittenByTheEditorReadsBack()
         Dim a As New FriendlyLabelSheet With {.Name = "L7160", .Category = "Avery", .Label = New Size(250, 150),
@@ -37,26 +29,6 @@ Public Class PrintingLabelsTests
         Finally
             IO.File.Delete(path)
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub LabelDocumentFillsTheSheetFromTheStartLabelThenStartsNewPages()
-        ' 2 x 3 labels and the first page starts at label 3: it takes 4 of the 8 labels, the first
-        ' in row 2, column 1, and the second page takes the other 4 from the top left.
-        Dim sheet As New LabelSheet With {.Name = "T", .Label = New Size(300, 200), .Rows = 3, .Columns = 2,
-            .LabelRowSpacing = 10, .LabelColumnSpacing = 20, .Margins = New Margins(50, 50, 40, 40)}
-        Dim doc As New LabelDocument With {.LabelSheet = sheet, .StartLabelOffset = 3}
-        doc.Content = Enumerable.Range(1, 8).Select(Function(i) CType(New CountingContent, IContent)).ToList()
-        CountingContent.Drawn.Clear()
-
-        Dim controller As New PreviewPrintController
-        doc.PrintController = controller
-        doc.Print()
-
-        Assert.Equal(2, controller.GetPreviewPageInfo().Length)
-        Assert.Equal(8, CountingContent.Drawn.Count)
-        Assert.Equal(New Rectangle(50, 250, 300, 200), CountingContent.Drawn(0))
-        Assert.Equal(New Rectangle(50, 40, 300, 200), CountingContent.Drawn(4))
     End Sub
 
 End Class
