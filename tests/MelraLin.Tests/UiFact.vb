@@ -21,6 +21,20 @@ Public Class UiTestCase
 
     Private ReadOnly _sink As IMessageSink
 
+    <Runtime.InteropServices.DllImport("libc", EntryPoint:="_exit")>
+    Private Shared Sub ExitProcess(ByVal status As Integer)
+    End Sub
+
+    ''' <summary>
+    ''' At exit Mono 6.8 aborts the threads still running, which now and then fails an assertion and
+    ''' hangs in its crash report after every result is in: the test host ends at once instead.
+    ''' </summary>
+    Shared Sub New()
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() ExitProcess(Environment.ExitCode)
+        End If
+    End Sub
+
     <Obsolete("For the test runner's deserializer")>
     Public Sub New()
     End Sub
