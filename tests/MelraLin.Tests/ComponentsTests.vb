@@ -125,28 +125,18 @@ Public Class ComponentsTests
 
     <UiFact>
     Public Sub MapLinkHandsTheAddressToXdgOpen()
-        ' A logging xdg-open first on PATH records what the link opens; ExportTests puts its do-nothing
-        ' one on PATH once, so that is done first.
-        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(ExportTests).TypeHandle)
-        Dim bin As String = IO.Path.Combine(IO.Path.GetTempPath(), "melralin-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(bin)
-        Dim log As String = IO.Path.Combine(bin, "opened.txt")
-        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & log & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        IO.File.Delete(ExportTests.Opened)
         Dim home As New Address With {.Street = "Main", .Number = "1", .City = "Zwolle"}
-        Using menu As New OpenedLocalizeMenu With {.Addresses = New Contact With {.DefaultAddress = home}}, t As New Timer With {.Interval = 50}
-            ' The question whether to open the web page is answered Yes.
-            AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList().ForEach(Sub(f) f.DialogResult = DialogResult.Yes)
-            t.Start()
+        Using menu As New OpenedLocalizeMenu With {.Addresses = New Contact With {.DefaultAddress = home}}
             menu.Open()
-            menu.Items(0).PerformClick()
+            ' The question whether to open the web page is answered Yes.
+            FormsTests.Answer(AddressOf menu.Items(0).PerformClick, Sub(f) f.DialogResult = DialogResult.Yes)
         End Using
         Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until IO.File.Exists(log) OrElse sw.Elapsed.TotalSeconds > 10
+        Do Until IO.File.Exists(ExportTests.Opened) OrElse sw.Elapsed.TotalSeconds > 10
             Threading.Thread.Sleep(20)
         Loop
-        Assert.Contains("Main%201%2C%20Zwolle", IO.File.ReadAllText(log))
+        Assert.Contains("Main%201%2C%20Zwolle", IO.File.ReadAllText(ExportTests.Opened))
     End Sub
 
 End Class

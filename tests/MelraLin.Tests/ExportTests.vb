@@ -10,10 +10,13 @@ Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 Public Class ExportTests
 
+    ''' <summary>What the program handed to xdg-open, a line each.</summary>
+    Friend Shared ReadOnly Opened As String = Path.Combine(NewFolder(), "opened.txt")
+
     Shared Sub New()
-        ' Opening the written file or folder finds a do-nothing xdg-open.
+        ' Opening the written file or folder, or a link, finds an xdg-open that only writes down what it got.
         Dim bin = NewFolder()
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & Opened & "'" & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         UI.Common.CountryInfo.Connection.DatabaseLocation = Path.Combine(NewFolder(), "CountryInfo.db")
