@@ -47,6 +47,8 @@ Public Class FrmMain
         ' The page-range option is off, so the whole document is always printed.
         Dim dlgPrint As New PrintDialog() With {.UseEXDialog = True, .AllowSomePages = False, .Document = DocLabel}
         If dlgPrint.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' Not through the preview's controller, which stays on the document: on the printer.
+            DocLabel.PrintController = New System.Drawing.Printing.StandardPrintController
             DocLabel.Print()
         End If
     End Sub

@@ -145,6 +145,7 @@ Public Class DialogsTests
             Run(frm, "LstCategories_AfterLabelEdit", frm.LstCategories, New LabelEditEventArgs(0, "Green"))
             Prop(frm, "Category").SetValue(frm, frm.LstCategories.Items(1).Tag)
             AnswerYes(Sub() Run(frm, "DeleteCategory"))
+            Assert.Equal("1", frm.StaCategoryCount.Text)
             Run(frm, "SaveCategories")
         End Using
         Assert.Equal({"Green"}, New CategoryManager().GetCategories().Select(Function(c) c.Name).ToArray())

@@ -8,8 +8,8 @@ Imports Xunit
 
 Public Class PrintingLabelsTests
 
-    <Fact>
-    Public Sub SheetFileWrittenByTheEditorReadsBack()
+    <UiFact>
+    Public Sub SheetFileWrittenByTheEditorReadsBackAndTheEditorPrintsASheet()
         Dim a As New FriendlyLabelSheet With {.Name = "L7160", .Category = "Avery", .Label = New Size(250, 150),
             .Rows = 7, .Columns = 3, .LabelRowSpacing = 0, .LabelColumnSpacing = 10, .PageMargins = New Margins(28, 28, 60, 60)}
         Dim b As New FriendlyLabelSheet With {.Name = "D100", .Category = "DECAdry", .Label = New Size(300, 100),
@@ -29,6 +29,16 @@ Public Class PrintingLabelsTests
         Finally
             IO.File.Delete(path)
         End Try
+
+        ' Printed as in the editor: after its preview has shown a new sheet's test page.
+        Using editor As New FrmMain
+            editor.Show()
+            editor.TlbMainAddNewLabel.PerformClick()
+            editor.Refresh()
+            Dim since As DateTime = DateTime.UtcNow.AddSeconds(-1)
+            PrintingTests.AnsweringDialogs(AddressOf editor.Print)
+            Assert.True(PrintingTests.Printed(since, "8"))
+        End Using
     End Sub
 
 End Class

@@ -36,7 +36,7 @@ Public Class PrintingTests
 
     ' Runs action while a timer answers the modal dialogs it opens: a file dialog gets the file
     ' name, then the accept button is clicked.
-    Private Shared Sub AnsweringDialogs(ByVal action As Action, Optional ByVal fileName As String = Nothing)
+    Friend Shared Sub AnsweringDialogs(ByVal action As Action, Optional ByVal fileName As String = Nothing)
         Dim answered As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 300}
             AddHandler t.Tick, Sub()
@@ -59,7 +59,7 @@ Public Class PrintingTests
     End Function
 
     ' Whether a PDF the queue wrote after since holds every expected word (waits up to 30 s).
-    Private Shared Function Printed(ByVal since As DateTime, ByVal ParamArray expected As String()) As Boolean
+    Friend Shared Function Printed(ByVal since As DateTime, ByVal ParamArray expected As String()) As Boolean
         For attempt As Integer = 1 To 60
             For Each pdf In New DirectoryInfo(PdfFolder).GetFiles("*.pdf").Where(Function(f) f.LastWriteTimeUtc >= since)
                 Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})

@@ -103,6 +103,7 @@ Public Class FrmCategoryManager
                 GetCategoryRow(Category).Remove()
                 ' Removed by reference: new, unsaved categories all have Id 0 and compare equal.
                 CType(Categories, IList(Of Category)).RemoveAt(Categories.ToList().FindIndex(Function(c As Category) c Is Category))
+                StaCategoryCount.Text = Categories.Count
                 Category = Nothing
                 RefreshToolBarState()
             End If

@@ -153,6 +153,7 @@ Public Class FrmIconManager
                 'Remove from the collection
                 ' Removed by reference: new, unsaved icons all have Id 0 and compare equal.
                 CType(Icons, IList(Of Icon)).RemoveAt(Icons.ToList().FindIndex(Function(i As Icon) i Is IconEntityBase))
+                StaIconCount.Text = Icons.Count
                 IconEntityBase = Nothing
                 RefreshToolBarState()
             End If
