@@ -92,7 +92,12 @@ Public Class ComponentsTests
         Dim groups As New GroupManager()
         Dim root As New Directory With {.Name = "Friends"}
         groups.Save(root)
-        groups.Save(New ContactGroup With {.Name = "Close", .ParentId = root.Id})
+        Dim close As New ContactGroup With {.Name = "Close", .ParentId = root.Id, .EnableRulesFilter = True}
+        close.Critiria.Add(New Critirea(Of String) With {.Operator = Operators.LIKE, .SingleValue = "J%"})
+        close.Critiria(0).Field(Of Contact, String)(Function(x) x.Lastname)
+        groups.Save(close)
+        Dim family As New Directory With {.Name = "Family"}
+        groups.Save(family)
         groups.Save(New CompanyGroup With {.Name = "Suppliers"})
 
         Using pan As New UI.Panels.App.PanTreeView(Nothing, Nothing)
@@ -113,6 +118,25 @@ Public Class ComponentsTests
             rename("Old friends")
             rename("")
             Assert.Equal("Old friends", groups.GetGroup(root.Id).Name)
+
+            ' The group's form turns its tag filter on after the tree was loaded. Its menu is
+            ' opened (which lists its members), then it is renamed and moved in the tree: only
+            ' the name and the parent change in the book.
+            Dim edited = CType(groups.GetGroup(close.Id), ContactGroup)
+            edited.EnableTagFilter = True
+            groups.Save(edited)
+            tree.SelectedNode = friends.Nodes(0)
+            pan.CmsTreeview.Show(tree, Point.Empty)
+            pan.CmsTreeview.Close()
+            friends.Nodes(0).BeginEdit()
+            tree.Controls.OfType(Of TextBox).Single.Text = "Closest"
+            friends.Nodes(0).EndEdit(False)
+            Dim moved As TreeNode = friends.Nodes(0)
+            tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Family")
+            GetType(UI.Panels.App.PanTreeView).GetMethod("TreGroups_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(pan, {tree, New DragEventArgs(New DataObject(moved), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+            Dim stored = CType(groups.GetGroup(close.Id), ContactGroup)
+            Assert.Equal({"Closest", CStr(family.Id), "True", "Lastname"}, {stored.Name, CStr(stored.ParentId), CStr(stored.EnableTagFilter), stored.Critiria.Single.Field()})
         End Using
     End Sub
 

@@ -232,8 +232,10 @@ Public Class PanTreeView
 
                 groupManager = New GroupManager
                 ' Moving the node only changes the view. The new ParentId is persisted here, and 0
-                ' marks a root group as in AddGroup.
-                groupManager.Save(group)
+                ' marks a root group as in AddGroup. It goes on the book's copy, as in a rename.
+                Dim stored As Group = groupManager.GetGroup(group.Id)
+                stored.ParentId = group.ParentId
+                groupManager.Save(stored)
 
                 ' Make the dropped node be visible and selected
                 nodeDragged.EnsureVisible()
@@ -364,7 +366,11 @@ Public Class PanTreeView
             e.CancelEdit = True
         Else
             CType(e.Node.Tag, Group).Name = e.Label
-            Call New GroupManager().Save(CType(e.Node.Tag, Group))
+            ' The book's copy is saved: the node's was read before any form's edits, and a query
+            ' for its members rewrites its rules.
+            Dim stored As Group = New GroupManager().GetGroup(CType(e.Node.Tag, Group).Id)
+            stored.Name = e.Label
+            Call New GroupManager().Save(stored)
         End If
     End Sub
 
