@@ -61,15 +61,29 @@ Public Class ImportTests
         Dim table As DataTable = parser.ParseCsv()
         Assert.Equal({2L}, malformed)
 
-        Using frm As New UI.Import.CSV.Forms.FrmCsvImport
+        Using frm As New UI.Import.CSV.Forms.FrmCsvImport With {.Width = 400}
             frm.Show()
             frm.MatchingDataGrid1.DataSource = table
             Application.DoEvents()
             Dim selectors As DataGridView = frm.MatchingDataGrid1.Controls.OfType(Of DataGridView).Single(Function(x) x.Name = "DgvColumns")
             Dim fields As String() = {"Firstname", "Lastname", "BirthDate", "Gender", "Nationality"}
-            For i As Integer = 0 To fields.Length - 1
+            ' The last field is picked in its selector's list, as a user does, and stays in edit:
+            ' it counts at once, and opening a file again (Clear, then the new table) keeps working.
+            Dim choose = Sub(i As Integer)
+                             selectors.CurrentCell = selectors.Rows(0).Cells(i)
+                             selectors.BeginEdit(True)
+                             CType(selectors.EditingControl, ComboBox).SelectedItem = UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(fields(i))
+                         End Sub
+            choose(0)
+            frm.MatchingDataGrid1.Clear()
+            frm.MatchingDataGrid1.DataSource = table.Copy()
+            For i As Integer = 0 To fields.Length - 2
                 selectors.Rows(0).Cells(i).Value = UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(fields(i))
             Next
+            choose(fields.Length - 1)
+            ' The selectors scrolled to the last column; the data below scrolled with them.
+            Dim data As DataGridView = frm.MatchingDataGrid1.Controls.OfType(Of DataGridView).Single(Function(x) x.Name = "DgvData")
+            Assert.Equal(Tuple.Create(selectors.GetColumnDisplayRectangle(4, True).X, 0), Tuple.Create(data.GetColumnDisplayRectangle(4, True).X, data.GetColumnDisplayRectangle(0, True).Width))
             frm.TlbCsvInsert.Enabled = True
             frm.TlbCsvInsert.PerformClick()
         End Using

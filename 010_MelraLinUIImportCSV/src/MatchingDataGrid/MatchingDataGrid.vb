@@ -62,10 +62,10 @@ Public Class MatchingDataGrid
                                                End Sub
 
         AddHandler DgvColumns.Scroll, Sub(sender As Object, e As ScrollEventArgs)
-                                          DgvData.HorizontalScrollingOffset = e.NewValue
+                                          ScrollAlong(DgvData, DgvColumns.HorizontalScrollingOffset)
                                       End Sub
         AddHandler DgvData.Scroll, Sub(sender As Object, e As ScrollEventArgs)
-                                       DgvColumns.HorizontalScrollingOffset = e.NewValue
+                                       ScrollAlong(DgvColumns, DgvData.HorizontalScrollingOffset)
                                    End Sub
 
         AddHandler DgvColumns.RowHeadersWidthChanged, Sub()
@@ -162,13 +162,31 @@ Public Class MatchingDataGrid
     End Sub
 
     Private Sub ClearColumns()
+        ' The selector in edit is left first: clearing the columns under it throws.
+        DgvColumns.CurrentCell = Nothing
         DgvColumns.Columns.Clear()
     End Sub
 
     Public Sub Clear()
         ' Both grids lose their columns, but _datatable and fieldNameDict are kept.
-        DgvColumns.Columns.Clear()
+        ClearColumns()
         DgvData.Columns.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Scrolls grid sideways to offset, where the other grid now stands. Scroll is also raised for
+    ''' a vertical scroll, so the offset is read from the grid, not from the event. Under Mono the
+    ''' HorizontalScrollingOffset setter only stores the value: the grid's own scroll-bar handler
+    ''' moves it there.
+    ''' </summary>
+    Private Shared Sub ScrollAlong(ByVal grid As DataGridView, ByVal offset As Integer)
+        If grid.HorizontalScrollingOffset = offset Then Exit Sub
+        grid.HorizontalScrollingOffset = offset
+        For Each bar As HScrollBar In grid.Controls.OfType(Of HScrollBar)
+            bar.Value = Math.Min(offset, bar.Maximum)
+        Next
+        Dim onScroll = GetType(DataGridView).GetMethod("OnHScrollBarScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        If onScroll IsNot Nothing Then onScroll.Invoke(grid, {grid, New ScrollEventArgs(ScrollEventType.ThumbPosition, offset)})
     End Sub
 
     Private Function GetUnusedFields() As IEnumerable(Of String)
@@ -327,7 +345,13 @@ Public Class MatchingDataGrid
     Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object,
                                                     ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) _
                                                     Handles DgvColumns.EditingControlShowing
+        ' A field chosen in a selector counts at once, not only when the cell is left.
+        RemoveHandler CType(e.Control, ComboBox).SelectedIndexChanged, AddressOf SelectorChosen
+        AddHandler CType(e.Control, ComboBox).SelectedIndexChanged, AddressOf SelectorChosen
+    End Sub
 
+    Private Sub SelectorChosen(ByVal sender As Object, ByVal e As EventArgs)
+        DgvColumns.CommitEdit(DataGridViewDataErrorContexts.Commit)
     End Sub
 
     Private Sub DgvColumns_CellValueChanged(ByVal sender As Object,
