@@ -149,6 +149,15 @@ Public Class DialogsTests
             Run(frm, "SaveCategories")
         End Using
         Assert.Equal({"Green"}, New CategoryManager().GetCategories().Select(Function(c) c.Name).ToArray())
+
+        For Each name In {"Star", "Moon"}
+            Call New IconManager().Save(New Domain.Entities.Icon With {.Name = name, .Icon = New Bitmap(16, 16)})
+        Next
+        Using frm As New Managers.FrmIconManager()
+            Prop(frm, "IconEntityBase").SetValue(frm, frm.LstIcons.Items(0).Tag)
+            AnswerYes(Sub() Run(frm, "DeleteIcon"))
+            Assert.Equal("1", frm.StaIconCount.Text)
+        End Using
     End Sub
 
     <UiFact>
