@@ -133,8 +133,7 @@ Public Class ComponentsTests
             friends.Nodes(0).EndEdit(False)
             Dim moved As TreeNode = friends.Nodes(0)
             tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Family")
-            GetType(UI.Panels.App.PanTreeView).GetMethod("TreGroups_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-                Invoke(pan, {tree, New DragEventArgs(New DataObject(moved), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+            DialogsTests.Run(pan, "TreGroups_DragDrop", tree, New DragEventArgs(New DataObject(moved), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
             Dim stored = CType(groups.GetGroup(close.Id), ContactGroup)
             Assert.Equal({"Closest", CStr(family.Id), "True", "Lastname"}, {stored.Name, CStr(stored.ParentId), CStr(stored.EnableTagFilter), stored.Critiria.Single.Field()})
         End Using

@@ -25,7 +25,7 @@ Public Class DialogsTests
         BLL.Database.Settings.DatabaseLocation = path
     End Sub
 
-    Private Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+    Friend Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Dim m As MethodInfo = target.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
             First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
         Return m.Invoke(target, args)
