@@ -177,16 +177,17 @@ Public Class MatchingDataGrid
     ''' Scrolls grid sideways to offset, where the other grid now stands. Scroll is also raised for
     ''' a vertical scroll, so the offset is read from the grid, not from the event. Under Mono the
     ''' HorizontalScrollingOffset setter only stores the value: the grid's own scroll-bar handler
-    ''' moves it there.
+    ''' (OnScrollBar, found once) moves it there.
     ''' </summary>
+    Private Shared ReadOnly OnScrollBar As Reflection.MethodInfo = GetType(DataGridView).GetMethod("OnHScrollBarScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
     Private Shared Sub ScrollAlong(ByVal grid As DataGridView, ByVal offset As Integer)
         If grid.HorizontalScrollingOffset = offset Then Exit Sub
         grid.HorizontalScrollingOffset = offset
         For Each bar As HScrollBar In grid.Controls.OfType(Of HScrollBar)
             bar.Value = Math.Min(offset, bar.Maximum)
         Next
-        Dim onScroll = GetType(DataGridView).GetMethod("OnHScrollBarScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        If onScroll IsNot Nothing Then onScroll.Invoke(grid, {grid, New ScrollEventArgs(ScrollEventType.ThumbPosition, offset)})
+        If OnScrollBar IsNot Nothing Then OnScrollBar.Invoke(grid, {grid, New ScrollEventArgs(ScrollEventType.ThumbPosition, offset)})
     End Sub
 
     Private Function GetUnusedFields() As IEnumerable(Of String)
