@@ -67,14 +67,21 @@ Public Class ImportTests
             Application.DoEvents()
             Dim selectors As DataGridView = frm.MatchingDataGrid1.Controls.OfType(Of DataGridView).Single(Function(x) x.Name = "DgvColumns")
             Dim fields As String() = {"Firstname", "Lastname", "BirthDate", "Gender", "Nationality"}
+            Dim data As DataGridView = frm.MatchingDataGrid1.Controls.OfType(Of DataGridView).Single(Function(x) x.Name = "DgvData")
             ' The last field is picked in its selector's list, as a user does, and stays in edit:
-            ' it counts at once, and opening a file again (Clear, then the new table) keeps working.
+            ' it counts at once, and opening a file again (Clear, then the new table) keeps working,
+            ' also a narrower file while the grids stand scrolled to the right.
             Dim choose = Sub(i As Integer)
                              selectors.CurrentCell = selectors.Rows(0).Cells(i)
                              selectors.BeginEdit(True)
                              CType(selectors.EditingControl, ComboBox).SelectedItem = UI.Common.Helpers.EntityHelper.GetLocalizedEntityString(fields(i))
                          End Sub
-            choose(0)
+            choose(fields.Length - 1)
+            frm.MatchingDataGrid1.Clear()
+            frm.MatchingDataGrid1.DataSource = table.DefaultView.ToTable(False, table.Columns(0).ColumnName)
+            For Each grid As DataGridView In {selectors, data}
+                grid.DrawToBitmap(New Bitmap(grid.Width, grid.Height), grid.ClientRectangle)
+            Next
             frm.MatchingDataGrid1.Clear()
             frm.MatchingDataGrid1.DataSource = table.Copy()
             For i As Integer = 0 To fields.Length - 2
@@ -82,7 +89,6 @@ Public Class ImportTests
             Next
             choose(fields.Length - 1)
             ' The selectors scrolled to the last column; the data below scrolled with them.
-            Dim data As DataGridView = frm.MatchingDataGrid1.Controls.OfType(Of DataGridView).Single(Function(x) x.Name = "DgvData")
             Assert.Equal(Tuple.Create(selectors.GetColumnDisplayRectangle(4, True).X, 0), Tuple.Create(data.GetColumnDisplayRectangle(4, True).X, data.GetColumnDisplayRectangle(0, True).Width))
             frm.TlbCsvInsert.Enabled = True
             frm.TlbCsvInsert.PerformClick()

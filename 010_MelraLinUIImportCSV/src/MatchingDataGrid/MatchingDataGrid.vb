@@ -162,8 +162,11 @@ Public Class MatchingDataGrid
     End Sub
 
     Private Sub ClearColumns()
-        ' The selector in edit is left first: clearing the columns under it throws.
+        ' The selector in edit is left first: clearing the columns under it throws. The grids go
+        ' back to their first column too (the data follows through its Scroll handler): under Mono
+        ' a grid keeps the first column it shows through Columns.Clear, and paints columns that are gone.
         DgvColumns.CurrentCell = Nothing
+        ScrollAlong(DgvColumns, 0)
         DgvColumns.Columns.Clear()
     End Sub
 
