@@ -156,10 +156,13 @@ Public Class ComponentsTests
             FormsTests.Answer(AddressOf menu.Items(0).PerformClick, Sub(f) f.DialogResult = DialogResult.Yes)
         End Using
         Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until IO.File.Exists(ExportTests.Opened) OrElse sw.Elapsed.TotalSeconds > 10
+        ' The logging xdg-open creates the file before its line is in it: wait for the whole line.
+        Dim logged As String = ""
+        Do Until logged.EndsWith(vbLf) OrElse sw.Elapsed.TotalSeconds > 10
             Threading.Thread.Sleep(20)
+            If IO.File.Exists(ExportTests.Opened) Then logged = IO.File.ReadAllText(ExportTests.Opened)
         Loop
-        Assert.Contains("Main%201%2C%20Zwolle", IO.File.ReadAllText(ExportTests.Opened))
+        Assert.Contains("Main%201%2C%20Zwolle", logged)
     End Sub
 
 End Class
