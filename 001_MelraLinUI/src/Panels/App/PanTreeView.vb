@@ -368,9 +368,10 @@ Public Class PanTreeView
             CType(e.Node.Tag, Group).Name = e.Label
             ' The book's copy is saved: the node's was read before any form's edits, and a query
             ' for its members rewrites its rules.
-            Dim stored As Group = New GroupManager().GetGroup(CType(e.Node.Tag, Group).Id)
+            Dim groups As New GroupManager()
+            Dim stored As Group = groups.GetGroup(CType(e.Node.Tag, Group).Id)
             stored.Name = e.Label
-            Call New GroupManager().Save(stored)
+            groups.Save(stored)
         End If
     End Sub
 
