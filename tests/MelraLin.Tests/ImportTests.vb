@@ -10,6 +10,10 @@ Imports Xunit
 ''' </summary>
 Public Class ImportTests
 
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XSetInputFocus(ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    End Function
+
     Private Shared Function NewBook() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "melralin-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
@@ -91,7 +95,29 @@ Public Class ImportTests
             ' The selectors scrolled to the last column; the data below scrolled with them.
             Assert.Equal(Tuple.Create(selectors.GetColumnDisplayRectangle(4, True).X, 0), Tuple.Create(data.GetColumnDisplayRectangle(4, True).X, data.GetColumnDisplayRectangle(0, True).Width))
             frm.TlbCsvInsert.Enabled = True
-            frm.TlbCsvInsert.PerformClick()
+            ' As in the program, the import form is modal and the active form (Mono reads that from the
+            ' X input focus, which a click gives it; here it is set by hand) while the worker ends: the
+            ' progress box and then the import form close, or the watch ends the dialogs after 20 s.
+            frm.Hide()
+            Dim closed As Boolean = True
+            Using click As New Windows.Forms.Timer With {.Interval = 50}, watch As New Windows.Forms.Timer With {.Interval = 20000}
+                AddHandler click.Tick, Sub()
+                                           click.Stop()
+                                           frm.Enabled = True ' ShowDialog disables the forms already open, this one too
+                                           XSetInputFocus(CType(GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("DisplayHandle", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), IntPtr), frm.Handle, 0, IntPtr.Zero)
+                                           frm.TlbCsvInsert.PerformClick()
+                                       End Sub
+                AddHandler watch.Tick, Sub()
+                                           closed = False
+                                           For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                               f.DialogResult = DialogResult.Abort
+                                           Next
+                                       End Sub
+                click.Start()
+                watch.Start()
+                frm.ShowDialog()
+            End Using
+            Assert.True(closed)
         End Using
 
         Dim saved = New ContactManager().GetContacts().Select(Function(x) New ContactManager().GetContact(x.Id)).OrderBy(Function(x) x.Lastname).ToList()

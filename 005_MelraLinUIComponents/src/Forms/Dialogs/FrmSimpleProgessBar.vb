@@ -34,10 +34,14 @@ Public Class FrmSimpleProgessBar
     ''' <summary>
     ''' A worker may end before ShowDialog has shown the form (Mono pumps its messages while
     ''' showing); such a Close is kept and done once the form is shown.
+    ''' The dialog ends on its DialogResult, not on a WM_CLOSE: Mono drops that message while another
+    ''' modal form (the caller's, clicked just before) is still the active one. Hide gives up the
+    ''' activation at once, so that the caller can close its own form next.
     ''' </summary>
     Public Shadows Sub Close()
         If Visible AndAlso IsHandleCreated Then
-            MyBase.Close()
+            DialogResult = DialogResult.OK
+            Hide()
         Else
             _closeRequested = True
         End If
@@ -45,7 +49,7 @@ Public Class FrmSimpleProgessBar
 
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
-        If _closeRequested Then MyBase.Close()
+        If _closeRequested Then Close()
     End Sub
 
     Public Property Progress As Integer
