@@ -31,8 +31,9 @@ Namespace Controls.ContextMenus
             MnuAddTags = New ToolStripMenuItem(CommonLanguage.TagsContextMenuAddTags, BitmapResource.tag_lightning2)
             MnuRemoveAllTags = New ToolStripMenuItem(CommonLanguage.TagsContextMenuRemoveAllTags, BitmapResource.link_break)
             AddHandler MnuAddTags.Click, Sub()
-                                             Dim dialog As New FrmQuickAddTag With {.Entities = Entities}
-                                             dialog.ShowDialog()
+                                             Using dialog As New FrmQuickAddTag With {.Entities = Entities}
+                                                 dialog.ShowDialog()
+                                             End Using
                                          End Sub
 
             Me.Items.Add(MnuAddTags)
@@ -102,6 +103,7 @@ Namespace Controls.ContextMenus
                 Items.Add(none)
             End If
 
+            RemoveHandler MnuRemoveAllTags.Click, AddressOf TagClearItemsClicked
             AddHandler MnuRemoveAllTags.Click, AddressOf TagClearItemsClicked
 
         End Sub
