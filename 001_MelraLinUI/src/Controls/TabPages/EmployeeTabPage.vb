@@ -126,6 +126,7 @@ Namespace Controls.TabPages
 
             If EntityFormPool Is Nothing Then
                 empFrm.ShowDialog()
+                empFrm.Dispose()
             Else
                 empFrm.Show()
             End If
