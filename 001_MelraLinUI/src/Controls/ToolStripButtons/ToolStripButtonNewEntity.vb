@@ -72,6 +72,7 @@ Public Class ToolStripButtonNewEntity
             BrowseForEntityForm.SelectedEntity.Show()
 
         End If
+        BrowseForEntityForm.Dispose()
 
     End Sub
 	
