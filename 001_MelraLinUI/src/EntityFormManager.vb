@@ -97,6 +97,8 @@ Public Class EntityFormManager
         End If
         ' Handlers are attached on every call, whether the form was just created or reused
         ' from the pool.
+        RemoveHandler frm.EntitySaved, New MelraLin.UI.Forms.Entities.FrmEntity.EntitySavedEventHandler(AddressOf OnEntitySaved)
+        RemoveHandler frm.EntityDeleted, New MelraLin.UI.Forms.Entities.FrmEntity.EntityDeletedEventHandler(AddressOf OnEntityDeleted)
         AddHandler frm.EntitySaved, New MelraLin.UI.Forms.Entities.FrmEntity.EntitySavedEventHandler(AddressOf OnEntitySaved)
         AddHandler frm.EntityDeleted, New MelraLin.UI.Forms.Entities.FrmEntity.EntityDeletedEventHandler(AddressOf OnEntityDeleted)
         Return frm
