@@ -454,21 +454,26 @@ Public Class FrmMain
 
     Private _documentFullScreen As Boolean = False
 
+    Private _summaryHiddenBeforeFullScreen As Boolean = False
+
     Private Event DocumentFullScreenChanged(ByVal sender As Object, ByVal e As EventArgs)
 
     ''' <summary>
-    ''' Full screen hides the four side panels. Turning it off shows them again, with the tree view
-    ''' last, as at startup. The event keeps the toolbar toggle in step.
+    ''' Full screen hides the four side panels. Turning it off shows them again, the summary only if
+    ''' it was shown before full screen, with the tree view last, as at startup. The event keeps the
+    ''' toolbar toggle in step.
     ''' </summary>
     Private Property DocumentFullScreen As Boolean
         Get
             Return _documentFullScreen
         End Get
         Set(ByVal value As Boolean)
+            Dim wasFullScreen As Boolean = _documentFullScreen
             _documentFullScreen = value
 
             If _documentFullScreen Then
 
+                If Not wasFullScreen Then _summaryHiddenBeforeFullScreen = DockSummary.IsHidden
                 DockSummary.Hide()
                 DockTreeview.Hide()
                 DockCats.Hide()
@@ -476,7 +481,7 @@ Public Class FrmMain
 
             Else
 
-                DockSummary.Show()
+                If wasFullScreen AndAlso Not _summaryHiddenBeforeFullScreen Then DockSummary.Show()
                 DockTags.Show()
                 DockCats.Show()
                 DockTreeview.Show()
