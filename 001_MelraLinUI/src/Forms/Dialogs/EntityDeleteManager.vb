@@ -53,7 +53,9 @@ Public Class EntityDeleteManager(Of T As EntityBase)
 
         frmDelete = New FrmDeleteMultiple(dels)
         ' Only a Yes result deletes. No, Cancel or closing the dialog all raise Canceled instead.
-        If (frmDelete.ShowDialog() = System.Windows.Forms.DialogResult.Yes) Then
+        Dim result As System.Windows.Forms.DialogResult = frmDelete.ShowDialog()
+        frmDelete.Dispose()
+        If (result = System.Windows.Forms.DialogResult.Yes) Then
             OnBeforeDelete()
             BLL.Delete(Entities)
             ' This is reached only if BLL.Delete returns without throwing, so an exception leaves
