@@ -251,6 +251,24 @@ Public Class FrmQuickSearch
 
 #Region "ViewSearch"
 
+    ''' <summary>
+    ''' Lowers the text, matches its characters literally and turns "%" into the "*" wildcard.
+    ''' </summary>
+    Private Shared Function ToLikePattern(ByVal input As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each ch As Char In input.ToLower()
+            Select Case ch
+                Case "["c, "?"c, "#"c, "*"c
+                    sb.Append("["c).Append(ch).Append("]"c)
+                Case "%"c
+                    sb.Append("*"c)
+                Case Else
+                    sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
+
     Private Sub GenerateViewSearch()
         If Me.TabSearch.SelectedTab Is Me.TabSearchContacts Then
             GenerateContactViewSearch()
@@ -272,17 +290,17 @@ Public Class FrmQuickSearch
             ' SQL wildcards. For example "Sch%" becomes "sch*" and matches "Schmidt". Without a
             ' wildcard only an exact name matches. Contacts with no first name are excluded.
             query = query.Where(Function(x) x.Firstname IsNot Nothing AndAlso _
-                     x.Firstname.ToLower() Like Me.TxtContactsFirstname.Text.ToLower().Replace("%", "*"))
+                     x.Firstname.ToLower() Like ToLikePattern(Me.TxtContactsFirstname.Text))
         End If
 
         If Not String.IsNullOrWhiteSpace(Me.TxtContactsMiddlename.Text) Then
             query = query.Where(Function(x) x.Middlename IsNot Nothing AndAlso _
-                     x.Middlename.ToLower() Like Me.TxtContactsMiddlename.Text.ToLower().Replace("%", "*"))
+                     x.Middlename.ToLower() Like ToLikePattern(Me.TxtContactsMiddlename.Text))
         End If
 
         If Not String.IsNullOrWhiteSpace(Me.TxtContactsLastname.Text) Then
             query = query.Where(Function(x) x.Lastname IsNot Nothing AndAlso _
-                     x.Lastname.ToLower() Like Me.TxtContactsLastname.Text.ToLower().Replace("%", "*"))
+                     x.Lastname.ToLower() Like ToLikePattern(Me.TxtContactsLastname.Text))
         End If
 
         ' ToList evaluates the deferred Where filters now, while the text boxes still hold the
@@ -299,12 +317,12 @@ Public Class FrmQuickSearch
 
         If Not String.IsNullOrWhiteSpace(Me.TxtCompanyName.Text) Then
             query = query.Where(Function(x) x.Name IsNot Nothing AndAlso _
-                 x.Name.ToLower() Like Me.TxtCompanyName.Text.ToLower().Replace("%", "*"))
+                 x.Name.ToLower() Like ToLikePattern(Me.TxtCompanyName.Text))
         End If
 
         If Not String.IsNullOrWhiteSpace(Me.TxtCompanyBranche.Text) Then
             query = query.Where(Function(x) x.Branche IsNot Nothing AndAlso _
-                 x.Branche.ToLower() Like Me.TxtCompanyBranche.Text.ToLower().Replace("%", "*"))
+                 x.Branche.ToLower() Like ToLikePattern(Me.TxtCompanyBranche.Text))
         End If
 
         Dim view = EntityPanelPool.NewEntityList(Of Company)(query.ToList, BLL.Settings.ColumnSettings.CompanyDefaults, String.Format(CommonLanguage.QuickSearchViewTitle, pool.Text))
