@@ -310,8 +310,9 @@ Partial Public Class FrmCompany
 
     Private Sub TlbEntityBaseCategory_EditCategoriesButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles TlbEntityBaseCategory.EditCategoriesButtonClicked
 
-        Dim frm As New FrmCategoryManager
-        frm.ShowDialog()
+        Using frm As New FrmCategoryManager
+            frm.ShowDialog()
+        End Using
 
     End Sub
 
