@@ -92,6 +92,11 @@ Public Class FrmContactGroup
         ChkEnableCustomView.Checked = ContactGroup.EnableCustomView
         ChkEnableRules.Checked = ContactGroup.EnableRulesFilter
         ChkEnableTagFilter.Checked = ContactGroup.EnableTagFilter
+        CntCategoryEditor.Enabled = ChkEnableCategoryFilter.Checked
+        CntColumnEditor.Enabled = ChkEnableCustomView.Checked
+        CntSortEditor.Enabled = ChkEnableCustomView.Checked
+        CntCriteriaManager.Enabled = ChkEnableRules.Checked
+        CntTagEditor.Enabled = ChkEnableTagFilter.Checked
 
         CntSortEditor.Columnable = ContactGroup
 
