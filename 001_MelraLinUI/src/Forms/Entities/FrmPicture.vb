@@ -166,16 +166,17 @@ Public Class FrmPicture
             Exit Sub
         End If
 
-        Dim frm As New UI.Components.PictureEditor.FrmPictureEditor(Picture.Picture)
+        Using frm As New UI.Components.PictureEditor.FrmPictureEditor(Picture.Picture)
 
-        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' The image is replaced only when the editor returns OK with a result, and the picture
-            ' tab is then shown.
-            If Not frm.PictureDestination Is Nothing Then
-                Picture.Picture = frm.PictureDestination
-                Me.TabEnitity.SelectedTab = Me.TabEntityBasePicture
+            If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' The image is replaced only when the editor returns OK with a result, and the picture
+                ' tab is then shown.
+                If Not frm.PictureDestination Is Nothing Then
+                    Picture.Picture = frm.PictureDestination
+                    Me.TabEnitity.SelectedTab = Me.TabEntityBasePicture
+                End If
             End If
-        End If
+        End Using
     End Sub
 
 #End Region
