@@ -93,6 +93,11 @@ Public Class FrmColumnSettings
         RefreshColumns()
     End Sub
 
+    Private Sub FrmColumnSettings_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler CType(MelraLin.BLL.Settings.ColumnSettings.ContactDefaults, MelraLin.Domain.Validate.IDirty).DirtyStateChanged, AddressOf DirtyStateChanged
+        RemoveHandler CType(MelraLin.BLL.Settings.ColumnSettings.CompanyDefaults, MelraLin.Domain.Validate.IDirty).DirtyStateChanged, AddressOf DirtyStateChanged
+    End Sub
+
 #End Region
 
 
