@@ -116,6 +116,7 @@ Public Class FrmAddressbookSettings
         If bmp Is Nothing Then Exit Sub
 
         If bmp.Width > LOGO_MAX_WIDTH Or bmp.Height > LOGO_MAX_HEIGHT Then
+            bmp.Dispose()
             If MessageBox.Show(String.Format(My.Resources.CommonLanguage.DatabaseSettingsLogoToBig, LOGO_MAX_WIDTH, LOGO_MAX_HEIGHT), My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.RetryCancel, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = DialogResult.Retry Then
                 ' Retry opens the file dialog again by recursion. Cancel keeps the previous logo.
                 BrowseLogo()
@@ -163,6 +164,7 @@ Public Class FrmAddressbookSettings
         Dim viewer As New PropertyViewer
         viewer.SelectedObject = New IO.FileInfo(MelraLin.BLL.Database.Settings.DatabaseLocation)
         viewer.ShowDialog()
+        viewer.Dispose()
     End Sub
 
     Private Sub BtnBrowseLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBrowseLogo.Click
@@ -196,6 +198,7 @@ Public Class FrmAddressbookSettings
     Private Sub BtnIntegrity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnIntegrity.Click
         Dim result As New FrmIntegrityCheck(MelraLin.BLL.Database.Utilities.IntegrityCheck())
         result.ShowDialog()
+        result.Dispose()
     End Sub
 
 #End Region
