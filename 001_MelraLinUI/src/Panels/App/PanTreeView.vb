@@ -474,6 +474,7 @@ Public Class PanTreeView
         If groupBrowser.DialogResult = Windows.Forms.DialogResult.OK Then
             AddGroup(groupBrowser.SelectedGroup, selectedNode)
         End If
+        groupBrowser.Dispose()
 
     End Sub
 
@@ -513,6 +514,7 @@ Public Class PanTreeView
         End If
 
         mailDialog.ShowDialog()
+        mailDialog.Dispose()
 
     End Sub
 
