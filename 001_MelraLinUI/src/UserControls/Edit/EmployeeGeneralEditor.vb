@@ -85,13 +85,14 @@ Public Class EmployeeGeneralEditor
 
     Private Sub BtnContactNew_Click(sender As Object, e As EventArgs) Handles BtnContactNew.Click
         'Create the form
-        Dim contactForm As New FrmContact()
-        AddHandler contactForm.EntitySaved, (Sub() Employee.Contact = contactForm.Contact)
-        'On delete Make Nothing if is
-        AddHandler contactForm.EntityBeforeDelete, (Sub() Employee.Contact = Nothing)
-        ' ShowDialog blocks, so the save and delete handlers have already run when LoadJob
-        ' refreshes.
-        contactForm.ShowDialog()
+        Using contactForm As New FrmContact()
+            AddHandler contactForm.EntitySaved, (Sub() Employee.Contact = contactForm.Contact)
+            'On delete Make Nothing if is
+            AddHandler contactForm.EntityBeforeDelete, (Sub() Employee.Contact = Nothing)
+            ' ShowDialog blocks, so the save and delete handlers have already run when LoadJob
+            ' refreshes.
+            contactForm.ShowDialog()
+        End Using
         LoadJob()
     End Sub
 
@@ -99,11 +100,12 @@ Public Class EmployeeGeneralEditor
         ' A double-click on the placeholder opens nothing.
         If Employee.Contact Is Nothing Then Return
         'Create the form
-        Dim contactForm As New FrmContact(Employee.Contact)
-        AddHandler contactForm.EntitySaved, (Sub() Employee.Contact = contactForm.Contact)
-        'On delete Make Nothing if is
-        AddHandler contactForm.EntityBeforeDelete, (Sub() Employee.Contact = Nothing)
-        contactForm.ShowDialog()
+        Using contactForm As New FrmContact(Employee.Contact)
+            AddHandler contactForm.EntitySaved, (Sub() Employee.Contact = contactForm.Contact)
+            'On delete Make Nothing if is
+            AddHandler contactForm.EntityBeforeDelete, (Sub() Employee.Contact = Nothing)
+            contactForm.ShowDialog()
+        End Using
         LoadJob()
     End Sub
 #End Region
