@@ -156,6 +156,7 @@ Public Class JobGeneralEditor
 
         'Show dialog
         fCompany.ShowDialog()
+        fCompany.Dispose()
 
         ' The dialog handlers only change Job.Company, so the name box is reloaded once the dialog
         ' closes.
@@ -192,6 +193,7 @@ Public Class JobGeneralEditor
 
             'Show dialog
             fCompany.ShowDialog()
+            fCompany.Dispose()
 
             'Load the job on this window
             LoadJob()
