@@ -105,6 +105,7 @@ Public Class OccupationContactEditor
                                                    LoadJob()
                                                End Sub
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 
