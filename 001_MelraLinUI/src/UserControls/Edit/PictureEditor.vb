@@ -156,16 +156,25 @@ Public Class PictureEditor
                                                  End Sub
             AddHandler pictureForm.EntityDeleted, AddressOf FrmPicture_EntityDeleted
             pictureForm.ShowDialog()
+            pictureForm.Dispose()
         End If
     End Sub
 
     Private Sub OpenPicturePropertyForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles LstPictures.DoubleClick, CmsPictureListOpen.Click
         ' Open the front to edit the item
         If LstPictures.GetSelectedEntities().Count = 1 Then
-            Dim pictureForm As New FrmPicture(LstPictures.GetSelectedEntities.ElementAtOrDefault(0))
+            ' The form swaps in a blank picture once it has deleted this one.
+            Dim opened As Picture = LstPictures.GetSelectedEntities.ElementAtOrDefault(0)
+            Dim pictureForm As New FrmPicture(opened)
             AddHandler pictureForm.EntitySaved, AddressOf FrmPicture_EntitySaved
-            AddHandler pictureForm.EntityBeforeDelete, AddressOf FrmPicture_BeforeDeleteSaved
+            AddHandler pictureForm.EntityDeleted, Sub()
+                                                       Me.LoadPictureList()
+                                                       If Me.Picture = opened Then
+                                                           Me.Picture = Nothing
+                                                       End If
+                                                   End Sub
             pictureForm.ShowDialog()
+            pictureForm.Dispose()
         End If
     End Sub
 
