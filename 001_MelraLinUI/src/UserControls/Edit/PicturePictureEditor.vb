@@ -79,18 +79,20 @@ Public Class PicturePictureEditor
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub PicturePictureEditor_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
-        ' Any exception here, including an unset Picture or an unreadable file, is dropped without
-        ' notice. FileName is already changed by the time the image is loaded.
+        ' Any exception here, including an unset Picture or an unreadable file, is reported to
+        ' the user. The image is loaded before FileName is changed.
         Try
+            'Load the image from memory so the source file is not kept open
+            Dim loaded As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(Me.GetFilename(e))))
 
             'Refresh values filename to default value : [PICTURE_ENTER_DRAGDROP_PREFIX + datetime in ticks]
             Picture.FileName = PICTURE_ENTER_DRAGDROP_PREFIX & Now.Ticks
 
             'Refresh value of the picture proper
-            Picture.Picture = Image.FromFile(Me.GetFilename(e))
+            Picture.Picture = loaded
 
         Catch ex As Exception
-            ' Do nothing
+            MessageBox.Show(ex.Message, My.Resources.CommonLanguage.MessageBoxMessage, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -168,6 +170,9 @@ Public Class PicturePictureEditor
             Me.TxtExtension.Text = Me.Picture.Extension
             Me.TxtSize.Text = String.Format("{0} X {1}", Me.Picture.Size.Width, Me.Picture.Size.Height)
             Me.PicPreview.Image = Me.Picture.Picture
+            Me.PicWarning.Visible = Me.Picture.Size.Width >= PICTURE_SIZE_WARNING _
+                                    Or _
+                                    Me.Picture.Size.Height >= PICTURE_SIZE_WARNING
         End If
     End Sub
 
@@ -176,8 +181,8 @@ Public Class PicturePictureEditor
         ' reach the display.
         If e.PropertyName = "Picture" Then
             Me.LoadPicture()
-            ' The warning is recomputed only here, when the picture object reports a new image,
-            ' not when the Picture property is replaced. It shows when either side reaches 300
+            ' The warning is recomputed here and in LoadPicture, so replacing the Picture property
+            ' updates it as well. It shows when either side reaches 300
             ' pixels, so 300 x 120 warns and 299 x 299 does not.
             Me.PicWarning.Visible = Me.Picture.Picture.Width >= PICTURE_SIZE_WARNING _
                                     Or _
