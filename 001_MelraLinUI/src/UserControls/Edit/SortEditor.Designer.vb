@@ -44,7 +44,7 @@ Partial Class SortEditor
         'TlpSorting
         '
         resources.ApplyResources(Me.TlpSorting, "TlpSorting")
-        Me.TlpSorting.Controls.Add(Me.CmbSortColumn, 0, 0)
+        Me.TlpSorting.Controls.Add(Me.CmbSortColumn, 1, 0)
         Me.TlpSorting.Controls.Add(Me.CmbSortOrder, 3, 0)
         Me.TlpSorting.Controls.Add(Me.LblSortColumn, 0, 0)
         Me.TlpSorting.Controls.Add(Me.Label1, 2, 0)
