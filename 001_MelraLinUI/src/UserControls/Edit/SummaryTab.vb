@@ -191,6 +191,8 @@ Namespace UserControls.Edit
             ' Assigning through the Entity property rather than the field also updates LstSummary
             ' and raises EntityChanged before LoadSummary rebuilds the tabs.
             AddHandler frm.EntitySaved, Sub()
+                                            ' A summary cleared meanwhile stays empty.
+                                            If Entity Is Nothing Then Return
                                             Entity = Entity.Clone()
                                             LoadSummary()
                                         End Sub
