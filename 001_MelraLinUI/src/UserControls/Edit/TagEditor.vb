@@ -133,10 +133,13 @@ Public Class TagEditor
     End Sub
 
     Private Sub BtnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddAll.Click
-        Tags.Clear()
-        ' Only the tags visible under the current filter are assigned, so assigned tags that do
-        ' not match the search text are dropped.
-        Tags.AddRange(VisibleAvailableTags)
+        ' Only the tags visible under the current filter are added; assigned tags that do
+        ' not match the search text are kept.
+        For Each VisibleTag As Tag In VisibleAvailableTags
+            If Not Tags.Contains(VisibleTag) Then
+                Tags.Add(VisibleTag)
+            End If
+        Next
 
         'tabel selectedtag herladen 
         LstSelectedTags.LoadEntities()
