@@ -79,6 +79,7 @@ Public Class AddressManager
             ' Adding an address the entity already has does nothing.
             Entity.Addresses.AddIfNotExists(frm.SelectedEntity)
         End If
+        frm.Dispose()
     End Sub
 
     Public Sub AddEntity()
@@ -101,6 +102,7 @@ Public Class AddressManager
         ' event.
         AddHandler FrmEnt.EntityBeforeDelete, Sub() Entity.Addresses.Remove(FrmEnt.Address)
         FrmEnt.ShowDialog()
+        FrmEnt.Dispose()
     End Sub
 
     ''' <summary>
@@ -124,9 +126,12 @@ Public Class AddressManager
     End Sub
 
     Private Sub TlbAddressRemove_Click(sender As Object, e As EventArgs) Handles TlbAddressRemove.Click
-        Entity.Addresses.RemoveRange(LstAddress.GetSelectedEntities)
-        If LstAddress.GetSelectedEntities.Contains(Entity.DefaultAddress) Then
+        ' Removing reloads the list, which clears its selection and may pick a new default.
+        Dim selected As IList(Of Address) = LstAddress.GetSelectedEntities
+        Entity.Addresses.RemoveRange(selected)
+        If selected.Contains(Entity.DefaultAddress) Then
             Entity.DefaultAddress = Nothing
+            LoadAddresses()
         End If
     End Sub
 
