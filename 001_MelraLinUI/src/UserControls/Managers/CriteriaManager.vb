@@ -56,6 +56,7 @@ Public Class CriteriaManager
         End Get
         Set(ByVal value As EntityGroup)
             _entityGroup = value
+            SelectedCriteria = Nothing
             ' Raising CriteriaChanged reloads the table through LoadCriteriaList.
             OnCriteriaChanged()
         End Set
@@ -94,6 +95,7 @@ Public Class CriteriaManager
         ' current one.
         AddHandler frm.CriteriaObjectReferenceChanged, Sub() CriteriaList.Remove(frm.Criteria)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -113,6 +115,7 @@ Public Class CriteriaManager
     Private Sub TlbAddressRemoveAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TlbCriteriaRemoveAll.Click
         ' Requires an assigned EntityGroup, since CriteriaList is Nothing otherwise.
         CriteriaList.Clear()
+        SelectedCriteria = Nothing
         EntityGroup.MarkDirty()
         LoadCriteriaList()
     End Sub
@@ -122,6 +125,7 @@ Public Class CriteriaManager
         For Each Item As Critirea In LstCriteria.GetSelectedEntities
             CriteriaList.Remove(Item)
         Next
+        SelectedCriteria = Nothing
         EntityGroup.MarkDirty()
         LoadCriteriaList()
     End Sub
