@@ -71,12 +71,13 @@ Public Class EmailManager
       End If
    End Sub
    Private Sub SearchEntity()
-      Dim dialog As New FrmEmailSearch
-      dialog.ShowDialog()
+      Using dialog As New FrmEmailSearch
+         dialog.ShowDialog()
 
-      If dialog.DialogResult = Windows.Forms.DialogResult.OK Then
-         Entity.Emails.AddIfNotExists(dialog.SelectedEntity)
-      End If
+         If dialog.DialogResult = Windows.Forms.DialogResult.OK Then
+            Entity.Emails.AddIfNotExists(dialog.SelectedEntity)
+         End If
+      End Using
    End Sub
    Public Sub AddEntity()
       OpenEntity(Nothing)
@@ -97,6 +98,7 @@ Public Class EmailManager
                                             Entity.Emails.Remove(frm.Email)
                                          End Sub
       frm.ShowDialog()
+      frm.Dispose()
    End Sub
 
    ''' <summary>
@@ -128,6 +130,7 @@ Public Class EmailManager
          Entity.DefaultEmail = Nothing
       End If
       Entity.Emails.RemoveRange(LstEmails.GetSelectedEntities)
+      SelectedEmail = Nothing
    End Sub
    Private Sub LstEmails_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TlbEmailsEdit.Click
       If Not SelectedEmail Is Nothing Then
