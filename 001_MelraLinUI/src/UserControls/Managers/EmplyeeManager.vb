@@ -142,9 +142,11 @@ Public Class EmplyeeManager
     Private Sub TlbAddressRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobRemoveAll.Click
         ' Requires Entity to be set.
         Entity.Employees.Clear()
+        SelectedEmployee = Nothing
     End Sub
     Private Sub TlbAddressRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobRemove.Click
         Entity.Employees.RemoveRange(LstJob.GetSelectedEntities)
+        SelectedEmployee = Nothing
     End Sub
     Private Sub TlbAddressEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobEdit.Click
         If SelectedEmployee IsNot Nothing Then
