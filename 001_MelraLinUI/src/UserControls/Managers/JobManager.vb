@@ -138,6 +138,7 @@ Public Class JobManager
         ' Drops the job from the contact before the form deletes it.
         AddHandler jobForm.EntityBeforeDelete, Sub() _entity.Jobs.Remove(jobForm.Job)
         jobForm.ShowDialog()
+        jobForm.Dispose()
     End Sub
 
     ''' <summary>
