@@ -85,7 +85,7 @@ Namespace EntityDALs
                 ' is by name, not by position.
                 cmd.Parameters.Add("@addressId", DbType.Int32).Value = ent.Id
                 'execute it
-                ExecuteNonQuery(cmd)
+                rowsAffected = ExecuteNonQuery(cmd)
                 'Call the superclass giving it the changed entity and number of rows inserted
                 AfterUpdate(ent)
             End Using
@@ -127,7 +127,7 @@ Namespace EntityDALs
                 cmd.CommandText = "DELETE FROM addresses WHERE addressId = @addressId"
                 cmd.Parameters.Add("@addressId", DbType.Int32).Value = id
                 'execute it
-                ExecuteNonQuery(cmd)
+                success = ExecuteNonQuery(cmd) > 0
             End Using
             'return a value
             Return success
