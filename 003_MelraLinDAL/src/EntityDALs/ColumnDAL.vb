@@ -71,9 +71,10 @@ Namespace EntityDALs
                         cmd.Parameters.Add("@groupid", DbType.Int32).Value = key
 
                         cmd.CommandText &= query.ToString()
-                        cmd.ExecuteNonQuery()
+                        Dim result As Integer = cmd.ExecuteNonQuery()
 
                         trans.Commit()
+                        Return result
                     Catch ex As Exception
                         trans.Rollback()
                         ' Throw without an argument rethrows and keeps the original stack trace.
