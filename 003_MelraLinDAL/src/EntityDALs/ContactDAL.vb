@@ -93,7 +93,7 @@ Namespace EntityDALs
                 ' matter.
                 cmd.Parameters.Add("@contactid", DbType.Int32).Value = ent.Id
                 'execute it
-                ExecuteNonQuery(cmd)
+                rowsAffected = ExecuteNonQuery(cmd)
                 'Call the superclass giving it the changed entity and number of rows inserted
                 AfterUpdate(ent)
             End Using
@@ -182,7 +182,7 @@ Namespace EntityDALs
                 cmd.CommandText = "DELETE FROM contacts WHERE contactid = @contactid"
                 cmd.Parameters.Add("@contactid", DbType.Int32).Value = id
                 'execute it
-                ExecuteNonQuery(cmd)
+                success = ExecuteNonQuery(cmd) > 0
             End Using
             'return a value
             Return success
