@@ -72,7 +72,7 @@ Namespace EntityDALs
 
                         cmd.CommandText += sb.ToString
                         ' The whole batch runs as a single multi-statement command.
-                        cmd.ExecuteNonQuery()
+                        Save = cmd.ExecuteNonQuery()
                         tran.Commit()
                     Catch e As Exception
                         ' Rollback undoes any statements already run, and Throw rethrows the
@@ -268,6 +268,8 @@ Namespace EntityDALs
                 ExecuteNonQuery(cmd)
                 AfterUpdate(ent)
             End Using
+
+            Return If(Exists(ent.Id), 1, 0)
         End Function
 
         Private Sub AddParamaters(ByVal ent As Email, ByVal cmd As SQLiteCommand)
@@ -278,12 +280,15 @@ Namespace EntityDALs
 
         'Delete
         Public Function Delete(ByVal id As Integer) As Boolean
+            Dim existed As Boolean = Exists(id)
             Using cmd As New SQLiteCommand
                 cmd.CommandText = "DELETE FROM emails WHERE emailid = @emailid"
 
                 cmd.Parameters.Add("@emailid", DbType.Int32).Value = id
                 ExecuteNonQuery(cmd)
             End Using
+
+            Return existed
         End Function
 
 
