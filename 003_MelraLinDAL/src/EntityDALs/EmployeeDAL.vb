@@ -86,6 +86,7 @@ Namespace EntityDALs
                     cmd.Parameters.Add("@JobId", DbType.Int32).Value = id
                     ExecuteNonQuery(cmd)
                 End Using
+                Return Not Exists(id)
             End Function
 
 
