@@ -239,6 +239,7 @@ Namespace EntityDALs
                 ExecuteNonQuery(cmd)
 
             End Using
+            Return True
         End Function
 
 #End Region
