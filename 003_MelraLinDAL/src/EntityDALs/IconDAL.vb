@@ -1,6 +1,7 @@
 Imports MelraLin.Domain.Entities
 Imports System.Data.SQLite
 Imports System.IO
+Imports System.Drawing.Imaging
 
 Namespace EntityDALs
 
@@ -77,9 +78,11 @@ Namespace EntityDALs
 
 
             ' ent.Icon must not be Nothing. Saving in the image's own RawFormat keeps its original
-            ' encoding in the stored bytes, not a re-encoding to a fixed format.
+            ' encoding in the stored bytes; formats without an encoder are stored as PNG.
             Dim ms = New MemoryStream()
-            ent.Icon.Save(ms, ent.Icon.RawFormat)
+            Dim format As ImageFormat = ent.Icon.RawFormat
+            If Not Array.Exists(ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = ImageFormat.Png
+            ent.Icon.Save(ms, format)
 
             cmd.Parameters.Add("@name", DbType.String).Value = ent.Name
             cmd.Parameters.Add("@icon", DbType.Binary).Value = ms.ToArray
@@ -93,6 +96,8 @@ Namespace EntityDALs
 
         Public Function Delete(ByVal id As Integer) As Boolean
 
+            Dim existed As Boolean = Exists(id)
+
             Using cmd As SQLiteCommand = New SQLiteCommand()
 
                 cmd.CommandText = "DELETE FROM icons WHERE iconid = @iconid"
@@ -100,6 +105,8 @@ Namespace EntityDALs
                 ExecuteNonQuery(cmd)
 
             End Using
+
+            Return existed AndAlso Not Exists(id)
         End Function
 
 #End Region
