@@ -114,6 +114,8 @@ Namespace EntityDALs
 
         Public Function Delete(ByVal id As Integer) As Boolean
 
+            Dim existed As Boolean = Exists(id)
+
             Using cmd As SQLiteCommand = New SQLiteCommand()
 
                 cmd.CommandText = "DELETE FROM Jobs WHERE JobId = @JobId"
@@ -121,6 +123,8 @@ Namespace EntityDALs
                 ExecuteNonQuery(cmd)
 
             End Using
+
+            Return existed
         End Function
 
 #End Region
