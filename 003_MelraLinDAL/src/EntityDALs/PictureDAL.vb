@@ -171,6 +171,7 @@ Namespace EntityDALs
 
                 MyBase.ExecuteNonQuery(cmd)
             End Using
+            Return True
         End Function
 
 #End Region
@@ -268,28 +269,29 @@ Namespace EntityDALs
         ''' <returns>bitmap fetched from db is bytes[]</returns>
         ''' <remarks></remarks>
         Public Function GetPictureData(ByVal id As Integer) As Bitmap
-            Dim cmd As New SQLiteCommand
-            Dim query As New StringBuilder
+            Using cmd As New SQLiteCommand
+                Dim query As New StringBuilder
 
-            Dim picture As Bitmap = Nothing
+                Dim picture As Bitmap = Nothing
 
-            query.Append("SELECT Picture ")
-            query.Append("FROM Pictures ")
-            query.Append("WHERE PictureId = @PictureId")
-            cmd.CommandText = query.ToString()
+                query.Append("SELECT Picture ")
+                query.Append("FROM Pictures ")
+                query.Append("WHERE PictureId = @PictureId")
+                cmd.CommandText = query.ToString()
 
-            cmd.Parameters.Add("@PictureId", DbType.Int32).Value = id
+                cmd.Parameters.Add("@PictureId", DbType.Int32).Value = id
 
-            ' Returns Nothing when no row has this id, and the method then returns Nothing.
-            Dim obj = Me.ExecuteScalar(cmd)
+                ' Returns Nothing when no row has this id, and the method then returns Nothing.
+                Dim obj = Me.ExecuteScalar(cmd)
 
-            If obj IsNot Nothing Then
-                ' Image.FromStream needs its stream to stay open for the lifetime of the image, so
-                ' the MemoryStream is not disposed here. The stored bytes must decode to a raster
-                ' image for the cast to Bitmap.
-                picture = DirectCast(Image.FromStream(New MemoryStream(DirectCast(obj, Byte()))), Bitmap)
-            End If
-            Return picture
+                If obj IsNot Nothing Then
+                    ' Image.FromStream needs its stream to stay open for the lifetime of the image, so
+                    ' the MemoryStream is not disposed here. The stored bytes must decode to a raster
+                    ' image for the cast to Bitmap.
+                    picture = DirectCast(Image.FromStream(New MemoryStream(DirectCast(obj, Byte()))), Bitmap)
+                End If
+                Return picture
+            End Using
         End Function
     End Class
 End Namespace
