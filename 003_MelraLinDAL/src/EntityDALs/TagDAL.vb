@@ -121,6 +121,7 @@ Namespace EntityDALs
         ''' <remarks></remarks>
         Public Function Delete(ByVal id As Integer) As Boolean
 
+            Dim existed As Boolean = Exists(id)
             Using cmd As New SQLiteCommand
                 cmd.CommandText = "DELETE FROM tags WHERE " & _
                 "tagid = @tagid"
@@ -129,6 +130,7 @@ Namespace EntityDALs
                 ' A DELETE that matches no row affects zero rows and does not fail.
                 MyBase.ExecuteNonQuery(cmd)
             End Using
+            Return existed
         End Function
 
 #End Region
