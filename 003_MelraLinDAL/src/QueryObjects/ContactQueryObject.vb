@@ -90,11 +90,11 @@ Namespace QueryObjects
                 e.Field = e.Field.Replace("Tags", "ContactTags.TagId")
             ElseIf e.Field = "Categories" Then
                 e.Field = e.Field.Replace("Categories", "ContactCategories.CategoryId")
-            ElseIf e.Field.Contains("DefaultAddress.Id") Then
+            ElseIf e.Field.StartsWith("DefaultAddress.Id") Then
                 e.Field = "[Contacts].AddressId"
             ElseIf e.Field.StartsWith("DefaultAddress") Then
                 e.Field = e.Field.Replace("DefaultAddress", "ContactDefaultAddress")
-            ElseIf e.Field.Contains("DefaultEmail.Id") Then
+            ElseIf e.Field.StartsWith("DefaultEmail.Id") Then
                 e.Field = "[Contacts].EmailId"
             ElseIf e.Field.StartsWith("DefaultEmail") Then
                 e.Field = e.Field.Replace("DefaultEmail", "ContactDefaultEmail")
