@@ -114,11 +114,12 @@ Namespace Settings
 
                 ' integrity_check returns a single row "ok" when nothing is wrong, and otherwise
                 ' one row per problem found.
-                Dim _rdr As SQLiteDataReader = New SQLiteCommand("PRAGMA  integrity_check", _cnn).ExecuteReader
+                Using _cmd As New SQLiteCommand("PRAGMA  integrity_check", _cnn), _rdr As SQLiteDataReader = _cmd.ExecuteReader
 
-                While _rdr.Read
-                    _result.Add(_rdr.GetString(0))
-                End While
+                    While _rdr.Read
+                        _result.Add(_rdr.GetString(0))
+                    End While
+                End Using
             End Using
             Return _result
         End Function
@@ -167,6 +168,7 @@ Namespace Settings
                 _cmd2.ExecuteNonQuery()
 
             End Using
+            Return True
 
         End Function
 
