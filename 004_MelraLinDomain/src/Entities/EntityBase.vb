@@ -141,19 +141,19 @@ Namespace Entities
         End Function
 
         Public Overloads Function Equals(ByVal other As EntityBase) As Boolean Implements System.IEquatable(Of EntityBase).Equals
-            ' Equal only when both are the same runtime type with the same Id; two new entities of
-            ' one type both have Id 0 and compare equal.
+            ' Equal only when both are the same runtime type with the same Id; new entities (Id 0)
+            ' are equal only to themselves.
             If (Not Me Is Nothing And Not other Is Nothing) AndAlso (Me.GetType().Equals(other.GetType())) Then
-                Return Id = other.Id
+                Return Id = other.Id AndAlso (Not IsNew OrElse ReferenceEquals(Me, other))
             Else
                 Return False
             End If
         End Function
 
         Public Overrides Function Equals(ByVal Obj As [Object]) As Boolean
-            ' DirectCast throws InvalidCastException for a non-EntityBase argument; Nothing passes
+            ' TryCast yields Nothing for a non-EntityBase argument; Nothing passes
             ' through and returns False.
-            Return Equals(DirectCast(Obj, EntityBase))
+            Return Equals(TryCast(Obj, EntityBase))
         End Function
 
         Public Shared Operator =(ByVal lhs As EntityBase, ByVal rhs As EntityBase) As Boolean
