@@ -37,12 +37,13 @@ Namespace Controls.Buttons
 		''' </summary>
 		Protected Overrides Sub OnClick(ByVal e As System.EventArgs)
 			MyBase.OnClick(e)
-			Dim frm As New FrmEmailSearch()
-			frm.ShowDialog()
+			Using frm As New FrmEmailSearch()
+    				frm.ShowDialog()
 
-			If frm.SelectedEntity IsNot Nothing Then
-				OnEntityChosen(frm.SelectedEntity)
-			End If
+    				If frm.SelectedEntity IsNot Nothing Then
+    					OnEntityChosen(frm.SelectedEntity)
+    				End If
+			End Using
 		End Sub
 
 #End Region
