@@ -97,9 +97,11 @@ Namespace Controls
 
                 ' Bold is used only when the default font family offers it; otherwise the text
                 ' stays regular.
-                If (New FontFamily(Me.DefaultFont.Name)).IsStyleAvailable(FontStyle.Bold) Then
-                    font_style = FontStyle.Bold
-                End If
+                Using font_family As FontFamily = New FontFamily(Me.DefaultFont.Name)
+                    If font_family.IsStyleAvailable(FontStyle.Bold) Then
+                        font_style = FontStyle.Bold
+                    End If
+                End Using
 
                 Dim pen As Pen = New Pen(ControlPaint.Dark(category.Color, 0.5F), 1.0F)
                 Dim brush As SolidBrush = New SolidBrush(ControlPaint.Dark(category.Color, 0.9F))
@@ -113,6 +115,10 @@ Namespace Controls
                 ' This centres the text vertically. With height 20 and font height 13, the text is
                 ' drawn at y + 3.
                 g.DrawString(category.Name, font, brush, CSng(x + TEXT_OFFSET), CSng(y + ((height - font.Height) \ 2)))
+                linear_gradient.Dispose()
+                font.Dispose()
+                brush.Dispose()
+                pen.Dispose()
                 x += category_width
             Next
         End Sub
