@@ -10,7 +10,7 @@ Public Class CheckBoxInPropertyGridEditor : Inherits UITypeEditor
     End Function
 
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
-        ControlPaint.DrawCheckBox(e.Graphics, e.Bounds, IIf(CBool(e.Context.Instance), ButtonState.Checked, ButtonState.Normal))
+        ControlPaint.DrawCheckBox(e.Graphics, e.Bounds, IIf(CBool(e.Value), ButtonState.Checked, ButtonState.Normal))
     End Sub
 
 End Class
