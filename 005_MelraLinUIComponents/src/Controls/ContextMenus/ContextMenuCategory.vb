@@ -111,6 +111,7 @@ Public Class ContextMenuCategory
         End If
 
         'Add mark for all active option.
+        RemoveHandler MnuRemoveAllMarkedCategories.Click, AddressOf CategoryClearItemsClicked
         AddHandler MnuRemoveAllMarkedCategories.Click, AddressOf CategoryClearItemsClicked
     End Sub
 
