@@ -35,24 +35,26 @@ Namespace Controls.ExtendedBasis
             ' Index is -1 when there is no item to paint, so only the background and focus
             ' rectangle are drawn.
             If e.Index <> -1 Then
-                ' Any exception falls back to plain ToString text. This includes the failed cast
-                ' for items that are not ComboBoxImageItem.
-                Try
-                    lstVCBItem = CType(Me.Items(e.Index), ComboBoxImageItem)
-                    ' An ImageIndex of -1 means no icon, and the text starts at the left edge.
-                    If lstVCBItem.ImageIndex <> -1 Then
-                        Me.ImageList.Draw(e.Graphics, rectBounds.Left, rectBounds.Top, lstVCBItem.ImageIndex)
-                        e.Graphics.DrawString(lstVCBItem.Text, e.Font, New SolidBrush(e.ForeColor), rectBounds.Left + sizImageSize.Width, rectBounds.Top)
-                    Else
-                        e.Graphics.DrawString(lstVCBItem.Text, e.Font, New SolidBrush(e.ForeColor), rectBounds.Left, rectBounds.Top)
-                    End If
-                Catch ex As Exception
-                    If e.Index <> -1 Then
-                        e.Graphics.DrawString(Me.Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), rectBounds.Left, rectBounds.Top)
-                    Else
-                        e.Graphics.DrawString(Me.Text, e.Font, New SolidBrush(e.ForeColor), rectBounds.Left, rectBounds.Top)
-                    End If
-                End Try
+                Using brsText As New SolidBrush(e.ForeColor)
+                    ' Any exception falls back to plain ToString text. This includes the failed cast
+                    ' for items that are not ComboBoxImageItem.
+                    Try
+                        lstVCBItem = CType(Me.Items(e.Index), ComboBoxImageItem)
+                        ' An ImageIndex of -1 means no icon, and the text starts at the left edge.
+                        If lstVCBItem.ImageIndex <> -1 Then
+                            Me.ImageList.Draw(e.Graphics, rectBounds.Left, rectBounds.Top, lstVCBItem.ImageIndex)
+                            e.Graphics.DrawString(lstVCBItem.Text, e.Font, brsText, rectBounds.Left + sizImageSize.Width, rectBounds.Top)
+                        Else
+                            e.Graphics.DrawString(lstVCBItem.Text, e.Font, brsText, rectBounds.Left, rectBounds.Top)
+                        End If
+                    Catch ex As Exception
+                        If e.Index <> -1 Then
+                            e.Graphics.DrawString(Me.Items(e.Index).ToString, e.Font, brsText, rectBounds.Left, rectBounds.Top)
+                        Else
+                            e.Graphics.DrawString(Me.Text, e.Font, brsText, rectBounds.Left, rectBounds.Top)
+                        End If
+                    End Try
+                End Using
             End If
             MyBase.OnDrawItem(e)
         End Sub
