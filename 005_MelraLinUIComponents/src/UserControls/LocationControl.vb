@@ -70,10 +70,10 @@ Public Class LocationControl
     ''' </summary>
     Private Function CreateAddressString(ByVal adr As Address) As String
         Dim _adrString As New StringBuilder()
-        If adr.Street <> Nothing Then _adrString.Append(adr.Street.Trim.Replace(" ", "+") & ",")
-        If adr.Number <> Nothing Then _adrString.Append(adr.Number.Trim.Replace(" ", "+") & ",")
-        If adr.Postal <> Nothing Then _adrString.Append(adr.Postal.Trim.Replace(" ", "+") & ",")
-        If adr.City <> Nothing Then _adrString.Append(adr.City.Trim.Replace(" ", "+"))
+        If adr.Street <> Nothing Then _adrString.Append(System.Uri.EscapeDataString(adr.Street.Trim).Replace("%20", "+") & ",")
+        If adr.Number <> Nothing Then _adrString.Append(System.Uri.EscapeDataString(adr.Number.Trim).Replace("%20", "+") & ",")
+        If adr.Postal <> Nothing Then _adrString.Append(System.Uri.EscapeDataString(adr.Postal.Trim).Replace("%20", "+") & ",")
+        If adr.City <> Nothing Then _adrString.Append(System.Uri.EscapeDataString(adr.City.Trim).Replace("%20", "+"))
         Return _adrString.ToString
     End Function
 #End Region
