@@ -69,11 +69,15 @@ Public Class ExportContactsCSV
                                                System.Threading.Thread.CurrentThread.CurrentUICulture = CType(e.Argument, Globalization.CultureInfo)
                                                proc.Export(ents)
                                            End Sub
-                    AddHandler bgw.RunWorkerCompleted, Sub()
+                    AddHandler bgw.RunWorkerCompleted, Sub(sender, e)
                                                            ' Closing the form is what lets the modal ShowDialog
                                                            ' below return.
                                                            frmProgress.Close()
-                                                           FileOperations.OpenFile(path)
+                                                           If e.Error IsNot Nothing Then
+                                                               Windows.Forms.MessageBox.Show(e.Error.Message, Name, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                                                           Else
+                                                               FileOperations.OpenFile(path)
+                                                           End If
                                                        End Sub
                     AddHandler bgw.ProgressChanged, Sub(sender, e)
                                                         frmProgress.Progress = e.ProgressPercentage
