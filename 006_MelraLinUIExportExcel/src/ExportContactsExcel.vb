@@ -65,11 +65,15 @@ Public Class ExportContactsExcel
                                                System.Threading.Thread.CurrentThread.CurrentUICulture = CType(e.Argument, Globalization.CultureInfo)
                                                proc.Export(ents)
                                            End Sub
-                    AddHandler bgw.RunWorkerCompleted, Sub()
+                    AddHandler bgw.RunWorkerCompleted, Sub(sender, e)
                                                            ' Closing the form ends the modal ShowDialog below,
                                                            ' and only then is the file opened.
                                                            frmProgress.Close()
-                                                           FileOperations.OpenFile(path)
+                                                           If e.Error IsNot Nothing Then
+                                                               Windows.Forms.MessageBox.Show(e.Error.Message, Name, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                                                           Else
+                                                               FileOperations.OpenFile(path)
+                                                           End If
                                                        End Sub
                     AddHandler bgw.ProgressChanged, Sub(sender, e)
                                                         frmProgress.Progress = e.ProgressPercentage
@@ -82,9 +86,11 @@ Public Class ExportContactsExcel
                     ' thread, completion is delivered through this thread's message loop, so it
                     ' cannot come before the dialog is up.
                     frmProgress.ShowDialog()
+                    frmProgress.Dispose()
 
                 End If
             End If
+            frmFields.Dispose()
 
 
         End If
