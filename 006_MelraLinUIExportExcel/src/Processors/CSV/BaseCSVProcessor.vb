@@ -30,7 +30,7 @@ Namespace Processors.CSV
 				sw.Write(sb.ToString)
 				sw.Close()
 			Catch ex As Exception
-
+				Throw
 			End Try
 		End Sub
 
@@ -46,7 +46,11 @@ Namespace Processors.CSV
 
 		Protected Function FormatData(ByVal str As String) As String
 			' The delimiter follows every value, the last one too: values a, b, c give "a;b;c;".
-			Return str & Delimiter
+			Dim value As String = str
+			If value IsNot Nothing AndAlso ((Not String.IsNullOrEmpty(Delimiter) AndAlso value.Contains(Delimiter)) OrElse value.Contains("""") OrElse value.Contains(vbCr) OrElse value.Contains(vbLf)) Then
+				value = """" & value.Replace("""", """""") & """"
+			End If
+			Return value & Delimiter
 		End Function
 	End Class
 End Namespace
