@@ -48,6 +48,8 @@ Namespace Processors.Excel
             Try
                 SaveAs(Path)
             Catch ex As Exception
+                Quit()
+                Throw
             End Try
             ' Quit sets oExcel to Nothing, so each instance can run Export only once.
             Quit()
@@ -89,7 +91,7 @@ Namespace Processors.Excel
         Protected Function FormatData(ByVal str As String) As String
             ' Nothing passes through unchanged. The leading apostrophe makes Excel store "=1+1" as
             ' text and show =1+1.
-            If str Is Nothing OrElse (Not str.StartsWith("=")) Then
+            If str Is Nothing OrElse str.Length = 0 OrElse "=+-@".IndexOf(str(0)) < 0 Then
                 Return str
             Else
                 Return "'" & str
