@@ -21,7 +21,7 @@ Public MustInherit Class BaseWordProcessor
     ''' A MS word document
     ''' </summary>
     ''' <remarks></remarks>
-    Protected oWordDoc As New Document
+    Protected oWordDoc As Document = oWord.Documents.Add()
 
     ''' <summary>
     ''' for optional parameters
