@@ -25,7 +25,8 @@ Public MustInherit Class FieldMergeProcessor(Of T As EntityBase)
         oWordDoc = oWord.Documents.Add(SourceFilePath, oMissing, oMissing, oMissing)
 
         Dim cnt As Int32
-        For Each fld As Microsoft.Office.Interop.Word.Field In oWordDoc.Fields
+        ' A copy of the list, as deleting or typing over a field changes the document's own.
+        For Each fld As Microsoft.Office.Interop.Word.Field In oWordDoc.Fields.Cast(Of Microsoft.Office.Interop.Word.Field)().ToList()
 
             cnt += 1
 
