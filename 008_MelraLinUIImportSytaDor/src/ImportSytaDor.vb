@@ -35,5 +35,7 @@ Public Class ImportSytaDor
         Dim im As New MelraLin.UI.Import.SytaDor.Forms.FrmImport
         ' Modal, so Import returns only after the user closes the import dialog.
         im.ShowDialog()
+        ' Closed while importing, the worker still updates the form, so it is left to the GC.
+        If Not im.BgwImporter.IsBusy Then im.Dispose()
     End Sub
 End Class
