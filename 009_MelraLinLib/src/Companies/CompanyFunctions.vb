@@ -33,6 +33,7 @@ Namespace Companies
 
             Dim objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
             Dim sqlcom As New SQLiteCommand(Connection.conn)
+            Try
 
             ' A company with no name is rejected before any SQL runs.
             If objCompany.m_Name = Nothing Then
@@ -87,6 +88,10 @@ Namespace Companies
 
             ' The insert and the id lookup are committed together.
             objTransaction.Commit()
+            Catch
+                objTransaction.Rollback()
+                Throw
+            End Try
 
             Return returnId
 
@@ -337,14 +342,15 @@ Namespace Companies
             Dim sqlcom As New SQLiteCommand("SELECT company_name FROM melralin_companies WHERE company_id=@company_id", Connection.conn)
             sqlcom.Parameters.Add("@company_id", DbType.Int32).Value = companyId
 
-            Dim reader As SQLiteDataReader = sqlcom.ExecuteReader()
+            Using reader As SQLiteDataReader = sqlcom.ExecuteReader()
 
-            ' Nothing is returned both when no row matches and when the stored name is NULL.
-            If Not reader.Read() OrElse reader.IsDBNull(0) Then
-                Return Nothing
-            Else
-                Return reader.GetString(0)
-            End If
+                ' Nothing is returned both when no row matches and when the stored name is NULL.
+                If Not reader.Read() OrElse reader.IsDBNull(0) Then
+                    Return Nothing
+                Else
+                    Return reader.GetString(0)
+                End If
+            End Using
         End Function
 
 #End Region
