@@ -125,6 +125,8 @@ Namespace Companies
 
             End While
 
+            reader.Close()
+
             Return objList
         End Function
 
@@ -347,10 +349,9 @@ Namespace Companies
                 Return Nothing
             End If
 
-            ' Unlike selectCompaniesByGroupRaw, there is no binding_type filter. Any group binding
-            ' whose member_id equals a company id matches. There is no DISTINCT either, so a
-            ' company in three of the listed groups is returned three times.
-            Dim sqlcom As New SQLiteCommand("SELECT melralin_companies.* FROM melralin_companies JOIN melralin_group_bindings ON melralin_companies.company_id = melralin_group_bindings.member_id WHERE " & QueryFunctions.makeInClause("melralin_group_bindings.group_id", groupIds) & " ORDER BY lower(company_name)", Connection.conn)
+            ' As in selectCompaniesByGroupRaw, binding_type=1 restricts the join to company
+            ' memberships. DISTINCT returns a company in several of the listed groups only once.
+            Dim sqlcom As New SQLiteCommand("SELECT DISTINCT melralin_companies.* FROM melralin_companies JOIN melralin_group_bindings ON melralin_companies.company_id = melralin_group_bindings.member_id WHERE (" & QueryFunctions.makeInClause("melralin_group_bindings.group_id", groupIds) & ") AND binding_type=1 ORDER BY lower(company_name)", Connection.conn)
             Dim reader As SQLiteDataReader = sqlcom.ExecuteReader()
 
             Return reader
