@@ -16,6 +16,7 @@ Public Class ContactFunctions
     ''' </summary>
     Public Shared Function saveContact(objContact As Contact, type As saveTypes) As Integer
         Dim Trans As SQLiteTransaction = conn.BeginTransaction
+        Try
         Dim cmd As New SQLiteCommand(conn)
         ' Both statements use the same parameter names, so the parameter block below serves Insert
         ' and Update alike.
@@ -104,6 +105,10 @@ Public Class ContactFunctions
         End If
         Trans.Commit()
         Return intContactId
+        Catch
+            Trans.Rollback()
+            Throw
+        End Try
     End Function
 #End Region
 #Region "Delete"
