@@ -52,6 +52,7 @@ Namespace Contacts
 
                 TmpColl.Add(TMP)
             Loop
+            reader.Close()
 
             Return TmpColl
 
@@ -173,7 +174,12 @@ Namespace Contacts
 
         Public Shared Function selectContactsByBirddateRangeRaw(ByVal startDate As Date, ByVal endDate As Date) As SQLiteDataReader
 
-            Dim cmd As New SQLiteCommand("SELECT * FROM melralin_contacts WHERE basis_birddate IS NOT NULL AND strftime('2000-%m-%d',basis_birddate) BETWEEN DATE(@startDate) AND DATE(@endDate)", conn)
+            Dim range As String = "strftime('2000-%m-%d',basis_birddate) BETWEEN DATE(@startDate) AND DATE(@endDate)"
+            If startDate.Month * 100 + startDate.Day > endDate.Month * 100 + endDate.Day Then
+                range = "(strftime('2000-%m-%d',basis_birddate) >= DATE(@startDate) OR strftime('2000-%m-%d',basis_birddate) <= DATE(@endDate))"
+            End If
+
+            Dim cmd As New SQLiteCommand("SELECT * FROM melralin_contacts WHERE basis_birddate IS NOT NULL AND " + range, conn)
 
             Dim tmp As Date
             tmp = New Date(2000, startDate.Month, startDate.Day)
@@ -224,6 +230,7 @@ Namespace Contacts
                                          "SELECT * FROM melralin_contacts JOIN melralin_group_bindings ON " + _
                                          "melralin_contacts.contact_id = melralin_group_bindings.member_id " + _
                                          "WHERE " + QueryFunctions.makeInClause("melralin_group_bindings.group_id", groupIds) + " " + _
+                                         "GROUP BY melralin_contacts.contact_id " + _
                                          "ORDER BY lower(basis_lastname),lower(basis_firstname)", conn)
             Dim reader As SQLiteDataReader = cmd.ExecuteReader()
             Return reader
