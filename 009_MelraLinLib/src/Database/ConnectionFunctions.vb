@@ -52,16 +52,16 @@ Namespace Database
             Try
                 ' In VB, a string = Nothing is also true for "", so an empty password opens the
                 ' file without the Password key.
+                If conn IsNot Nothing Then conn.Dispose()
                 If password = Nothing Then
                     'Open connection without password
                     conn = Nothing
-                    ' Data Source must stay the first key. GetDatabasePath reads the path back by
-                    ' splitting on ";" and "=".
-                    conn = New SQLiteConnection(String.Format("Data Source={0};UTF8Encoding=True;Version=3", path))
+                    ' GetDatabasePath reads the path back from the Data Source key.
+                    conn = New SQLiteConnection(BuildConnectionString(path, Nothing))
                     conn.Open()
                 Else
                     'Open connection with password
-                    conn = New SQLiteConnection(String.Format("Data Source={0};UTF8Encoding=True;Password={1};Version=3", path, password))
+                    conn = New SQLiteConnection(BuildConnectionString(path, password))
                     conn.Open()
                 End If
             Catch ex As System.Exception
@@ -99,8 +99,12 @@ Namespace Database
         Public Shared Function OpenDatabaseForMaintenance(ByVal path As String, ByVal password As String) As Boolean
             ' The flag is cleared again once OpenDatabase returns.
             SkipVersionCheck = True
-            Dim status As Boolean = OpenDatabase(path, password)
-            SkipVersionCheck = False
+            Dim status As Boolean
+            Try
+                status = OpenDatabase(path, password)
+            Finally
+                SkipVersionCheck = False
+            End Try
 
             Return status
         End Function
@@ -126,10 +130,11 @@ Namespace Database
         ''' <remarks></remarks>
         Public Shared Sub CreateDatabase(ByVal path As String)
             SkipVersionCheck = True
+            Try
+            If conn Is Nothing = False Then CloseDatabase(False)
+
             ' Any existing file at this path is deleted first.
             If New FileInfo(path).Exists Then File.Delete(path)
-
-            If conn Is Nothing = False Then CloseDatabase(False)
 
             ' A new SQLite file has user_version 0, which would not match
             ' CURRENT_DATABASE_VERSION. That is why the version check is skipped while it is
@@ -160,8 +165,19 @@ Namespace Database
             Dim sqlCommand As New SQLiteCommand(sqlText, conn)
             ' The whole script runs as one command.
             sqlCommand.ExecuteNonQuery()
-            SkipVersionCheck = False
+            Finally
+                SkipVersionCheck = False
+            End Try
         End Sub
+
+        Private Shared Function BuildConnectionString(ByVal path As String, ByVal password As String) As String
+            Dim builder As New SQLiteConnectionStringBuilder()
+            builder.DataSource = path
+            builder("UTF8Encoding") = True
+            If password <> Nothing Then builder.Password = password
+            builder.Version = 3
+            Return builder.ConnectionString
+        End Function
 
 #End Region
 
@@ -205,7 +221,7 @@ Namespace Database
             Dim dbFile As New FileInfo(MelraLin.Lib.Database.Properties.GetDatabasePath)
             ' The new file goes in the same directory as the current database. Passing the current
             ' file name keeps the path, and the existence check allows that.
-            Dim newFullPath As String = dbFile.Directory.FullName & "\" & newFilename
+            Dim newFullPath As String = If(newFilename Is Nothing, MelraLin.Lib.Database.Properties.GetDatabasePath, dbFile.Directory.FullName & "\" & newFilename)
 
             If File.Exists(newFullPath) And newFullPath <> MelraLin.Lib.Database.Properties.GetDatabasePath Then
                 Throw New Exception("File already exists")
@@ -240,7 +256,7 @@ Namespace Database
         ''' <returns>If the operation was succesfull</returns>
         ''' <remarks>Databases are NOT encrypted by default</remarks>
         Public Shared Function DecryptDatabase(ByVal password As String) As Boolean
-            Return DecryptDatabase(password, Nothing)
+            Return DecryptDatabase(password, MelraLin.Lib.Database.Properties.GetDatabaseFilename)
         End Function
         ''' <summary>
         ''' Remove the password from an encrypted file
@@ -268,7 +284,7 @@ Namespace Database
 
                 'Rename database
                 MelraLin.Lib.Database.Connection.CloseDatabase(False)
-                If Not newFilename Is Nothing Then
+                If newfilepath <> file.FullName Then
                     file.MoveTo(newfilepath)
                 End If
                 'Reopen database
@@ -299,13 +315,13 @@ Namespace Database
 
         Public Shared Function GetDatabasePath() As String
             ' Example: "Data Source=C:\db\a.db;UTF8Encoding=True;Version=3" gives "C:\db\a.db".
-            Return MelraLin.Lib.Database.Connection.conn.ConnectionString.Split(";"c)(0).Split("="c)(1)
+            Return New SQLiteConnectionStringBuilder(MelraLin.Lib.Database.Connection.conn.ConnectionString).DataSource
         End Function
 
         Public Shared Function GetDatabaseDirectory() As String
             ' The file name is cut off the full path. "C:\db\a.db" (10 characters) minus "a.db"
             ' (4) is Remove(6, 4), which gives "C:\db\" with a trailing separator.
-            Return New FileInfo(GetDatabasePath).FullName.Remove(GetDatabasePath.Length - GetDatabaseFilename.Length, GetDatabaseFilename.Length)
+            Return New FileInfo(GetDatabasePath).FullName.Remove(New FileInfo(GetDatabasePath).FullName.Length - GetDatabaseFilename.Length, GetDatabaseFilename.Length)
         End Function
 
         Public Shared Function GetDatabaseFilename() As String
