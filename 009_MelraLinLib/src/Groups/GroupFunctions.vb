@@ -18,32 +18,33 @@ Namespace Groups
 
         Public Shared Function saveGroup(ByVal objGroup As Group, ByVal type As saveTypes) As Int32
 
-            Dim trans As SQLiteTransaction = conn.BeginTransaction
-            Dim cmd As New SQLiteCommand(conn)
-
-            If type = saveTypes.Insert Then
-                cmd.CommandText = "INSERT INTO melralin_groups (group_name, group_discription, group_parentid, group_type)" & _
-                                  "VALUES(@group_name, @group_discription, @group_parentid, @group_type)"
-            Else
-                If objGroup.m_ID = Nothing Then Throw New Exception("Group must be inserted first, does not yet exist in database")
-                cmd.CommandText = "UPDATE melralin_groups SET group_name = @group_name, group_discription = @group_discription, " & _
-                                  "group_parentid = @group_parentid WHERE group_id=" & objGroup.m_ID
-
-            End If
-
-            cmd.Parameters.Add("@group_name", Data.DbType.String).Value = objGroup.m_Name
-            cmd.Parameters.Add("@group_discription", Data.DbType.String).Value = objGroup.m_Discription
-            cmd.Parameters.Add("@group_parentid", Data.DbType.Int32).Value = objGroup.m_Parent_ID
-            If type = saveTypes.Insert Then cmd.Parameters.Add("@group_type", Data.DbType.Int32).Value = objGroup.m_Type
-
-            cmd.ExecuteNonQuery()
-
             Dim ID As Int32 = objGroup.m_ID
-            If type = saveTypes.Insert Then
-                cmd.CommandText = "SELECT LAST_INSERT_ROWID()" : ID = CType(cmd.ExecuteScalar, Int32)
-            End If
+            Using trans As SQLiteTransaction = conn.BeginTransaction
+                Dim cmd As New SQLiteCommand(conn)
 
-            trans.Commit()
+                If type = saveTypes.Insert Then
+                    cmd.CommandText = "INSERT INTO melralin_groups (group_name, group_discription, group_parentid, group_type)" & _
+                                      "VALUES(@group_name, @group_discription, @group_parentid, @group_type)"
+                Else
+                    If objGroup.m_ID = Nothing Then Throw New Exception("Group must be inserted first, does not yet exist in database")
+                    cmd.CommandText = "UPDATE melralin_groups SET group_name = @group_name, group_discription = @group_discription, " & _
+                                      "group_parentid = @group_parentid WHERE group_id=" & objGroup.m_ID
+
+                End If
+
+                cmd.Parameters.Add("@group_name", Data.DbType.String).Value = objGroup.m_Name
+                cmd.Parameters.Add("@group_discription", Data.DbType.String).Value = objGroup.m_Discription
+                cmd.Parameters.Add("@group_parentid", Data.DbType.Int32).Value = objGroup.m_Parent_ID
+                If type = saveTypes.Insert Then cmd.Parameters.Add("@group_type", Data.DbType.Int32).Value = objGroup.m_Type
+
+                cmd.ExecuteNonQuery()
+
+                If type = saveTypes.Insert Then
+                    cmd.CommandText = "SELECT LAST_INSERT_ROWID()" : ID = CType(cmd.ExecuteScalar, Int32)
+                End If
+
+                trans.Commit()
+            End Using
 
             Return ID
 
@@ -104,15 +105,16 @@ Namespace Groups
 
         Public Shared Sub addMember(ByVal groupId As Int32, ByVal memberId As Int32, ByVal memberType As groupTypes)
 
-            Dim trans As SQLiteTransaction = conn.BeginTransaction()
-            Dim cmd As New SQLiteCommand("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES (@member_id,@group_id,@binding_type);", conn)
+            Using trans As SQLiteTransaction = conn.BeginTransaction()
+                Dim cmd As New SQLiteCommand("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES (@member_id,@group_id,@binding_type);", conn)
 
-            cmd.Parameters.Add("@member_id", Data.DbType.Int32).Value = memberId
-            cmd.Parameters.Add("@group_id", Data.DbType.Int32).Value = groupId
-            cmd.Parameters.Add("@binding_type", Data.DbType.Int32).Value = CInt(memberType)
+                cmd.Parameters.Add("@member_id", Data.DbType.Int32).Value = memberId
+                cmd.Parameters.Add("@group_id", Data.DbType.Int32).Value = groupId
+                cmd.Parameters.Add("@binding_type", Data.DbType.Int32).Value = CInt(memberType)
 
-            cmd.ExecuteNonQuery()
-            trans.Commit()
+                cmd.ExecuteNonQuery()
+                trans.Commit()
+            End Using
 
         End Sub
 
@@ -120,23 +122,24 @@ Namespace Groups
 
             If groupId = Nothing Then Throw New Exception("Group has not bin saved yet")
 
-            Dim trans As SQLiteTransaction = conn.BeginTransaction()
+            Using trans As SQLiteTransaction = conn.BeginTransaction()
 
-            Dim cmd As New SQLiteCommand()
-            Dim sql As New StringBuilder
+                Dim cmd As New SQLiteCommand()
+                Dim sql As New StringBuilder
 
-            For Each memberId As Int32 In memberIds
-                sql.Append( _
-                            String.Format("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES ({0},{1},{2});", _
-                                          memberId, groupId, CInt(memberType)) _
-                          )
-            Next
+                For Each memberId As Int32 In memberIds
+                    sql.Append( _
+                                String.Format("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES ({0},{1},{2});", _
+                                              memberId, groupId, CInt(memberType)) _
+                              )
+                Next
 
-            cmd.CommandText = sql.ToString
-            cmd.Connection = conn
-            cmd.ExecuteNonQuery()
+                cmd.CommandText = sql.ToString
+                cmd.Connection = conn
+                cmd.ExecuteNonQuery()
 
-            trans.Commit()
+                trans.Commit()
+            End Using
 
         End Sub
 
@@ -154,22 +157,23 @@ Namespace Groups
 
             If memberId = Nothing Then Throw New Exception("Object has not bin saved yet")
 
-            Dim trans As SQLiteTransaction = conn.BeginTransaction()
-            Dim cmd As New SQLiteCommand()
-            Dim sql As New StringBuilder
+            Using trans As SQLiteTransaction = conn.BeginTransaction()
+                Dim cmd As New SQLiteCommand()
+                Dim sql As New StringBuilder
 
-            For Each groupid As Int32 In groupIds
-                sql.Append( _
-                            String.Format("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES ({0},{1},{2});", _
-                                          memberId, groupid, CInt(memberType)) _
-                          )
-            Next
+                For Each groupid As Int32 In groupIds
+                    sql.Append( _
+                                String.Format("INSERT OR IGNORE INTO melralin_group_bindings (member_id,group_id,binding_type) VALUES ({0},{1},{2});", _
+                                              memberId, groupid, CInt(memberType)) _
+                              )
+                Next
 
-            cmd.CommandText = sql.ToString
-            cmd.Connection = conn
-            cmd.ExecuteNonQuery()
+                cmd.CommandText = sql.ToString
+                cmd.Connection = conn
+                cmd.ExecuteNonQuery()
 
-            trans.Commit()
+                trans.Commit()
+            End Using
 
         End Sub
 
@@ -218,13 +222,14 @@ Namespace Groups
 
         Public Shared Function getGroupNameById(ByVal groupId As Int32) As String
 
-            Dim Cmd As New SQLiteCommand( _
+            Using Cmd As New SQLiteCommand( _
                             "SELECT group_name FROM melralin_groups WHERE group_id=@group_id", conn)
             Cmd.Parameters.Add("@group_id", Data.DbType.Int32).Value = groupId
-            Dim reader As SQLiteDataReader = Cmd.ExecuteReader
-            reader.Read()
-            If reader.IsDBNull(0) Then Return Nothing
-            Return reader.GetString(0)
+            Using reader As SQLiteDataReader = Cmd.ExecuteReader
+                If Not reader.Read() OrElse reader.IsDBNull(0) Then Return Nothing
+                Return reader.GetString(0)
+            End Using
+            End Using
 
         End Function
 
