@@ -24,6 +24,7 @@ Public Class GroupSelections
     ''' </summary>
     Private Shared Function convertToGroupCollection(ByVal reader As SQLiteDataReader) As GroupCollection
         Dim results As New GroupCollection
+        Try
         While reader.Read
             ' The Contacts type given here only stays when group_type is null; otherwise column 5
             ' overwrites it.
@@ -39,6 +40,9 @@ Public Class GroupSelections
             End With
             results.Add(group_new)
         End While
+        Finally
+            reader.Close()
+        End Try
         Return results
     End Function
 #End Region
