@@ -11,12 +11,13 @@ Public Class ListFunctions
         Dim returnlist As New List(Of String)
         ' The table name is the enum member's name, so each ListType member must match a table
         ' name exactly. The value is read from the second column.
-        Dim cmd As New SQLiteCommand(String.Format("SELECT * FROM {0}", type.ToString), conn)
-        Dim reader As SQLiteDataReader
-        reader = cmd.ExecuteReader
-        While reader.Read
-            returnlist.Add(reader.GetString(1))
-        End While
+        Using cmd As New SQLiteCommand(String.Format("SELECT * FROM {0}", type.ToString), conn)
+            Using reader As SQLiteDataReader = cmd.ExecuteReader
+                While reader.Read
+                    returnlist.Add(reader.GetString(1))
+                End While
+            End Using
+        End Using
         Return returnlist
     End Function
     Public Shared Sub insertValues(ByVal values As List(Of String), ByVal type As ListType)
@@ -27,6 +28,7 @@ Public Class ListFunctions
         ' The delete and all inserts run as one batch in a transaction. An empty list just empties
         ' the table.
         transaction = conn.BeginTransaction
+        Try
         sql = New StringBuilder
 
         'Cleanup
@@ -46,6 +48,12 @@ Public Class ListFunctions
         cmd.ExecuteNonQuery()
 
         transaction.Commit()
+        Catch
+            transaction.Rollback()
+            Throw
+        Finally
+            transaction.Dispose()
+        End Try
     End Sub
 End Class
 End Namespace
