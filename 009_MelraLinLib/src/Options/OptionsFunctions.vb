@@ -57,9 +57,12 @@ Public Class OptionsFunctions
 
             ' The option must already exist (see InsertOption). Only the first matching row is
             ' used.
-            reader.Read()
-            returnValue = CInt(reader.GetString(0))
-            reader.Close()
+            Try
+                reader.Read()
+                returnValue = CInt(reader.GetString(0))
+            Finally
+                reader.Close()
+            End Try
 
             Return returnValue
         End Get
@@ -83,9 +86,12 @@ Public Class OptionsFunctions
             Dim reader As SQLiteDataReader = cmd.ExecuteReader
             Dim returnValue As String = String.Empty
 
-            reader.Read()
-            returnValue = reader.GetString(0)
-            reader.Close()
+            Try
+                reader.Read()
+                returnValue = reader.GetString(0)
+            Finally
+                reader.Close()
+            End Try
 
             Return returnValue
         End Get
@@ -109,11 +115,14 @@ Public Class OptionsFunctions
             cmd.Parameters.Add("@OptionName", DbType.String).Value = name.ToLower
             reader = cmd.ExecuteReader
 
-            reader.Read()
-            ' CBool on the stored text treats any non-zero number as True, e.g. "1" or "-1" gives
-            ' True and "0" gives False.
-            returnValue = CBool(reader.GetString(0))
-            reader.Close()
+            Try
+                reader.Read()
+                ' CBool on the stored text treats any non-zero number as True, e.g. "1" or "-1" gives
+                ' True and "0" gives False.
+                returnValue = CBool(reader.GetString(0))
+            Finally
+                reader.Close()
+            End Try
 
             Return returnValue
         End Get
