@@ -149,6 +149,7 @@ Public Class PictureFunctions
 
 
         transaction = conn.BeginTransaction
+        Try
         cmd = New SQLiteCommand(conn)
 
         'Foto opslaan
@@ -185,6 +186,12 @@ Public Class PictureFunctions
 
 
         transaction.Commit()
+        Catch
+            transaction.Rollback()
+            Throw
+        Finally
+            transaction.Dispose()
+        End Try
 
         Return returnID
     End Function
@@ -242,6 +249,7 @@ Public Class PictureSelections
     ''' </summary>
     Private Shared Function convertToPictureCollection(ByVal reader As SQLiteDataReader) As PictureCollection
         Dim results As New PictureCollection
+        Try
         While reader.Read
             Dim result_new As New Picture
 
@@ -258,6 +266,9 @@ Public Class PictureSelections
 
             results.Add(result_new)
         End While
+        Finally
+            reader.Close()
+        End Try
         Return results
     End Function
 #End Region
