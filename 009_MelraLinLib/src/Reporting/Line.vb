@@ -111,13 +111,12 @@ Namespace Reporting
         Inherits List(Of LineBase)
 
         ''' <summary>
-        ''' Every item must be a LineContact. The loop variable type casts each element, and any
-        ''' other LineBase subtype throws InvalidCastException.
+        ''' Items may be any LineBase subtype. The id of each element is read through LineBase.
         ''' </summary>
         Function GetIdList() As List(Of Integer)
             Dim objList As New List(Of Integer)
 
-            For Each objT As LineContact In Me
+            For Each objT As LineBase In Me
                 objList.Add(objT.m_ID)
             Next
 
