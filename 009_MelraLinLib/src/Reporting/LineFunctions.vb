@@ -17,6 +17,7 @@ Namespace Reporting
             Dim comsql As New SQLiteCommand
             Dim _sql As New System.Text.StringBuilder
             Dim _counter As Integer = 0
+            Try
 
             ' removes all existing lines of report
             _sql.Append("DELETE FROM melralin_reporting_lines WHERE report_id=@report_id;" & vbCrLf)
@@ -43,6 +44,13 @@ Namespace Reporting
             comsql.Connection = Database.Connection.conn
             comsql.ExecuteNonQuery()
             transaction.Commit()
+            Catch
+                transaction.Rollback()
+                Throw
+            Finally
+                comsql.Dispose()
+                transaction.Dispose()
+            End Try
 
         End Sub
 
