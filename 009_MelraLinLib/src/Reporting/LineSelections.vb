@@ -40,7 +40,9 @@ Namespace Reporting
         End Function
 
         Public Shared Function selectLinesByReport(reportId As Integer) As LineCollection
-            Return convertToLineCollection(selectLinesByReportRaw(reportId))
+            Using reader As SQLiteDataReader = selectLinesByReportRaw(reportId)
+                Return convertToLineCollection(reader)
+            End Using
         End Function
 
         Public Shared Function selectLinesByReportRaw(reportId As Integer) As SQLiteDataReader
