@@ -22,6 +22,8 @@ Namespace Reporting
             Dim objReportId As Integer
             Dim objReportType As Integer
 
+            Try
+
             ' Comparing a String to Nothing with = is also True for "", so an empty name is
             ' rejected too.
             If ObjReport.Name = Nothing Then
@@ -62,6 +64,9 @@ Namespace Reporting
             End If
 
             transation.Commit()
+            Finally
+                transation.Dispose()
+            End Try
 
             ' Lines are saved in their own transaction after this commit. The report row is
             ' already committed if SaveLines fails.
@@ -91,6 +96,13 @@ Namespace Reporting
             Dim _sql As New System.Text.StringBuilder
             Dim objReportLines As LineCollection = ObjReport.ReportLines
             Dim counter As Integer = 0
+            Dim lineCount As Integer = 0
+
+            For Each objCountLine As LineBase In objReportLines
+                If Not objCountLine.Operator = LineBase.Operators.NONE Then
+                    lineCount += 1
+                End If
+            Next
 
             ' = Nothing is also True for "", so an empty clause gets the default select.
             If selectClause = Nothing Then
@@ -99,8 +111,8 @@ Namespace Reporting
                 _sql.Append(selectClause)
             End If
 
-            If objReportLines.Count = 0 Then
-                ' A report with no lines matches no rows rather than all rows.
+            If lineCount = 0 Then
+                ' A report with no lines that have an operator matches no rows rather than all rows.
                 _sql.Append(" 0 = 1") ' always false
             Else
                 For Each ObjLine As LineBase In objReportLines
@@ -156,9 +168,9 @@ Namespace Reporting
 
                         counter += 1
 
-                        ' The counter is compared with the total line count, so AND is left out
-                        ' only after the last line of the collection.
-                        If Not counter = objReportLines.Count Then
+                        ' The counter is compared with the number of lines that have an operator, so
+                        ' AND is left out only after the last such line.
+                        If Not counter = lineCount Then
                             _sql.Append(" AND ")
                         End If
 
