@@ -17,30 +17,32 @@ Namespace Reporting
         Private Shared Function convertToReportCollection(reader As SQLiteDataReader) As ReportCollection
             Dim objReports As New ReportCollection
 
-            Do While reader.Read
+            Using reader
+                Do While reader.Read
 
-                Dim objReport As IReport
+                    Dim objReport As IReport
 
-                ' Only REPORT_CONTACT gives a contact report. Every other type value loads as a
-                ' company report.
-                If reader.GetInt32(2) = ReportFunctions.REPORT_CONTACT Then
-                    objReport = New ReportContact
-                Else
-                    objReport = New ReportCompany
-                End If
+                    ' Only REPORT_CONTACT gives a contact report. Every other type value loads as a
+                    ' company report.
+                    If reader.GetInt32(2) = ReportFunctions.REPORT_CONTACT Then
+                        objReport = New ReportContact
+                    Else
+                        objReport = New ReportCompany
+                    End If
 
-                With objReport
-                    .Id = reader.GetInt32(0)
+                    With objReport
+                        .Id = reader.GetInt32(0)
 
-                    ' A NULL name leaves Name as Nothing, and saving such a report then throws.
-                    If Not reader.IsDBNull(1) Then .Name = reader.GetString(1)
+                        ' A NULL name leaves Name as Nothing, and saving such a report then throws.
+                        If Not reader.IsDBNull(1) Then .Name = reader.GetString(1)
 
-                End With
+                    End With
 
-                objReport.ReportLines = LineSelections.selectLinesByReport(objReport.Id)
+                    objReport.ReportLines = LineSelections.selectLinesByReport(objReport.Id)
 
-                objReports.Add(objReport)
-            Loop
+                    objReports.Add(objReport)
+                Loop
+            End Using
 
             Return objReports
         End Function
