@@ -30,8 +30,9 @@ Public Class ImportCSV
     End Property
 
     Public Sub Import() Implements Import.Interfaces.IImport.Import
-        Dim frmCsvImport As New Forms.FrmCsvImport
-        ' Blocks until the import form closes; its dialog result is not used.
-        frmCsvImport.ShowDialog()
+        Using frmCsvImport As New Forms.FrmCsvImport
+            ' Blocks until the import form closes; its dialog result is not used.
+            frmCsvImport.ShowDialog()
+        End Using
     End Sub
 End Class
