@@ -20,6 +20,8 @@ Public Class FrmIntegerEditor
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        If NupValue.Maximum > Integer.MaxValue Then NupValue.Maximum = Integer.MaxValue
+        If NupValue.Minimum < Integer.MinValue Then NupValue.Minimum = Integer.MinValue
 
     End Sub
 
