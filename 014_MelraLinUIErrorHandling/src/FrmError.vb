@@ -60,15 +60,16 @@ Friend Class FrmError
     ''' <param name="sender">Sender.</param>
     ''' <param name="e">Event.</param>
     Private Sub BtnSend_Click(sender As System.Object, e As System.EventArgs) Handles BtnSend.Click
-        Dim frmCer = New FrmCreateErrorReport(_ex)
-        frmCer.ShowDialog()
+        Using frmCer = New FrmCreateErrorReport(_ex)
+            frmCer.ShowDialog()
 
-        ' Sending is disabled only after the report form returned OK; any other result keeps it
-        ' available for another try.
-        If (frmCer.DialogResult = Windows.Forms.DialogResult.OK) Then
-            BtnSend.Enabled = False
-        Else
-            BtnSend.Enabled = True
-        End If
+            ' Sending is disabled only after the report form returned OK; any other result keeps it
+            ' available for another try.
+            If (frmCer.DialogResult = Windows.Forms.DialogResult.OK) Then
+                BtnSend.Enabled = False
+            Else
+                BtnSend.Enabled = True
+            End If
+        End Using
     End Sub
 End Class
