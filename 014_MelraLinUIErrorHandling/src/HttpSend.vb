@@ -49,22 +49,27 @@ Public Class HttpSend
 
             ' The body must be written and its stream closed before GetResponse.
             Dim stream As Stream = [request].GetRequestStream()
-            stream.Write(bytes, 0, bytes.Length)
-            stream.Close()
+            Try
+                stream.Write(bytes, 0, bytes.Length)
+            Finally
+                stream.Close()
+            End Try
 
             ' GetResponse throws on an error HTTP status, so such a reply ends up in the catch and
             ' returns False.
-            Dim [response] As WebResponse = [request].GetResponse()
-            Console.WriteLine(CType([response], HttpWebResponse).StatusDescription)
+            Using [response] As WebResponse = [request].GetResponse()
+                Console.WriteLine(CType([response], HttpWebResponse).StatusDescription)
 
-            stream = [response].GetResponseStream()
-            Dim reader As New StreamReader(stream)
+                stream = [response].GetResponseStream()
+                Using reader As New StreamReader(stream)
 
-            Console.WriteLine(reader.ReadToEnd())
+                    Console.WriteLine(reader.ReadToEnd())
 
-            reader.Close()
-            stream.Close()
-            [response].Close()
+                    reader.Close()
+                End Using
+                stream.Close()
+                [response].Close()
+            End Using
         Catch ex2 As Exception
             MessageBox.Show("Kan fout rapportage niet verzenden." & vbCrLf & vbCrLf & ex2.Message, "Fout", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
