@@ -90,8 +90,9 @@ Public MustInherit Class ReportDocument(Of T As {EntityBase}, P As {Column})
 
     End Sub
     Protected Overrides Sub DrawText(ByRef e As System.Drawing.Printing.PrintPageEventArgs, ByRef g As System.Drawing.Graphics, ByVal xStart As Integer, ByVal yStart As Integer)
-        Dim f As System.Drawing.Font = New System.Drawing.Font(Me.Font, System.Drawing.FontStyle.Bold)
-        g.DrawString(sbHeader.ToString, f, System.Drawing.Brushes.Black, xStart + MyBase.HardX, yStart + MyBase.HardY)
+        Using f As System.Drawing.Font = New System.Drawing.Font(Me.Font, System.Drawing.FontStyle.Bold)
+            g.DrawString(sbHeader.ToString, f, System.Drawing.Brushes.Black, xStart + MyBase.HardX, yStart + MyBase.HardY)
+        End Using
         g.DrawString(Me.sb.ToString, Me.Font, System.Drawing.Brushes.Black, xStart + MyBase.HardX, yStart + MyBase.HardY)
 
         ' HasMorePages is only ever set to True here, which asks for one more page.
