@@ -83,6 +83,7 @@ Public Class FrmCompanyReportDesigner
     End Function
 
     Protected Overrides Sub LoadColumns()
+        Columns.Clear()
         For Each field As CompanyColumn.ReportFields In [Enum].GetValues(GetType(CompanyColumn.ReportFields))
             Columns.Add(New CompanyColumn(field))
         Next
