@@ -83,6 +83,7 @@ Public Class FrmContactReportDesigner
     End Function
 
     Protected Overrides Sub LoadColumns()
+        Columns.Clear()
         For Each field As ContactColumn.ReportFields In [Enum].GetValues(GetType(ContactColumn.ReportFields))
             Columns.Add(New ContactColumn(field))
         Next
