@@ -124,7 +124,7 @@ Public MustInherit Class FrmReportDesigner
         'icon if its needed
         li.ImageIndex = 0
         'width needs to be added to itself basically
-        li.SubItems.Add(newColumn.HeaderTextWidth)
+        li.SubItems.Add(newColumn.Width)
         'we also add the column as a tag object to the listview
         li.Tag = newColumn
         'we forward the event of a column added to the printing class
@@ -187,15 +187,16 @@ Public MustInherit Class FrmReportDesigner
         If LstColumns.SelectedItems.Count <> 0 Then
             Dim selected = LstColumns.SelectedItems(0)
             Dim selectedColumn = DirectCast(selected.Tag, Column)
-            Dim dlgWidth As New FrmWidth(selectedColumn.Width, selectedColumn.HeaderTextWidth)
-            Dim result = dlgWidth.ShowDialog
-            If (result = DialogResult.OK) Then
-                ' This is the instance passed to ColumnAdded, so the print class sees the new
-                ' width without another call.
-                selectedColumn.Width = dlgWidth.NewValue
-                selected.SubItems(1).Text = selectedColumn.Width
-                PpcPreview.InvalidatePreview()
-            End If
+            Using dlgWidth As New FrmWidth(selectedColumn.Width, selectedColumn.HeaderTextWidth)
+                Dim result = dlgWidth.ShowDialog
+                If (result = DialogResult.OK) Then
+                    ' This is the instance passed to ColumnAdded, so the print class sees the new
+                    ' width without another call.
+                    selectedColumn.Width = dlgWidth.NewValue
+                    selected.SubItems(1).Text = selectedColumn.Width
+                    PpcPreview.InvalidatePreview()
+                End If
+            End Using
         End If
     End Sub
 #End Region
