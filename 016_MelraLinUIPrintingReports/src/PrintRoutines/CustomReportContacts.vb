@@ -44,11 +44,12 @@ Public Class CustomReportContacts
         ' With no printer installed the designer is never shown. The call returns silently, with
         ' no message.
         If PrintingHelper.AnyPrinterInstalled Then
-            Dim frm As New Forms.FrmContactReportDesigner
-            ' The designer gets the same contact collection the caller passed in.
-            frm.Entities = ents
-            ' Modal, so Print returns only after the designer is closed.
-            frm.ShowDialog()
+            Using frm As New Forms.FrmContactReportDesigner
+                ' The designer gets the same contact collection the caller passed in.
+                frm.Entities = ents
+                ' Modal, so Print returns only after the designer is closed.
+                frm.ShowDialog()
+            End Using
         End If
     End Sub
 End Class
