@@ -69,9 +69,10 @@ Public MustInherit Class LabelController(Of T As Domain.Entities.EntityBase)
 
     Public Function BrowsePrinter() As DYMO.Label.Framework.IPrinter
         Dim printers As IPrinters = DYMO.Label.Framework.Framework.GetLabelWriterPrinters()
-        Dim frm As New FrmPrinters(printers)
-        frm.ShowDialog()
-        Return frm.SelectedPrinter
+        Using frm As New FrmPrinters(printers)
+            frm.ShowDialog()
+            Return frm.SelectedPrinter
+        End Using
     End Function
     Public Function BrowsePrinterOrSingle() As DYMO.Label.Framework.IPrinter
         Dim printers As IPrinters = DYMO.Label.Framework.Framework.GetLabelWriterPrinters()
