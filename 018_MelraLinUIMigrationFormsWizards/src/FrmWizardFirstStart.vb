@@ -81,18 +81,19 @@ Public Class FrmWizardFirstStart
 
 #Region "Methods"
     Private Function BrowseFile() As String
-        Dim browse As New SaveFileDialog
-        browse.Title = My.Resources.CommonLanguage.BrowseBackupPath
-        browse.FileName = TxtBackupLocation.Text
-        browse.Filter = "AGG|*.AGG"
-        browse.ShowDialog()
+        Using browse As New SaveFileDialog
+            browse.Title = My.Resources.CommonLanguage.BrowseBackupPath
+            browse.FileName = TxtBackupLocation.Text
+            browse.Filter = "AGG|*.AGG"
+            browse.ShowDialog()
 
-        ' A blank name counts as no choice, so the text box keeps its path.
-        If browse.FileName.Trim <> Nothing Then
-            Return browse.FileName.Trim
-        Else
-            Return Nothing
-        End If
+            ' A blank name counts as no choice, so the text box keeps its path.
+            If browse.FileName.Trim <> Nothing Then
+                Return browse.FileName.Trim
+            Else
+                Return Nothing
+            End If
+        End Using
 
     End Function
 
