@@ -73,11 +73,15 @@ Public Class FrmPictureEditor
     Private Sub TlbEditorZoomIn_Click(sender As Object, e As EventArgs) Handles TlbEditorZoomIn.Click
         ' Each zoom works on the already zoomed picture, so factors multiply: in then out gives
         ' 1.1 x 0.9 = 0.99, not 1. Reset returns to the original.
-        Me.PictureSource = PictureHelper.Zoom(Me.PictureSource, 1.1)
+        Dim old As Bitmap = Me.PictureSource
+        Me.PictureSource = PictureHelper.Zoom(old, 1.1)
+        If old IsNot Me.PictureOriginal Then old.Dispose()
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Me.PictureSource = PictureHelper.Zoom(Me.PictureSource, 0.9)
+        Dim old As Bitmap = Me.PictureSource
+        Me.PictureSource = PictureHelper.Zoom(old, 0.9)
+        If old IsNot Me.PictureOriginal Then old.Dispose()
     End Sub
 
     Private Sub TlbEditorSelectHand_CheckStateChanged(sender As Object, e As EventArgs) Handles TlbEditorSelectHand.CheckStateChanged
