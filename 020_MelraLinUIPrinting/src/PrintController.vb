@@ -29,17 +29,18 @@ Public Class PrintController(Of T As EntityBase)
         End If
 
         ' Plug-in files are scanned again every time the dialog opens.
-        Dim p As New FrmPrintBrowser(LoadPlugins())
-        p.ShowDialog()
-        If p.DialogResult <> DialogResult.OK Then
-            Return DialogResult.Cancel
-        End If
+        Using p As New FrmPrintBrowser(LoadPlugins())
+            p.ShowDialog()
+            If p.DialogResult <> DialogResult.OK Then
+                Return DialogResult.Cancel
+            End If
 
-        If GetType(T) Is GetType(Contact) Then
-            DirectCast(p.SelectedPrint, IPrintContacts).Print(Entities)
-        ElseIf GetType(T) Is GetType(Company) Then
-            DirectCast(p.SelectedPrint, IPrintCompanies).Print(Entities)
-        End If
+            If GetType(T) Is GetType(Contact) Then
+                DirectCast(p.SelectedPrint, IPrintContacts).Print(Entities)
+            ElseIf GetType(T) Is GetType(Company) Then
+                DirectCast(p.SelectedPrint, IPrintCompanies).Print(Entities)
+            End If
+        End Using
 
         Return DialogResult.OK
     End Function
