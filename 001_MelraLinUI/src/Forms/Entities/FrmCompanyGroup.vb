@@ -80,6 +80,11 @@ Public Class FrmCompanyGroup
         Me.ChkEnableCustomView.Checked = Me.CompanyGroup.EnableCustomView
         Me.ChkEnableRules.Checked = Me.CompanyGroup.EnableRulesFilter
         Me.ChkEnableTagFilter.Checked = Me.CompanyGroup.EnableTagFilter
+        Me.CntCategoryEditor.Enabled = Me.ChkEnableCategoryFilter.Checked
+        Me.CntColumnEditor.Enabled = Me.ChkEnableCustomView.Checked
+        Me.CntSortEditor.Enabled = Me.ChkEnableCustomView.Checked
+        Me.CntCriteriaManager.Enabled = Me.ChkEnableRules.Checked
+        Me.CntTagEditor.Enabled = Me.ChkEnableTagFilter.Checked
 
         Me.CntSortEditor.Columnable = Me.CompanyGroup
 
