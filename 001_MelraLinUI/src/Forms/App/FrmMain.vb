@@ -755,6 +755,7 @@ Public Class FrmMain
         Dim f As New FrmCategoryManager
 
         f.ShowDialog()
+        f.Dispose()
 
         DockCats.ReloadPanel()
 
@@ -817,6 +818,7 @@ Public Class FrmMain
         If f.DialogResult = Windows.Forms.DialogResult.OK Then
             f.SelectedEntity.Show()
         End If
+        f.Dispose()
     End Sub
 
     Private Sub MnuMainViewSummaryShowCategories_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuMainViewSummaryShowCategories.Click
