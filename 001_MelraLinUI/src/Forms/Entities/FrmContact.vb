@@ -228,8 +228,9 @@ Namespace Forms.Entities
         End Sub
 
         Private Sub TlbEntityBaseCategory_EditCategoriesButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles TlbEntityCategory.EditCategoriesButtonClicked
-            Dim frmCM As New FrmCategoryManager
-            frmCM.ShowDialog()
+            Using frmCM As New FrmCategoryManager
+                frmCM.ShowDialog()
+            End Using
         End Sub
 
         Private Sub ExternalFormDirtyStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
