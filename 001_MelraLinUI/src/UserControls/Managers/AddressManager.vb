@@ -123,6 +123,7 @@ Public Class AddressManager
     Private Sub TlbAddressRemoveAll_Click(sender As Object, e As EventArgs) Handles TlbAddressRemoveAll.Click
         Entity.Addresses.Clear()
         Entity.DefaultAddress = Nothing
+        SelectedAddress = Nothing
     End Sub
 
     Private Sub TlbAddressRemove_Click(sender As Object, e As EventArgs) Handles TlbAddressRemove.Click
@@ -133,6 +134,7 @@ Public Class AddressManager
             Entity.DefaultAddress = Nothing
             LoadAddresses()
         End If
+        SelectedAddress = Nothing
     End Sub
 
     Private Sub TlbAddressEdit_Click(sender As Object, e As EventArgs) Handles TlbAddressEdit.Click
