@@ -110,10 +110,11 @@ Public Class JobManager
 
     Private Sub SearchEntity()
         ' A job for an existing company: the company is picked, then the job form opens for it.
-        Dim frm As New MelraLin.UI.Components.Forms.Search.FrmCompanySearch
-        If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
-            OpenEntity(New Job With {.Company = frm.SelectedEntity})
-        End If
+        Using frm As New MelraLin.UI.Components.Forms.Search.FrmCompanySearch
+            If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
+                OpenEntity(New Job With {.Company = frm.SelectedEntity})
+            End If
+        End Using
     End Sub
 
     Public Sub AddEntity()
@@ -170,15 +171,20 @@ Public Class JobManager
         Me.Entity.Jobs.Clear()
         ' Clear has already reloaded the table through CollectionChanged.
         Me.Entity.DefaultJob = Nothing
+        Me.SelectedJob = Nothing
     End Sub
 
     Private Sub TlbAddressRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TlbJobRemove.Click
         ' Removing from Jobs is automatically jandeld.
         ' No need to DB action
-        Entity.Jobs.RemoveRange(LstJob.GetSelectedEntities)
-        If LstJob.GetSelectedEntities.Contains(Me.Entity.DefaultJob) Then
+        ' Removing reloads the list, which clears its selection.
+        Dim selected As IList(Of Job) = LstJob.GetSelectedEntities
+        Entity.Jobs.RemoveRange(selected)
+        If selected.Contains(Me.Entity.DefaultJob) Then
             Me.Entity.DefaultJob = Nothing
+            LoadJobs()
         End If
+        Me.SelectedJob = Nothing
     End Sub
 
     Private Sub TlbAddressEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TlbJobEdit.Click
