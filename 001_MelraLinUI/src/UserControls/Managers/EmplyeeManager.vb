@@ -89,10 +89,11 @@ Public Class EmplyeeManager
 #Region "Actions"
     Private Sub SearchEntity()
         ' An employee for an existing contact: the contact is picked, then the employee form opens.
-        Dim frm As New MelraLin.UI.Components.Forms.Search.FrmContactSearch
-        If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
-            OpenEntity(New Employee With {.Contact = frm.SelectedEntity})
-        End If
+        Using frm As New MelraLin.UI.Components.Forms.Search.FrmContactSearch
+            If frm.ShowDialog() = DialogResult.OK AndAlso frm.SelectedEntity IsNot Nothing Then
+                OpenEntity(New Employee With {.Contact = frm.SelectedEntity})
+            End If
+        End Using
     End Sub
     Public Sub AddEntity()
         OpenEntity(Nothing)
@@ -117,6 +118,7 @@ Public Class EmplyeeManager
                                                _employee.Employees.Remove(frm.Employee)
                                            End Sub
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 #End Region
 
