@@ -19,12 +19,13 @@ Namespace Controls.Buttons
 
         Protected Overrides Sub OnClick(ByVal e As System.EventArgs)
             MyBase.OnClick(e)
-            Dim frm As New FrmCompanySearch()
-            frm.ShowDialog()
+            Using frm As New FrmCompanySearch()
+                frm.ShowDialog()
 
-            If frm.SelectedEntity IsNot Nothing Then
-                RaiseEvent EntityChosen(Me, New EntityEventArgs(Of Company)(frm.SelectedEntity))
-            End If
+                If frm.SelectedEntity IsNot Nothing Then
+                    RaiseEvent EntityChosen(Me, New EntityEventArgs(Of Company)(frm.SelectedEntity))
+                End If
+            End Using
         End Sub
 
     End Class
