@@ -46,8 +46,8 @@ Public Class PictureHelper
 
         End If
 
-        ' loads the file from disk.
-        Return New Bitmap(myDialog.FileName) With {.Tag = fi.Name}
+        ' loads the file from disk, through memory so the file is not kept open.
+        Return New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(myDialog.FileName))) With {.Tag = fi.Name}
 
     End Function
 
