@@ -31,7 +31,8 @@ Public Class ImportOutlook
     End Property
 
     Public Sub Import() Implements IImport.Import
-        Dim frm As New FrmOutlookImport
-        frm.ShowDialog()
+        Using frm As New FrmOutlookImport
+            frm.ShowDialog()
+        End Using
     End Sub
 End Class
