@@ -28,15 +28,16 @@ Public Class ExportController(Of T As EntityBase)
             Return DialogResult.Cancel
         End If
 
-        Dim browser As New FrmBaseBrowser With {.Text = My.Resources.CommonLanguage.ExportBrowserTitle}
-        For Each exp As IExport In LoadPlugins(Application.StartupPath)
-            browser.BrowsableItems.Add(New FrmBaseBrowser.BrowseItem(exp.Name, exp.Description, exp.Category) With {.Image = exp.Image, .Tag = exp})
-        Next
-        If browser.ShowDialog() <> DialogResult.OK Then
-            Return DialogResult.Cancel
-        End If
+        Using browser As New FrmBaseBrowser With {.Text = My.Resources.CommonLanguage.ExportBrowserTitle}
+            For Each exp As IExport In LoadPlugins(Application.StartupPath)
+                browser.BrowsableItems.Add(New FrmBaseBrowser.BrowseItem(exp.Name, exp.Description, exp.Category) With {.Image = exp.Image, .Tag = exp})
+            Next
+            If browser.ShowDialog() <> DialogResult.OK Then
+                Return DialogResult.Cancel
+            End If
 
-        Export(CType(browser.SelectedItem.Tag, IExport))
+            Export(CType(browser.SelectedItem.Tag, IExport))
+        End Using
         Return DialogResult.OK
     End Function
 

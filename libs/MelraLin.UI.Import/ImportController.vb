@@ -12,15 +12,16 @@ Public Class ImportController
     ''' choice.
     ''' </summary>
     Public Function ShowImportDialog() As DialogResult
-        Dim browser As New FrmBaseBrowser With {.Text = My.Resources.CommonLanguage.ImportBrowserTitle}
-        For Each imp As IImport In LoadPlugins(Application.StartupPath)
-            browser.BrowsableItems.Add(New FrmBaseBrowser.BrowseItem(imp.Name, imp.Description, imp.Category) With {.Image = imp.Image, .Tag = imp})
-        Next
-        If browser.ShowDialog() <> DialogResult.OK Then
-            Return DialogResult.Cancel
-        End If
+        Using browser As New FrmBaseBrowser With {.Text = My.Resources.CommonLanguage.ImportBrowserTitle}
+            For Each imp As IImport In LoadPlugins(Application.StartupPath)
+                browser.BrowsableItems.Add(New FrmBaseBrowser.BrowseItem(imp.Name, imp.Description, imp.Category) With {.Image = imp.Image, .Tag = imp})
+            Next
+            If browser.ShowDialog() <> DialogResult.OK Then
+                Return DialogResult.Cancel
+            End If
 
-        CType(browser.SelectedItem.Tag, IImport).Import()
+            CType(browser.SelectedItem.Tag, IImport).Import()
+        End Using
         Return DialogResult.OK
     End Function
 
