@@ -46,9 +46,12 @@ Namespace EntityDALs
             Dim Id As Integer
             Using cmd As New SQLiteCommand
                 ' Insert requires ent.Picture to be set. The image is written in its RawFormat so
-                ' that the stored bytes keep the original encoding.
+                ' that the stored bytes keep the original encoding; formats without an encoder are
+                ' stored as PNG.
                 Dim ms As New MemoryStream()
-                ent.Picture.Save(ms, ent.Picture.RawFormat)
+                Dim format As Imaging.ImageFormat = ent.Picture.RawFormat
+                If Not Array.Exists(Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = Imaging.ImageFormat.Png
+                ent.Picture.Save(ms, format)
 
                 cmd.CommandText = "INSERT INTO pictures " & _
                         "        (name" & _
@@ -104,7 +107,9 @@ Namespace EntityDALs
                 ' If Picture is Nothing, the stream stays empty and no picture statement is added.
                 ' The stored image is then left unchanged.
                 If ent.Picture IsNot Nothing Then
-                    ent.Picture.Save(ms, ent.Picture.RawFormat)
+                    Dim format As Imaging.ImageFormat = ent.Picture.RawFormat
+                    If Not Array.Exists(Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = Imaging.ImageFormat.Png
+                    ent.Picture.Save(ms, format)
                 End If
 
                 ' The trailing ";" lets a second statement be appended to the same command text.
