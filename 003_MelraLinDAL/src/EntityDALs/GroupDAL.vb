@@ -137,7 +137,7 @@ Namespace EntityDALs
 
                 AddParamaters(ent, cmd)
                 cmd.Parameters.Add("@groupId", DbType.Int32).Value = ent.Id
-                ExecuteNonQuery(cmd)
+                Update = ExecuteNonQuery(cmd)
 
                 AfterUpdate(ent)
 

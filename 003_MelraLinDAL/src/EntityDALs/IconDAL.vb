@@ -63,7 +63,7 @@ Namespace EntityDALs
                     "WHERE iconid   = @iconid"
                 AddParamaters(ent, cmd)
                 cmd.Parameters.Add("@iconid", DbType.Int32).Value = ent.Id
-                ExecuteNonQuery(cmd)
+                Update = ExecuteNonQuery(cmd)
 
                 AfterUpdate(ent)
 
