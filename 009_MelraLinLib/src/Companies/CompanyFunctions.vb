@@ -180,24 +180,25 @@ Namespace Companies
         ''' <remarks></remarks>
         Public Shared Sub saveCompanyBinding(ByVal objContact As Contact, ByVal objCompany As Company)
 
-            Dim objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
-            ' INSERT OR IGNORE followed by UPDATE on the same contact/company pair writes the
-            ' latest values whether or not the binding already existed. This relies on the table
-            ' rejecting a second row for the pair. Without that rule, a repeat call would add
-            ' another row.
-            Dim sqlcom As New SQLiteCommand("INSERT OR IGNORE INTO melralin_company_bindings (contact_id,company_id,company_binding_occupation,company_binding_department,company_binding_phone,company_binding_email) VALUES(@contact_id,@company_id,@company_binding_occuaption,@company_binding_department,@company_binding_phone,@company_binding_email);UPDATE melralin_company_bindings SET company_binding_occupation=@company_binding_occuaption, company_binding_department=@company_binding_department, company_binding_phone=@company_binding_phone, company_binding_email=@company_binding_email WHERE company_id=@company_id AND contact_id=@contact_id;", Connection.conn)
-            sqlcom.Parameters.Add("@contact_id", DbType.Int32).Value = objContact.getId
-            sqlcom.Parameters.Add("@company_id", DbType.Int32).Value = objCompany.getId
-            ' This parameter name appears in both the INSERT and the UPDATE and must match exactly
-            ' as spelled.
-            sqlcom.Parameters.Add("@company_binding_occuaption", DbType.String).Value = objCompany.BindingOccupation
-            sqlcom.Parameters.Add("@company_binding_department", DbType.String).Value = objCompany.BindingDepartment
-            sqlcom.Parameters.Add("@company_binding_phone", DbType.String).Value = objCompany.m_binding_Phone
-            sqlcom.Parameters.Add("@company_binding_email", DbType.String).Value = objCompany.m_binding_Email
+            Using objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
+                ' INSERT OR IGNORE followed by UPDATE on the same contact/company pair writes the
+                ' latest values whether or not the binding already existed. This relies on the table
+                ' rejecting a second row for the pair. Without that rule, a repeat call would add
+                ' another row.
+                Dim sqlcom As New SQLiteCommand("INSERT OR IGNORE INTO melralin_company_bindings (contact_id,company_id,company_binding_occupation,company_binding_department,company_binding_phone,company_binding_email) VALUES(@contact_id,@company_id,@company_binding_occuaption,@company_binding_department,@company_binding_phone,@company_binding_email);UPDATE melralin_company_bindings SET company_binding_occupation=@company_binding_occuaption, company_binding_department=@company_binding_department, company_binding_phone=@company_binding_phone, company_binding_email=@company_binding_email WHERE company_id=@company_id AND contact_id=@contact_id;", Connection.conn)
+                sqlcom.Parameters.Add("@contact_id", DbType.Int32).Value = objContact.getId
+                sqlcom.Parameters.Add("@company_id", DbType.Int32).Value = objCompany.getId
+                ' This parameter name appears in both the INSERT and the UPDATE and must match exactly
+                ' as spelled.
+                sqlcom.Parameters.Add("@company_binding_occuaption", DbType.String).Value = objCompany.BindingOccupation
+                sqlcom.Parameters.Add("@company_binding_department", DbType.String).Value = objCompany.BindingDepartment
+                sqlcom.Parameters.Add("@company_binding_phone", DbType.String).Value = objCompany.m_binding_Phone
+                sqlcom.Parameters.Add("@company_binding_email", DbType.String).Value = objCompany.m_binding_Email
 
-            sqlcom.ExecuteNonQuery()
+                sqlcom.ExecuteNonQuery()
 
-            objTransaction.Commit()
+                objTransaction.Commit()
+            End Using
 
         End Sub
 
@@ -208,38 +209,39 @@ Namespace Companies
         ''' <param name="objCompanies">liste af companies</param>
         ''' <remarks></remarks>
         Public Shared Sub saveCompanyBinding(ByVal objContact As Contact, ByVal objCompanies As CompanyCollection)
-            Dim objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
-            Dim sb As New Text.StringBuilder
-            Dim sqlcom As New SQLiteCommand(Connection.conn)
+            Using objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
+                Dim sb As New Text.StringBuilder
+                Dim sqlcom As New SQLiteCommand(Connection.conn)
 
-            Dim countNumber As Integer = 0
-            For Each objCompany As Company In objCompanies
-                ' The {0} suffix gives every company its own parameter names, such as
-                ' @company_id_0 and @company_id_1, while all statements share a single
-                ' @contact_id. The INSERT does not list the department column; the UPDATE that
-                ' follows writes it.
-                sb.Append(String.Format("INSERT OR IGNORE INTO melralin_company_bindings (contact_id,company_id,company_binding_occupation,company_binding_phone,company_binding_email) VALUES(@contact_id,@company_id_{0},@company_binding_occupation_{0},@company_binding_phone_{0},@company_binding_email_{0});UPDATE melralin_company_bindings SET company_binding_occupation=@company_binding_occupation_{0}, company_binding_department=@company_binding_department_{0}, company_binding_phone=@company_binding_phone_{0}, company_binding_email=@company_binding_email_{0} WHERE company_id=@company_id_{0} AND contact_id=@contact_id;", countNumber))
+                Dim countNumber As Integer = 0
+                For Each objCompany As Company In objCompanies
+                    ' The {0} suffix gives every company its own parameter names, such as
+                    ' @company_id_0 and @company_id_1, while all statements share a single
+                    ' @contact_id. The INSERT does not list the department column; the UPDATE that
+                    ' follows writes it.
+                    sb.Append(String.Format("INSERT OR IGNORE INTO melralin_company_bindings (contact_id,company_id,company_binding_occupation,company_binding_phone,company_binding_email) VALUES(@contact_id,@company_id_{0},@company_binding_occupation_{0},@company_binding_phone_{0},@company_binding_email_{0});UPDATE melralin_company_bindings SET company_binding_occupation=@company_binding_occupation_{0}, company_binding_department=@company_binding_department_{0}, company_binding_phone=@company_binding_phone_{0}, company_binding_email=@company_binding_email_{0} WHERE company_id=@company_id_{0} AND contact_id=@contact_id;", countNumber))
 
-                sqlcom.Parameters.Add("@company_binding_occupation_" & countNumber, DbType.String).Value = objCompany.BindingOccupation
-                sqlcom.Parameters.Add("@company_binding_department_" & countNumber, DbType.String).Value = objCompany.BindingDepartment
-                sqlcom.Parameters.Add("@company_binding_phone_" & countNumber, DbType.String).Value = objCompany.BindingPhone
-                sqlcom.Parameters.Add("@company_binding_email_" & countNumber, DbType.String).Value = objCompany.m_binding_Email
-                sqlcom.Parameters.Add("@company_id_" & countNumber, DbType.Int32).Value = objCompany.getId
+                    sqlcom.Parameters.Add("@company_binding_occupation_" & countNumber, DbType.String).Value = objCompany.BindingOccupation
+                    sqlcom.Parameters.Add("@company_binding_department_" & countNumber, DbType.String).Value = objCompany.BindingDepartment
+                    sqlcom.Parameters.Add("@company_binding_phone_" & countNumber, DbType.String).Value = objCompany.BindingPhone
+                    sqlcom.Parameters.Add("@company_binding_email_" & countNumber, DbType.String).Value = objCompany.m_binding_Email
+                    sqlcom.Parameters.Add("@company_id_" & countNumber, DbType.Int32).Value = objCompany.getId
 
 
-                countNumber += 1
-            Next
+                    countNumber += 1
+                Next
 
-            ' @contact_id is added once, after the loop, because every generated statement refers
-            ' to the same contact.
-            sqlcom.Parameters.Add("@contact_id", DbType.Int32).Value = objContact.getId
+                ' @contact_id is added once, after the loop, because every generated statement refers
+                ' to the same contact.
+                sqlcom.Parameters.Add("@contact_id", DbType.Int32).Value = objContact.getId
 
-            ' All generated statements run as one command inside the transaction started above.
-            sqlcom.CommandText = sb.ToString()
+                ' All generated statements run as one command inside the transaction started above.
+                sqlcom.CommandText = sb.ToString()
 
-            sqlcom.ExecuteNonQuery()
+                sqlcom.ExecuteNonQuery()
 
-            objTransaction.Commit()
+                objTransaction.Commit()
+            End Using
 
         End Sub
 
