@@ -229,7 +229,7 @@ Namespace Contacts
             Dim cmd As New SQLiteCommand( _
                                          "SELECT * FROM melralin_contacts JOIN melralin_group_bindings ON " + _
                                          "melralin_contacts.contact_id = melralin_group_bindings.member_id " + _
-                                         "WHERE " + QueryFunctions.makeInClause("melralin_group_bindings.group_id", groupIds) + " " + _
+                                         "WHERE " + QueryFunctions.makeInClause("melralin_group_bindings.group_id", groupIds) + " AND melralin_group_bindings.binding_type=0 " + _
                                          "GROUP BY melralin_contacts.contact_id " + _
                                          "ORDER BY lower(basis_lastname),lower(basis_firstname)", conn)
             Dim reader As SQLiteDataReader = cmd.ExecuteReader()
