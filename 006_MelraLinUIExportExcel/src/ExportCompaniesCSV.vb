@@ -90,9 +90,12 @@ Public Class ExportCompaniesCSV
                     ' thread, completion arrives through this thread's message loop, so it cannot
                     ' run before the dialog is shown.
                     frmProgress.ShowDialog()
+                    frmProgress.Dispose()
                 End If
             End If
+            options.Dispose()
         End If
+        frmFields.Dispose()
 
     End Sub
 End Class

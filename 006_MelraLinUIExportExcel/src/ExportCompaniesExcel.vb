@@ -87,9 +87,11 @@ Public Class ExportCompaniesExcel
                     ' thread, completion is delivered through this thread's message loop, so it
                     ' cannot come before the dialog is up.
                     frmProgress.ShowDialog()
+                    frmProgress.Dispose()
 
                 End If
             End If
+            frmFields.Dispose()
 
 
         End If
