@@ -99,21 +99,32 @@ Public Class ExportTests
     Public Sub ContactsToCsv_HeaderAndALinePerContact()
         Dim dir = NewFolder()
         Dim header As String = Nothing
-        RunExport("ExportContactsCSV", Contacts(),
-                  Sub(f)
-                      Dim items = Ctl(Of ListView)(f, "LstFields").Items
-                      items(1).Checked = True
-                      items(3).Checked = True
-                      header = items(1).Text & "," & items(3).Text & ","
-                      ClickOk(f)
-                  End Sub,
-                  Sub(f)
-                      Ctl(Of TextBox)(f, "TxtDelimiter").Text = ","
-                      ClickOk(f)
-                  End Sub,
-                  FileAnswer(Path.Combine(dir, "contacts.csv")))
+        Dim fields As Action(Of Form) = Sub(f)
+                                            Dim items = Ctl(Of ListView)(f, "LstFields").Items
+                                            items(1).Checked = True
+                                            items(3).Checked = True
+                                            header = items(1).Text & "," & items(3).Text & ","
+                                            ClickOk(f)
+                                        End Sub
+        Dim comma As Action(Of Form) = Sub(f)
+                                           Ctl(Of TextBox)(f, "TxtDelimiter").Text = ","
+                                           ClickOk(f)
+                                       End Sub
+        Dim ents = Contacts()
+        ents(1).Lastname = "Jones, Jr"
+        RunExport("ExportContactsCSV", ents, fields, comma, FileAnswer(Path.Combine(dir, "contacts.csv")))
 
-        Assert.Equal({header, "Ann,Smith,", "Bob,Jones,"}, File.ReadAllLines(IO.Directory.GetFiles(dir).Single()))
+        Assert.Equal({header, "Ann,Smith,", "Bob,""Jones, Jr"","}, File.ReadAllLines(IO.Directory.GetFiles(dir).Single()))
+
+        ' A file that can't be written ends in an error message, and nothing is opened.
+        Dim message As String = Nothing
+        RunExport("ExportContactsCSV", ents, fields, comma, FileAnswer("/proc/contacts.csv"),
+                  Sub(f)
+                      message = f.Text
+                      f.Close()
+                  End Sub)
+        Assert.NotNull(message)
+        Assert.DoesNotContain("/proc/contacts.csv", If(File.Exists(Opened), File.ReadAllText(Opened), ""))
     End Sub
 
     <UiFact>
