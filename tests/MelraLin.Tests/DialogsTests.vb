@@ -95,6 +95,12 @@ Public Class DialogsTests
             End Using
             Dim inList = CType(pool.GetAllLists().Last(), UI.Panels.Entities.PanCompanyList)
             Assert.Equal({"Acme Tools"}, inList.Entities().Select(Function(c) c.Name).ToArray())
+            ' A bracket in the typed name is matched as it is, not as a pattern.
+            Using q As New Dialogs.FrmQuickSearch(pool, inBook)
+                q.TxtCompanyName.Text = "acme ["
+                Run(q, "GenerateView")
+            End Using
+            Assert.Empty(CType(pool.GetAllLists().Last(), UI.Panels.Entities.PanCompanyList).Entities())
         End Using
     End Sub
 
