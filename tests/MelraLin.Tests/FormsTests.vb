@@ -58,6 +58,23 @@ Public Class FormsTests
         Assert.Equal(answers.Length, seen.Count)
     End Sub
 
+    ''' <summary>Clicks the first cell of a table's row, as the mouse does.</summary>
+    Private Shared Sub ClickRow(ByVal table As XPTable.Models.Table, ByVal row As Integer)
+        Const flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim cell = CType(GetType(XPTable.Models.Table).GetMethod("CellRect", flags).Invoke(table, {row, 0}), Drawing.Rectangle)
+        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(XPTable.Models.Table).GetMethod(m, flags).Invoke(table, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
+        Next
+    End Sub
+
+    ''' <summary>Waits until the table's background load has shown count rows.</summary>
+    Private Shared Sub WaitRows(ByVal table As XPTable.Models.Table, ByVal count As Integer)
+        Dim sw = Diagnostics.Stopwatch.StartNew()
+        Do While table.TableModel.Rows.Count <> count AndAlso sw.Elapsed.TotalSeconds < 20
+            Application.DoEvents()
+        Loop
+    End Sub
+
     <UiFact>
     Public Sub ContactFormSavesContactWithAddressEmailAndJob()
         NewBook()
@@ -71,7 +88,25 @@ Public Class FormsTests
             personal.TxtBirthday.Focus()
             personal.TxtBirthday.Text = "25-12-1980"
             personal.TxtFirstname.Focus()
+            ' Removing the default address makes the one left the default.
+            frm.Contact.Addresses.Add(New Address With {.City = "Kampen"})
             frm.Contact.Addresses.Add(New Address With {.Street = "Main 1", .City = "Zwolle"})
+            Dim addresses = frm.CntAddressManager.LstAddress
+            WaitRows(addresses, 2)
+            ClickRow(addresses, addresses.TableModel.Rows.ToList().FindIndex(Function(r) CType(r.Tag, Address).City = "Kampen"))
+            frm.CntAddressManager.TlbAddressRemove.PerformClick()
+            ' Add all under a search adds the tags it shows and keeps those assigned.
+            Dim alpha As New Tag With {.Name = "Alpha"}
+            For Each tag In {alpha, New Tag With {.Name = "Beta"}}
+                Call New TagManager().Save(tag)
+            Next
+            frm.Contact.Tags.Add(alpha)
+            Dim tagsPage = CType(frm.CntTagEditor.Parent, TabPage)
+            CType(tagsPage.Parent, TabControl).SelectedTab = tagsPage
+            frm.CntTagEditor.TxtSearch.Text = "Be"
+            WaitRows(frm.CntTagEditor.LstAvailableTags, 1)
+            WaitRows(frm.CntTagEditor.LstSelectedTags, 1)
+            frm.CntTagEditor.BtnAddAll.PerformClick()
             frm.Contact.Emails.Add(New Email With {.Email = "jan@example.org"})
             frm.Contact.Jobs.Add(New Job With {.Title = "Engineer", .Company = New Company With {.Name = "Acme"}})
             frm.Contact.Picture = New Picture With {.Name = "face", .Picture = New Drawing.Bitmap(4, 3)}
@@ -85,6 +120,8 @@ Public Class FormsTests
             Assert.Equal(New Date(1980, 12, 25), back.BirthDate)
             Assert.Equal("Zwolle", back.Addresses.Single.City)
             Assert.Equal("jan@example.org", back.Emails.Single.Email)
+            Assert.Equal("Zwolle", back.DefaultAddress.City)
+            Assert.Equal({"Alpha", "Beta"}, back.Tags.Select(Function(x) x.Name).OrderBy(Function(n) n))
             Assert.Equal("Acme", back.Jobs.Single.Company.Name)
             Assert.False(frm.Contact.IsDirty)
             ' The summary panel shows the field list beside the picture, not a sliver of it.
