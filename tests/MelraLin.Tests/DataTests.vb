@@ -77,6 +77,23 @@ Public Class DataTests
 
         Dim found = New ContactManager().GetContacts({name, birthday})
         Assert.Equal({"Jansen"}, found.Select(Function(x) x.Lastname))
+
+        ' A rule on the address of the contact's company reads the company's address, not the contact's.
+        Dim own As New Contact With {.Lastname = "Own"}
+        own.DefaultAddress = New Address With {.City = "Zwolle"}
+        own.Addresses.Add(own.DefaultAddress)
+        own.Jobs.Add(New Job With {.Title = "Clerk", .Company = New Company With {.Name = "Bare"}})
+        Dim acme As New Company With {.Name = "Acme"}
+        acme.DefaultAddress = New Address With {.City = "Kampen"}
+        acme.Addresses.Add(acme.DefaultAddress)
+        Dim viaJob As New Contact With {.Lastname = "ViaJob"}
+        viaJob.Jobs.Add(New Job With {.Title = "Clerk", .Company = acme})
+        For Each c In {own, viaJob}
+            Call New ContactManager().Save(c)
+        Next
+        Dim companyAddress As New Critirea(Of Integer) With {.Operator = Operators.NOT_NULL}
+        companyAddress.Field(Of Contact, Integer)(Function(x) x.DefaultJob.Company.DefaultAddress.Id)
+        Assert.Equal({"ViaJob"}, New ContactManager().GetContacts({companyAddress}).Select(Function(x) x.Lastname))
     End Sub
 
     <Fact>

@@ -32,6 +32,11 @@ Public Class DomainTests
         Assert.Equal(1, changes)
         ' A new entity that is removed is not kept for deletion.
         Assert.Empty(tags.RemovedItems)
+        ' Two new entities are told apart, so removing the second keeps the first.
+        Dim first As New Tag With {.Name = "x"}, second As New Tag With {.Name = "y"}
+        Dim fresh As New EntityCollection(Of Tag) From {first, second}
+        fresh.Remove(second)
+        Assert.Same(first, fresh.Single())
     End Sub
 
     <Fact>
