@@ -81,6 +81,11 @@ Public Class ProgramTests
         ' The wizard is shown once; the layout was saved at exit.
         Assert.False(MelraLin.UI.Settings.Configuration.ApplicationShowWelcomeWizard)
         Assert.NotEqual(0, MelraLin.UI.Settings.Configuration.ApplicationWidth)
+
+        ' A hidden summary stays hidden over a start and an exit.
+        MelraLin.UI.Settings.Configuration.ApplicationSummaryEnabled = False
+        RunMain(Sub(f) Return, Sub(m) Return)
+        Assert.False(MelraLin.UI.Settings.Configuration.ApplicationSummaryEnabled)
     End Sub
 
     Private Shared Sub UseOptions()
