@@ -9,7 +9,7 @@ Imports MelraLin.UI.Components.Forms.Search
 Imports Xunit
 
 ''' <summary>
-''' UI.Components (005) on a new address book: entity tables, the search dialog and the group tree.
+''' MelraLin.UI.Components on a new address book: entity tables, the search dialog and the group tree.
 ''' Run under xvfb.
 ''' </summary>
 <Collection("AddressBookFile")>

@@ -7,7 +7,7 @@ Imports MelraLin.UI.Forms.Entities
 Imports Xunit
 
 ''' <summary>
-''' The record forms (001) on a new address book, driven through their toolbar buttons and editors.
+''' The record forms (MelraLin.UI) on a new address book, driven through their toolbar buttons and editors.
 ''' </summary>
 <Collection("AddressBookFile")>
 Public Class FormsTests
@@ -280,7 +280,7 @@ Public Class FormsTests
             frm.CntPictureGeneralEditor.TxtName.Text = "Logo"
             DirectCast(frm.TabEntityBasePicture.Parent, TabControl).SelectedTab = frm.TabEntityBasePicture
             Answer(Sub() frm.CntPicturePictureEditor.BtnBrowse.PerformClick(), ExportTests.FileAnswer(png))
-            ' In 019's editor the selection tool drags from (6, 8) to (2, 3) and the crop is accepted.
+            ' In the picture editor the selection tool drags from (6, 8) to (2, 3) and the crop is accepted.
             Answer(Sub() frm.TlbEntityBaseEditPicture.PerformClick(),
                    Sub(f)
                        Dim tools = DirectCast(f.Controls.Find("TlbEditor", True).Single, ToolStrip).Items

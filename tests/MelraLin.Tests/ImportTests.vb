@@ -132,7 +132,7 @@ Public Class ImportTests
     <UiFact>
     Public Sub SytaDorBookOfVersion3ArrivesInANewBook()
         Dim gex As String = Path.Combine(NewBook(), "old.gex")
-        ' 009's shared connection is left disposed by CloseDatabase(True), and CreateDatabase would
+        ' MelraLin.Lib's shared connection is left disposed by CloseDatabase(True), and CreateDatabase would
         ' close it again: start and end with none.
         [Lib].Database.Connection.conn = Nothing
         [Lib].Database.Connection.CreateDatabase(gex)

@@ -8,7 +8,7 @@ Imports MelraLin.UI.Printing.Labels.LabelPrinters
 Imports Xunit
 
 ''' <summary>
-''' The printing plug-ins (016 reports, 012 labels on sheets, 017 label printer) on records built
+''' The printing plug-ins (reports, labels on sheets, label printer) on records built
 ''' here. Printing and previews need a printer: the CUPS PDF queue (scripts/printer-queue.sh; PDFs
 ''' in $PDF_OUT, default /tmp/melralin-pdf).
 ''' </summary>

@@ -7,7 +7,7 @@ Imports MelraLin.UI.Controls.ContextMenus
 Imports Xunit
 
 ''' <summary>
-''' The program (001): its start-up, the main window and the address book's own jobs. Runs under
+''' The program (MelraLin.UI): its start-up, the main window and the address book's own jobs. Runs under
 ''' xvfb; the open book's path is global, so it joins "AddressBookFile".
 ''' </summary>
 <Collection("AddressBookFile")>
