@@ -9,7 +9,7 @@ Imports MelraLin.UI.Forms
 Imports Xunit
 
 ''' <summary>
-''' The dialogs of the main program (issue 9), driven through their own code. Run under xvfb.
+''' The dialogs of the main program, driven through their own code. Run under xvfb.
 ''' </summary>
 <Collection("AddressBookFile")>
 Public Class DialogsTests
