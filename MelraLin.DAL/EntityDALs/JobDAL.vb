@@ -172,15 +172,15 @@ Namespace EntityDALs
         Friend Overrides Function ConvertToEntityBase(ByVal dr As SQLiteDataReader, ByVal offset As Integer) As Job
 
             Dim ent As Job = New Job
-            Dim DalC As CompanyDAL = New CompanyDAL
-            Dim Dale As EmailDAL = New EmailDAL
+            Dim companyDal As CompanyDAL = New CompanyDAL
+            Dim emailDal As EmailDAL = New EmailDAL
 
             ent._id = dr.GetInt32(0 + offset)
 
             ' Company columns follow the job and e-mail blocks. With offset 0 they start at 11 +
             ' EmailDAL.FieldCount.
             If Not dr.IsDBNull(1 + offset) Then
-                ent._company = DalC.ConvertToEntityBase(dr, offset + FieldCount + Dale.FieldCount)
+                ent._company = companyDal.ConvertToEntityBase(dr, offset + FieldCount + emailDal.FieldCount)
             End If
 
             If Not dr.IsDBNull(3 + offset) Then
@@ -205,7 +205,7 @@ Namespace EntityDALs
 
             ' E-mail columns start right after the 11 job columns. With offset 0 that is index 11.
             If Not dr.IsDBNull(8 + offset) Then
-                ent._email = Dale.ConvertToEntityBase(dr, offset + FieldCount)
+                ent._email = emailDal.ConvertToEntityBase(dr, offset + FieldCount)
             End If
 
             If Not dr.IsDBNull(9 + offset) Then

@@ -341,11 +341,11 @@ Namespace Settings
             Dim cmd As New SQLiteCommand(String.Format("INSERT OR REPLACE INTO {0} (Key,Value) VALUES(@Key,@Value)", _tablename))
             ' INSERT OR REPLACE overwrites an existing row only when Key has a UNIQUE or PRIMARY
             ' KEY constraint in the table.
-            Dim HtDb As New HelperTypeToDbType
+            Dim typeMapper As New HelperTypeToDbType
 
             cmd.Parameters.Add("@Key", System.Data.DbType.String).Value = key.ToLower
             ' The DbType is chosen from the value passed in.
-            cmd.Parameters.Add("@Value", HtDb.GetDbType(value)).Value = value
+            cmd.Parameters.Add("@Value", typeMapper.GetDbType(value)).Value = value
 
             'get the connection
             Using cnn As DbConnection = SQLiteFactory.Instance.CreateConnection

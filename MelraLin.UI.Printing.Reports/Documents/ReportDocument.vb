@@ -113,19 +113,19 @@ Public MustInherit Class ReportDocument(Of T As {EntityBase}, P As {Column})
     Protected Function FormatString(ByVal str As String, ByVal length As Integer) As String
         Dim append As String
 
-        Dim lpac As Char = Me.PadChar
+        Dim fillChar As Char = Me.PadChar
         ' An unset PadChar falls back to a space.
-        If lpac = Nothing Then
-            lpac = " "c
+        If fillChar = Nothing Then
+            fillChar = " "c
         End If
         If str IsNot Nothing AndAlso str.Length > length Then
             MyBase._messages.Add(New PrintMessage(String.Format(My.Resources.LanguageRecourse.ReportProgressFormatStringToLong, _
                                                                 New Object() {str, length, str.Length - length, Me.CurrentPage}), True))
             append = str.Substring(0, length) & Space(1)
         ElseIf str IsNot Nothing Then
-            append = str.PadRight(length, lpac) & Space(1)
+            append = str.PadRight(length, fillChar) & Space(1)
         Else
-            append = String.Empty.PadRight(length, lpac) & Space(1)
+            append = String.Empty.PadRight(length, fillChar) & Space(1)
         End If
         Return append
     End Function

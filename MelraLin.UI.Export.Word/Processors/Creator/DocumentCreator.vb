@@ -46,9 +46,9 @@ Public MustInherit Class DocumentCreator
     ''' Add an footer to the document
     ''' </summary>
     Protected Sub AddFooter(ByVal wDoc As Microsoft.Office.Interop.Word.Document)
-        Dim wdg As Microsoft.Office.Interop.Word.WdFieldType = Microsoft.Office.Interop.Word.WdFieldType.wdFieldNumPages
+        Dim numPagesField As Microsoft.Office.Interop.Word.WdFieldType = Microsoft.Office.Interop.Word.WdFieldType.wdFieldNumPages
         For Each s As Microsoft.Office.Interop.Word.Section In wDoc.Sections
-            Dim str_ As Microsoft.Office.Interop.Word.WdFieldType = Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage
+            Dim pageField As Microsoft.Office.Interop.Word.WdFieldType = Microsoft.Office.Interop.Word.WdFieldType.wdFieldPage
             ' Works through oWord's active window and selection, so wDoc must be the active
             ' document, as it is straight after Documents.Add.
             oWord.ActiveWindow.ActivePane.View.SeekView = Microsoft.Office.Interop.Word.WdSeekView.wdSeekCurrentPageFooter
@@ -62,9 +62,9 @@ Public MustInherit Class DocumentCreator
             oWord.ActiveWindow.Selection.TypeText("Adressen Programma Pro")
             oWord.ActiveWindow.Selection.TypeText(vbTab)
             oWord.ActiveWindow.Selection.TypeText(vbTab)
-            oWord.ActiveWindow.Selection.Fields.Add(oWord.Selection.Range, str_)
+            oWord.ActiveWindow.Selection.Fields.Add(oWord.Selection.Range, pageField)
             oWord.ActiveWindow.Selection.TypeText(" / ")
-            oWord.ActiveWindow.Selection.Fields.Add(oWord.Selection.Range, wdg)
+            oWord.ActiveWindow.Selection.Fields.Add(oWord.Selection.Range, numPagesField)
 
             wDoc.InlineShapes.AddHorizontalLineStandard(s.Footers(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range)
         Next

@@ -30,10 +30,10 @@ Public Class FrmCompanyGroup
 
         If Me.CompanyGroup.EnableCustomView AndAlso Not Me.CntSortEditor.Validate Then Return False
 
-        Dim MDnl As New GroupManager
+        Dim groupManager As New GroupManager
 
         ' If this save throws, the base save is never reached.
-        MDnl.Save(CompanyGroup)
+        groupManager.Save(CompanyGroup)
 
         Return MyBase.SaveEntity
 

@@ -49,9 +49,9 @@ Partial Public Class PanCompanyList
         IsCustomList = True
         Icon = System.Drawing.Icon.FromHandle(Global.MelraLin.UI.My.Resources.BitmapResource.buildings_shortcut.GetHicon())
 
-        Dim Boll As New CompanyManager
+        Dim companyManager As New CompanyManager
         ' Companies are looked up again by id instead of being kept as the caller passed them.
-        Entities(Function() Boll.GetCompaniesByIds(ents.ToIdList))
+        Entities(Function() companyManager.GetCompaniesByIds(ents.ToIdList))
         Columns(clns)
         Text = displayString
 
@@ -200,9 +200,9 @@ Partial Public Class PanCompanyList
         CmsCompanyTags.Entities = LstCompanies.GetSelectedEntities()
     End Sub
     Private Sub CmsCompanyOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmsCompanyOpen.Click
-        Dim cpies As IEnumerable(Of Company) = LstCompanies.GetSelectedEntities()
+        Dim selectedCompanies As IEnumerable(Of Company) = LstCompanies.GetSelectedEntities()
 
-        For Each company As EntityBase In cpies
+        For Each company As EntityBase In selectedCompanies
             EntityFormPool.NewEntityBaseForm(company).Show()
         Next
     End Sub
