@@ -366,8 +366,7 @@ Public Class Contact
         ' This clamps the day to the length of the month in the current year. For example, a 29
         ' February birthday falls on 28 February in a non-leap year.
         Dim anniversaryDay As Integer = Math.Min(m_Birddate.Day, Date.DaysInMonth(d.Year, m_Birddate.Month))
-        Dim BD As New Date(d.Year, m_Birddate.Month, anniversaryDay)
-        Return BD
+        Return New Date(d.Year, m_Birddate.Month, anniversaryDay)
     End Function
     Public Overrides Function ToString() As String
         Return getFullName()

@@ -57,7 +57,7 @@ Public Class PictureHelper
             ' Both sides are scaled and rounded, so 400x300 at 0.5 gives 200x150. A factor giving
             ' zero width or height makes the Bitmap constructor throw.
             Dim bm As Bitmap = New Bitmap(CInt(srcPicture.Width * scaleFactor), CInt(srcPicture.Height * scaleFactor))
-            Using GR As Graphics = Graphics.FromImage(DirectCast(bm, Image))
+            Using GR As Graphics = Graphics.FromImage(bm)
                 ' The source is stretched to fill the whole new bitmap.
                 GR.DrawImage(srcPicture, 0, 0, bm.Width, bm.Height)
             End Using

@@ -285,7 +285,7 @@ Public MustInherit Class PanEntityList(Of T As EntityBase)
         ' A group with a custom view supplies its own columns. Otherwise contact and company
         ' groups get their defaults, and any other group type throws.
         If g.EnableCustomView Then
-            Return CType(g, IColumnable)
+            Return g
         End If
 
         If TypeOf g Is ContactGroup Then
@@ -330,7 +330,7 @@ Public MustInherit Class PanEntityList(Of T As EntityBase)
     Private ReadOnly Property TheEntityList() As XPTable.Models.Table Implements IEntityList.EntityList
         Get
             ' Exposes the table as its XPTable base type for IEntityList.
-            Return CType(_entityList, XPTable.Models.Table)
+            Return _entityList
         End Get
     End Property
 #End Region
