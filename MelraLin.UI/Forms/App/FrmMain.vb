@@ -98,13 +98,13 @@ Public Class FrmMain
             ' Portions are stored as integers scaled by 1,000,000. Example: a saved value of
             ' 250000 restores a bottom portion of 0.25. A value of 0 counts as not stored, and the
             ' designer default is kept.
-            DocMain.DockBottomPortion = Configuration.ApplicationSummaryHeight / 1000000
+            DocMain.DockBottomPortion = Configuration.ApplicationSummaryHeight / DOCK_PORTION_FACTOR
 
         End If
 
         If Configuration.ApplicationTreeviewWidth <> Nothing Then
 
-            DocMain.DockLeftPortion = Configuration.ApplicationTreeviewWidth / 1000000
+            DocMain.DockLeftPortion = Configuration.ApplicationTreeviewWidth / DOCK_PORTION_FACTOR
 
         End If
 
@@ -230,8 +230,8 @@ Public Class FrmMain
         End If
 
         ' Scales the portion back for integer storage. Example: 0.3 is saved as 300000.
-        Configuration.ApplicationSummaryHeight = CInt(DocMain.DockBottomPortion * 1000000)
-        Configuration.ApplicationTreeviewWidth = CInt(DocMain.DockLeftPortion * 1000000)
+        Configuration.ApplicationSummaryHeight = CInt(DocMain.DockBottomPortion * DOCK_PORTION_FACTOR)
+        Configuration.ApplicationTreeviewWidth = CInt(DocMain.DockLeftPortion * DOCK_PORTION_FACTOR)
 
         Configuration.ApplicationSummarySplitterDistance = DockSummary.SummaryTab.PictureSplitter.SplitterDistance
         Configuration.ApplicationTreeviewAutoHidewWidth = DockTreeview.AutoHidePortion

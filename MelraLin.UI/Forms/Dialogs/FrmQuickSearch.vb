@@ -39,13 +39,12 @@ Public Class FrmQuickSearch
         InitializeComponent()
 
         ' These handlers are attached before SelectedIndex is set below, so that first assignment
-        ' already sets the view combo's enabled state and the title. Index 1 is
-        ' SEARCH_IN_SPECIFIC_VIEW.
+        ' already sets the view combo's enabled state and the title.
         AddHandler CmbContactsSearchIn.SelectedIndexChanged, Sub()
-                                                                 Me.CmbContactsView.Enabled = Me.CmbContactsSearchIn.SelectedIndex = 1
+                                                                 Me.CmbContactsView.Enabled = Me.CmbContactsSearchIn.SelectedIndex = SEARCH_IN_SPECIFIC_VIEW
                                                              End Sub
         AddHandler CmbCompaniesSearchIn.SelectedIndexChanged, Sub()
-                                                                  Me.CmbCompaniesView.Enabled = Me.CmbCompaniesSearchIn.SelectedIndex = 1
+                                                                  Me.CmbCompaniesView.Enabled = Me.CmbCompaniesSearchIn.SelectedIndex = SEARCH_IN_SPECIFIC_VIEW
                                                               End Sub
 
 
@@ -57,16 +56,16 @@ Public Class FrmQuickSearch
         Me.CmbContactsSearchIn.Items.Add(CommonLanguage.QuickSearchSpecificView)
         Me.CmbCompaniesSearchIn.Items.Add(CommonLanguage.QuickSearchCompleteAddressbook)
         Me.CmbCompaniesSearchIn.Items.Add(CommonLanguage.QuickSearchSpecificView)
-        Me.CmbContactsSearchIn.SelectedIndex = 0
-        Me.CmbCompaniesSearchIn.SelectedIndex = 0
+        Me.CmbContactsSearchIn.SelectedIndex = SEARCH_IN_COMPLETE_ADDRESSBOOK
+        Me.CmbCompaniesSearchIn.SelectedIndex = SEARCH_IN_COMPLETE_ADDRESSBOOK
         ' Only a contact or company list preselects its tab and specific-view mode. With Nothing,
         ' the designer default stays: contacts tab, complete address book.
         Select Case True
             Case TypeOf entityList Is PanContactList
-                Me.CmbContactsSearchIn.SelectedIndex = 1
+                Me.CmbContactsSearchIn.SelectedIndex = SEARCH_IN_SPECIFIC_VIEW
                 Me.TabSearch.SelectedTab = Me.TabSearchContacts
             Case TypeOf entityList Is PanCompanyList
-                Me.CmbCompaniesSearchIn.SelectedIndex = 1
+                Me.CmbCompaniesSearchIn.SelectedIndex = SEARCH_IN_SPECIFIC_VIEW
                 Me.TabSearch.SelectedTab = Me.TabSearchCompanies
         End Select
 

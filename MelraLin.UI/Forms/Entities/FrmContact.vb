@@ -221,8 +221,7 @@ Namespace Forms.Entities
                     SaveEntity()
                     CntJobManager.AddEntity(New Job())
                 Else
-                    ' Index 5 is the same value as TAB_TAGS_INDEX.
-                    TabEnitity.SelectedIndex = 5
+                    TabEnitity.SelectedIndex = TAB_TAGS_INDEX
                 End If
             End If
         End Sub
