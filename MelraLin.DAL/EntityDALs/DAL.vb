@@ -265,11 +265,9 @@ Namespace EntityDALs
 
                 cmd.Parameters.Add("@emailid", DbType.Int32).Value = ent.Id
 
-                ExecuteNonQuery(cmd)
+                Update = ExecuteNonQuery(cmd)
                 AfterUpdate(ent)
             End Using
-
-            Return If(Exists(ent.Id), 1, 0)
         End Function
 
         Private Sub AddParamaters(ByVal ent As Email, ByVal cmd As SQLiteCommand)
@@ -280,15 +278,12 @@ Namespace EntityDALs
 
         'Delete
         Public Function Delete(ByVal id As Integer) As Boolean
-            Dim existed As Boolean = Exists(id)
             Using cmd As New SQLiteCommand
                 cmd.CommandText = "DELETE FROM emails WHERE emailid = @emailid"
 
                 cmd.Parameters.Add("@emailid", DbType.Int32).Value = id
-                ExecuteNonQuery(cmd)
+                Return ExecuteNonQuery(cmd) <> 0
             End Using
-
-            Return existed
         End Function
 
 

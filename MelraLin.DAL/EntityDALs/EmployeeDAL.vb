@@ -84,9 +84,8 @@ Namespace EntityDALs
                     cmd.CommandText = "DELETE FROM Jobs WHERE JobId = @JobId"
 
                     cmd.Parameters.Add("@JobId", DbType.Int32).Value = id
-                    ExecuteNonQuery(cmd)
+                    Return ExecuteNonQuery(cmd) <> 0
                 End Using
-                Return Not Exists(id)
             End Function
 
 

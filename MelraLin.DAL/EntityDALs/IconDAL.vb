@@ -96,17 +96,13 @@ Namespace EntityDALs
 
         Public Function Delete(ByVal id As Integer) As Boolean
 
-            Dim existed As Boolean = Exists(id)
-
             Using cmd As SQLiteCommand = New SQLiteCommand()
 
                 cmd.CommandText = "DELETE FROM icons WHERE iconid = @iconid"
                 cmd.Parameters.Add("@iconid", DbType.Int32).Value = id
-                ExecuteNonQuery(cmd)
+                Return ExecuteNonQuery(cmd) <> 0
 
             End Using
-
-            Return existed AndAlso Not Exists(id)
         End Function
 
 #End Region

@@ -114,17 +114,13 @@ Namespace EntityDALs
 
         Public Function Delete(ByVal id As Integer) As Boolean
 
-            Dim existed As Boolean = Exists(id)
-
             Using cmd As SQLiteCommand = New SQLiteCommand()
 
                 cmd.CommandText = "DELETE FROM Jobs WHERE JobId = @JobId"
                 cmd.Parameters.Add("@JobId", DbType.Int32).Value = id
-                ExecuteNonQuery(cmd)
+                Return ExecuteNonQuery(cmd) <> 0
 
             End Using
-
-            Return existed
         End Function
 
 #End Region

@@ -121,16 +121,14 @@ Namespace EntityDALs
         ''' <remarks></remarks>
         Public Function Delete(ByVal id As Integer) As Boolean
 
-            Dim existed As Boolean = Exists(id)
             Using cmd As New SQLiteCommand
                 cmd.CommandText = "DELETE FROM tags WHERE " & _
                 "tagid = @tagid"
                 cmd.Parameters.Add("@tagid", DbType.Int32).Value = id
 
                 ' A DELETE that matches no row affects zero rows and does not fail.
-                MyBase.ExecuteNonQuery(cmd)
+                Return MyBase.ExecuteNonQuery(cmd) <> 0
             End Using
-            Return existed
         End Function
 
 #End Region
