@@ -1,7 +1,7 @@
 Imports MelraLin.Domain.Entities
 Imports System.Data.SQLite
 Imports System.IO
-Imports System.Drawing.Imaging
+Imports MelraLin.DAL.Helpers
 
 Namespace EntityDALs
 
@@ -80,9 +80,7 @@ Namespace EntityDALs
             ' ent.Icon must not be Nothing. Saving in the image's own RawFormat keeps its original
             ' encoding in the stored bytes; formats without an encoder are stored as PNG.
             Dim ms = New MemoryStream()
-            Dim format As ImageFormat = ent.Icon.RawFormat
-            If Not Array.Exists(ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = ImageFormat.Png
-            ent.Icon.Save(ms, format)
+            ent.Icon.Save(ms, HelperImageFormat.StoreFormat(ent.Icon))
 
             cmd.Parameters.Add("@name", DbType.String).Value = ent.Name
             cmd.Parameters.Add("@icon", DbType.Binary).Value = ms.ToArray

@@ -6,6 +6,7 @@ Imports MelraLin.DAL.Settings
 Imports System.Data.SQLite
 Imports System.IO
 Imports System.Drawing
+Imports MelraLin.DAL.Helpers
 
 Namespace EntityDALs
     ''' <summary>
@@ -49,9 +50,7 @@ Namespace EntityDALs
                 ' that the stored bytes keep the original encoding; formats without an encoder are
                 ' stored as PNG.
                 Dim ms As New MemoryStream()
-                Dim format As Imaging.ImageFormat = ent.Picture.RawFormat
-                If Not Array.Exists(Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = Imaging.ImageFormat.Png
-                ent.Picture.Save(ms, format)
+                ent.Picture.Save(ms, HelperImageFormat.StoreFormat(ent.Picture))
 
                 cmd.CommandText = "INSERT INTO pictures " & _
                         "        (name" & _
@@ -107,9 +106,7 @@ Namespace EntityDALs
                 ' If Picture is Nothing, the stream stays empty and no picture statement is added.
                 ' The stored image is then left unchanged.
                 If ent.Picture IsNot Nothing Then
-                    Dim format As Imaging.ImageFormat = ent.Picture.RawFormat
-                    If Not Array.Exists(Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = format.Guid) Then format = Imaging.ImageFormat.Png
-                    ent.Picture.Save(ms, format)
+                    ent.Picture.Save(ms, HelperImageFormat.StoreFormat(ent.Picture))
                 End If
 
                 ' The trailing ";" lets a second statement be appended to the same command text.

@@ -105,11 +105,7 @@ Namespace Settings
                     Dim _ms As New IO.MemoryStream
                     ' Saving with RawFormat keeps the encoding the image was loaded with; when that
                     ' format has no encoder (for example an in-memory bitmap), PNG is used instead.
-                    Dim _format As Imaging.ImageFormat = value.RawFormat
-                    If Not Array.Exists(Imaging.ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = _format.Guid) Then
-                        _format = Imaging.ImageFormat.Png
-                    End If
-                    value.Save(_ms, _format)
+                    value.Save(_ms, HelperImageFormat.StoreFormat(value))
                     ' ToArray returns Byte(), so T is inferred as Byte() and the row goes to
                     ' SettingsBlob.
                     SetValue(ADDRESSBOOK_LOGO, _ms.ToArray)
