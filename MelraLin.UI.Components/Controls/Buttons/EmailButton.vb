@@ -38,11 +38,11 @@ Namespace Controls.Buttons
 		Protected Overrides Sub OnClick(ByVal e As System.EventArgs)
 			MyBase.OnClick(e)
 			Using frm As New FrmEmailSearch()
-    				frm.ShowDialog()
+				frm.ShowDialog()
 
-    				If frm.SelectedEntity IsNot Nothing Then
-    					OnEntityChosen(frm.SelectedEntity)
-    				End If
+				If frm.SelectedEntity IsNot Nothing Then
+					OnEntityChosen(frm.SelectedEntity)
+				End If
 			End Using
 		End Sub
 
