@@ -24,14 +24,10 @@ Namespace Processors.CSV
 			For Each ent In ents
 				InsertRow(sb, ent)
 			Next
-			Try
-				' False overwrites any existing file at Path.
-				Dim sw As New System.IO.StreamWriter(Path, False)
-				sw.Write(sb.ToString)
-				sw.Close()
-			Catch ex As Exception
-				Throw
-			End Try
+			' False overwrites any existing file at Path. A write error reaches the caller.
+			Dim sw As New System.IO.StreamWriter(Path, False)
+			sw.Write(sb.ToString)
+			sw.Close()
 		End Sub
 
 		Public Function BrowsePath() As String
