@@ -48,27 +48,20 @@ Public Class HttpSend
             [request].ContentLength = CLng(bytes.Length)
 
             ' The body must be written and its stream closed before GetResponse.
-            Dim stream As Stream = [request].GetRequestStream()
-            Try
+            Using stream As Stream = [request].GetRequestStream()
                 stream.Write(bytes, 0, bytes.Length)
-            Finally
-                stream.Close()
-            End Try
+            End Using
 
             ' GetResponse throws on an error HTTP status, so such a reply ends up in the catch and
             ' returns False.
             Using [response] As WebResponse = [request].GetResponse()
                 Console.WriteLine(CType([response], HttpWebResponse).StatusDescription)
 
-                stream = [response].GetResponseStream()
-                Using reader As New StreamReader(stream)
+                Using reader As New StreamReader([response].GetResponseStream())
 
                     Console.WriteLine(reader.ReadToEnd())
 
-                    reader.Close()
                 End Using
-                stream.Close()
-                [response].Close()
             End Using
         Catch ex2 As Exception
             MessageBox.Show("Kan fout rapportage niet verzenden." & vbCrLf & vbCrLf & ex2.Message, "Fout", MessageBoxButtons.OK, MessageBoxIcon.Error)
