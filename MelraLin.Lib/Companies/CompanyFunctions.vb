@@ -31,67 +31,63 @@ Namespace Companies
             ' assigned.
             Dim returnId As Integer
 
-            Dim objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
-            Dim sqlcom As New SQLiteCommand(Connection.conn)
-            Try
+            Using objTransaction As SQLiteTransaction = Connection.conn.BeginTransaction()
+                Dim sqlcom As New SQLiteCommand(Connection.conn)
 
-            ' A company with no name is rejected before any SQL runs.
-            If objCompany.m_Name = Nothing Then
-                Throw New Exception("Company must have a name")
-            End If
-
-            If type = saveTypes.Insert Then
-                sqlcom.CommandText = "INSERT INTO melralin_companies (company_name, company_discription, company_number, company_street, company_postal, company_city, company_region, company_country, company_postoffice, company_telephone, company_email, company_website, company_fax, bool_favorite, company_branche)VALUES(@company_name, @company_discription, @company_number, @company_street, @company_postal, @company_city, @company_region, @company_country, @company_postoffice, @company_telephone, @company_email, @company_website, @company_fax, @bool_favorite, @company_branche)"
-            Else
-                ' An id of 0 means the company has never been inserted, so there is no row for the
-                ' UPDATE to match.
-                If objCompany.m_Id = 0 Then
-                    Throw New Exception("Company must be inserted first, does not yet exist in database")
+                ' A company with no name is rejected before any SQL runs.
+                If objCompany.m_Name = Nothing Then
+                    Throw New Exception("Company must have a name")
                 End If
-                ' m_Id is an Integer, so the text concatenated into the WHERE clause can only be
-                ' digits and a sign.
-                sqlcom.CommandText = "UPDATE melralin_companies SET company_name = @company_name, company_discription = @company_discription, company_number = @company_number, company_street = @company_street, company_postal = @company_postal, company_city = @company_city, company_region = @company_region, company_country = @company_country, company_postoffice = @company_postoffice, company_telephone = @company_telephone, company_email = @company_email, company_website = @company_website, company_fax = @company_fax, bool_favorite = @bool_favorite, company_branche = @company_branche WHERE company_id=" & objCompany.m_Id
-            End If
 
-            ' Both statements use the same parameter names, so one set of values serves an insert
-            ' as well as an update.
-            sqlcom.Parameters.Add("@company_name", DbType.String).Value = objCompany.m_Name
-            sqlcom.Parameters.Add("@company_discription", DbType.String).Value = objCompany.m_Discription
-            sqlcom.Parameters.Add("@company_branche", DbType.String).Value = objCompany.Branche
-            sqlcom.Parameters.Add("@company_number", DbType.String).Value = objCompany.Address.m_Number
-            sqlcom.Parameters.Add("@company_street", DbType.String).Value = objCompany.Address.m_Street
-            sqlcom.Parameters.Add("@company_postal", DbType.String).Value = objCompany.Address.m_Postal
-            sqlcom.Parameters.Add("@company_city", DbType.String).Value = objCompany.Address.m_City
-            sqlcom.Parameters.Add("@company_region", DbType.String).Value = objCompany.Address.m_Region
-            sqlcom.Parameters.Add("@company_country", DbType.String).Value = objCompany.Address.m_Country
-            sqlcom.Parameters.Add("@company_postoffice", DbType.String).Value = objCompany.Address.m_PostOffice
-            sqlcom.Parameters.Add("@company_telephone", DbType.String).Value = objCompany.m_Telephone
-            sqlcom.Parameters.Add("@company_email", DbType.String).Value = objCompany.m_Email
-            sqlcom.Parameters.Add("@company_website", DbType.String).Value = objCompany.m_Website
-            sqlcom.Parameters.Add("@company_fax", DbType.String).Value = objCompany.m_Fax
-            ' CInt(True) is -1 in VB, so a favourite is stored as -1.
-            ' selectCompaniesByFavoritesRaw filters on exactly that value.
-            sqlcom.Parameters.Add("@bool_favorite", DbType.Int32).Value = CInt(objCompany.IsFavorite)
+                If type = saveTypes.Insert Then
+                    sqlcom.CommandText = "INSERT INTO melralin_companies (company_name, company_discription, company_number, company_street, company_postal, company_city, company_region, company_country, company_postoffice, company_telephone, company_email, company_website, company_fax, bool_favorite, company_branche)VALUES(@company_name, @company_discription, @company_number, @company_street, @company_postal, @company_city, @company_region, @company_country, @company_postoffice, @company_telephone, @company_email, @company_website, @company_fax, @bool_favorite, @company_branche)"
+                Else
+                    ' An id of 0 means the company has never been inserted, so there is no row for the
+                    ' UPDATE to match.
+                    If objCompany.m_Id = 0 Then
+                        Throw New Exception("Company must be inserted first, does not yet exist in database")
+                    End If
+                    ' m_Id is an Integer, so the text concatenated into the WHERE clause can only be
+                    ' digits and a sign.
+                    sqlcom.CommandText = "UPDATE melralin_companies SET company_name = @company_name, company_discription = @company_discription, company_number = @company_number, company_street = @company_street, company_postal = @company_postal, company_city = @company_city, company_region = @company_region, company_country = @company_country, company_postoffice = @company_postoffice, company_telephone = @company_telephone, company_email = @company_email, company_website = @company_website, company_fax = @company_fax, bool_favorite = @bool_favorite, company_branche = @company_branche WHERE company_id=" & objCompany.m_Id
+                End If
 
-            sqlcom.ExecuteNonQuery()
+                ' Both statements use the same parameter names, so one set of values serves an insert
+                ' as well as an update.
+                sqlcom.Parameters.Add("@company_name", DbType.String).Value = objCompany.m_Name
+                sqlcom.Parameters.Add("@company_discription", DbType.String).Value = objCompany.m_Discription
+                sqlcom.Parameters.Add("@company_branche", DbType.String).Value = objCompany.Branche
+                sqlcom.Parameters.Add("@company_number", DbType.String).Value = objCompany.Address.m_Number
+                sqlcom.Parameters.Add("@company_street", DbType.String).Value = objCompany.Address.m_Street
+                sqlcom.Parameters.Add("@company_postal", DbType.String).Value = objCompany.Address.m_Postal
+                sqlcom.Parameters.Add("@company_city", DbType.String).Value = objCompany.Address.m_City
+                sqlcom.Parameters.Add("@company_region", DbType.String).Value = objCompany.Address.m_Region
+                sqlcom.Parameters.Add("@company_country", DbType.String).Value = objCompany.Address.m_Country
+                sqlcom.Parameters.Add("@company_postoffice", DbType.String).Value = objCompany.Address.m_PostOffice
+                sqlcom.Parameters.Add("@company_telephone", DbType.String).Value = objCompany.m_Telephone
+                sqlcom.Parameters.Add("@company_email", DbType.String).Value = objCompany.m_Email
+                sqlcom.Parameters.Add("@company_website", DbType.String).Value = objCompany.m_Website
+                sqlcom.Parameters.Add("@company_fax", DbType.String).Value = objCompany.m_Fax
+                ' CInt(True) is -1 in VB, so a favourite is stored as -1.
+                ' selectCompaniesByFavoritesRaw filters on exactly that value.
+                sqlcom.Parameters.Add("@bool_favorite", DbType.Int32).Value = CInt(objCompany.IsFavorite)
 
-            returnId = objCompany.m_Id
-            If type = saveTypes.Insert Then
-                ' This runs on the same connection inside the open transaction, right after the
-                ' INSERT, so it returns the id of the row just added.
-                sqlcom.CommandText = "SELECT LAST_INSERT_ROWID()"
-                ' ExecuteScalar gives the rowid as a 64-bit value, which is narrowed to Integer
-                ' here. A rowid above Integer.MaxValue would throw an OverflowException.
-                returnId = sqlcom.ExecuteScalar
+                sqlcom.ExecuteNonQuery()
 
-            End If
+                returnId = objCompany.m_Id
+                If type = saveTypes.Insert Then
+                    ' This runs on the same connection inside the open transaction, right after the
+                    ' INSERT, so it returns the id of the row just added.
+                    sqlcom.CommandText = "SELECT LAST_INSERT_ROWID()"
+                    ' ExecuteScalar gives the rowid as a 64-bit value, which is narrowed to Integer
+                    ' here. A rowid above Integer.MaxValue would throw an OverflowException.
+                    returnId = sqlcom.ExecuteScalar
 
-            ' The insert and the id lookup are committed together.
-            objTransaction.Commit()
-            Catch
-                objTransaction.Rollback()
-                Throw
-            End Try
+                End If
+
+                ' The insert and the id lookup are committed together.
+                objTransaction.Commit()
+            End Using
 
             Return returnId
 

@@ -15,100 +15,96 @@ Public Class ContactFunctions
     ''' connection.
     ''' </summary>
     Public Shared Function saveContact(objContact As Contact, type As saveTypes) As Integer
-        Dim Trans As SQLiteTransaction = conn.BeginTransaction
-        Try
-        Dim cmd As New SQLiteCommand(conn)
-        ' Both statements use the same parameter names, so the parameter block below serves Insert
-        ' and Update alike.
-        If type = saveTypes.Insert Then
-            cmd.CommandText = ("INSERT INTO melralin_contacts " & _
-                        "(basis_firstname, basis_middlename, basis_lastname, basis_initials_manual," & _
-                        " basis_title, basis_birddate, basis_sex," & _
-                        " basis_nationality, basis_birdcountry, basis_birdplace," & _
-                        " home_street, home_number, home_postal, home_place, home_region, home_country," & _
-                        " home_telephone1, home_telephone2, home_telephone3, home_fax, home_email, home_website," & _
-                        "picture_id," & _
-                        " extra_comments, extra_last_edited, bool_birdday_calender, bool_favorite)" & _
-                        "VALUES" & _
-                        "(@basis_firstname, @basis_middlename, @basis_lastname, @basis_initials_manual," & _
-                        " @basis_title, @basis_birddate, @basis_sex," & _
-                        " @basis_nationality, @basis_birdcountry, @basis_birdplace," & _
-                        " @home_street, @home_number, @home_postal, @home_place, @home_region, @home_country," & _
-                        " @home_telephone1, @home_telephone2, @home_telephone3, @home_fax, @home_email, @home_website," & _
-                        "@picture_id," & _
-                        " @extra_comments, @extra_last_edited, @bool_birdday_calender, @bool_favorite)")
-        Else
-            ' Zero is the id of a contact that has never been saved, so no row could match it.
-            If objContact.m_ID = 0 Then
-                Throw New Exception("Contact must be inserted first, does not yet exist in database")
+        Using Trans As SQLiteTransaction = conn.BeginTransaction
+            Dim cmd As New SQLiteCommand(conn)
+            ' Both statements use the same parameter names, so the parameter block below serves Insert
+            ' and Update alike.
+            If type = saveTypes.Insert Then
+                cmd.CommandText = ("INSERT INTO melralin_contacts " & _
+                            "(basis_firstname, basis_middlename, basis_lastname, basis_initials_manual," & _
+                            " basis_title, basis_birddate, basis_sex," & _
+                            " basis_nationality, basis_birdcountry, basis_birdplace," & _
+                            " home_street, home_number, home_postal, home_place, home_region, home_country," & _
+                            " home_telephone1, home_telephone2, home_telephone3, home_fax, home_email, home_website," & _
+                            "picture_id," & _
+                            " extra_comments, extra_last_edited, bool_birdday_calender, bool_favorite)" & _
+                            "VALUES" & _
+                            "(@basis_firstname, @basis_middlename, @basis_lastname, @basis_initials_manual," & _
+                            " @basis_title, @basis_birddate, @basis_sex," & _
+                            " @basis_nationality, @basis_birdcountry, @basis_birdplace," & _
+                            " @home_street, @home_number, @home_postal, @home_place, @home_region, @home_country," & _
+                            " @home_telephone1, @home_telephone2, @home_telephone3, @home_fax, @home_email, @home_website," & _
+                            "@picture_id," & _
+                            " @extra_comments, @extra_last_edited, @bool_birdday_calender, @bool_favorite)")
+            Else
+                ' Zero is the id of a contact that has never been saved, so no row could match it.
+                If objContact.m_ID = 0 Then
+                    Throw New Exception("Contact must be inserted first, does not yet exist in database")
+                End If
+                ' m_ID is an Integer, so concatenating it into the WHERE clause cannot change the
+                ' statement's structure.
+                cmd.CommandText = ("UPDATE melralin_contacts SET " & _
+                            "basis_firstname = @basis_firstname, basis_middlename = @basis_middlename, basis_lastname = @basis_lastname, basis_initials_manual=@basis_initials_manual, basis_title = @basis_title," & _
+                            " basis_birddate = @basis_birddate, basis_sex = @basis_sex," & _
+                            " basis_nationality = @basis_nationality," & _
+                            " basis_birdcountry = @basis_birdcountry, basis_birdplace = @basis_birdplace," & _
+                            " home_street = @home_street, home_number = @home_number, home_postal = @home_postal, home_place = @home_place, home_region = @home_region, home_country = @home_country," & _
+                            " home_telephone1 = @home_telephone1, home_telephone2 = @home_telephone2, home_telephone3 = @home_telephone3, home_fax = @home_fax, home_email = @home_email, home_website = @home_website," & _
+                            " picture_id = @picture_id," & _
+                            " extra_comments = @extra_comments, extra_last_edited = @extra_last_edited, bool_birdday_calender = @bool_birdday_calender, bool_favorite = @bool_favorite " & _
+                            "WHERE contact_id=" & objContact.m_ID)
             End If
-            ' m_ID is an Integer, so concatenating it into the WHERE clause cannot change the
-            ' statement's structure.
-            cmd.CommandText = ("UPDATE melralin_contacts SET " & _
-                        "basis_firstname = @basis_firstname, basis_middlename = @basis_middlename, basis_lastname = @basis_lastname, basis_initials_manual=@basis_initials_manual, basis_title = @basis_title," & _
-                        " basis_birddate = @basis_birddate, basis_sex = @basis_sex," & _
-                        " basis_nationality = @basis_nationality," & _
-                        " basis_birdcountry = @basis_birdcountry, basis_birdplace = @basis_birdplace," & _
-                        " home_street = @home_street, home_number = @home_number, home_postal = @home_postal, home_place = @home_place, home_region = @home_region, home_country = @home_country," & _
-                        " home_telephone1 = @home_telephone1, home_telephone2 = @home_telephone2, home_telephone3 = @home_telephone3, home_fax = @home_fax, home_email = @home_email, home_website = @home_website," & _
-                        " picture_id = @picture_id," & _
-                        " extra_comments = @extra_comments, extra_last_edited = @extra_last_edited, bool_birdday_calender = @bool_birdday_calender, bool_favorite = @bool_favorite " & _
-                        "WHERE contact_id=" & objContact.m_ID)
-        End If
-        cmd.Parameters.Add("@basis_firstname", DbType.String).Value = objContact.m_Firstname
-        cmd.Parameters.Add("@basis_middlename", DbType.String).Value = objContact.m_Middlename
-        cmd.Parameters.Add("@basis_lastname", DbType.String).Value = objContact.m_Lastname
-        cmd.Parameters.Add("@basis_title", DbType.String).Value = objContact.m_Title
-        cmd.Parameters.Add("@basis_initials_manual", DbType.String).Value = objContact.m_Initials_Manual
-        ' A Date set to Nothing holds its default value, which this code treats as "no birthdate",
-        ' so the column gets NULL instead of a year-1 date.
-        If objContact.Birddate = Nothing Then
-            cmd.Parameters.Add("@basis_birddate", DbType.String).Value = DBNull.Value
-        Else
-            ' Birthdates are stored as text in yyyy-MM-dd form, for example "1985-03-07".
-            cmd.Parameters.Add("@basis_birddate", DbType.String).Value = objContact.m_Birddate.ToString("yyyy-MM-dd")
-        End If
-        cmd.Parameters.Add("@basis_sex", DbType.Int32).Value = CInt(objContact.m_Sex)
-        cmd.Parameters.Add("@basis_nationality", DbType.String).Value = objContact.m_Nationality
-        cmd.Parameters.Add("@basis_birdcountry", DbType.String).Value = objContact.m_Birdcountry
-        cmd.Parameters.Add("@basis_birdplace", DbType.String).Value = objContact.m_Birdplace
-        cmd.Parameters.Add("@home_street", DbType.String).Value = objContact.Address.m_street
-        cmd.Parameters.Add("@home_number", DbType.String).Value = objContact.Address.m_number
-        cmd.Parameters.Add("@home_postal", DbType.String).Value = objContact.Address.m_postal
-        cmd.Parameters.Add("@home_place", DbType.String).Value = objContact.Address.m_city
-        cmd.Parameters.Add("@home_region", DbType.String).Value = objContact.Address.m_region
-        cmd.Parameters.Add("@home_country", DbType.String).Value = objContact.Address.m_country
-        cmd.Parameters.Add("@home_telephone1", DbType.String).Value = objContact.m_Telephone1
-        cmd.Parameters.Add("@home_telephone2", DbType.String).Value = objContact.m_Telephone2
-        cmd.Parameters.Add("@home_telephone3", DbType.String).Value = objContact.m_Telephone3
-        cmd.Parameters.Add("@home_fax", DbType.String).Value = objContact.m_fax
-        cmd.Parameters.Add("@home_email", DbType.String).Value = objContact.m_email
-        cmd.Parameters.Add("@home_website", DbType.String).Value = objContact.m_website
-        cmd.Parameters.Add("@picture_id", DbType.Int32).Value = objContact.m_PictureId
-        cmd.Parameters.Add("@extra_comments", DbType.String).Value = objContact.m_Comments
-        ' Last-edited is stored without separators, for example "20240307", a different format
-        ' from the birthdate column.
-        cmd.Parameters.Add("@extra_last_edited", DbType.String).Value = objContact.m_LastEdited.ToString("yyyyMMdd")
-        ' Booleans are stored as integers; CInt(True) is -1 in Visual Basic, so a set flag is
-        ' stored as -1, not 1.
-        cmd.Parameters.Add("@bool_birdday_calender", DbType.Int32).Value = CInt(objContact.m_IsOnBirddayCalender)
-        cmd.Parameters.Add("@bool_favorite", DbType.Int32).Value = CInt(objContact.m_IsFavorite)
-        cmd.ExecuteNonQuery()
-        Dim intContactId As Integer
-        intContactId = objContact.m_ID
-        If type = saveTypes.Insert Then
-            ' LAST_INSERT_ROWID is per connection, so it must run on this connection right after
-            ' the INSERT and before anything else inserts.
-            cmd.CommandText = "SELECT LAST_INSERT_ROWID()"
-            ' ExecuteScalar returns the rowid as a 64-bit value; it is narrowed to Integer here.
-            intContactId = cmd.ExecuteScalar()
-        End If
-        Trans.Commit()
-        Return intContactId
-        Catch
-            Trans.Rollback()
-            Throw
-        End Try
+            cmd.Parameters.Add("@basis_firstname", DbType.String).Value = objContact.m_Firstname
+            cmd.Parameters.Add("@basis_middlename", DbType.String).Value = objContact.m_Middlename
+            cmd.Parameters.Add("@basis_lastname", DbType.String).Value = objContact.m_Lastname
+            cmd.Parameters.Add("@basis_title", DbType.String).Value = objContact.m_Title
+            cmd.Parameters.Add("@basis_initials_manual", DbType.String).Value = objContact.m_Initials_Manual
+            ' A Date set to Nothing holds its default value, which this code treats as "no birthdate",
+            ' so the column gets NULL instead of a year-1 date.
+            If objContact.Birddate = Nothing Then
+                cmd.Parameters.Add("@basis_birddate", DbType.String).Value = DBNull.Value
+            Else
+                ' Birthdates are stored as text in yyyy-MM-dd form, for example "1985-03-07".
+                cmd.Parameters.Add("@basis_birddate", DbType.String).Value = objContact.m_Birddate.ToString("yyyy-MM-dd")
+            End If
+            cmd.Parameters.Add("@basis_sex", DbType.Int32).Value = CInt(objContact.m_Sex)
+            cmd.Parameters.Add("@basis_nationality", DbType.String).Value = objContact.m_Nationality
+            cmd.Parameters.Add("@basis_birdcountry", DbType.String).Value = objContact.m_Birdcountry
+            cmd.Parameters.Add("@basis_birdplace", DbType.String).Value = objContact.m_Birdplace
+            cmd.Parameters.Add("@home_street", DbType.String).Value = objContact.Address.m_street
+            cmd.Parameters.Add("@home_number", DbType.String).Value = objContact.Address.m_number
+            cmd.Parameters.Add("@home_postal", DbType.String).Value = objContact.Address.m_postal
+            cmd.Parameters.Add("@home_place", DbType.String).Value = objContact.Address.m_city
+            cmd.Parameters.Add("@home_region", DbType.String).Value = objContact.Address.m_region
+            cmd.Parameters.Add("@home_country", DbType.String).Value = objContact.Address.m_country
+            cmd.Parameters.Add("@home_telephone1", DbType.String).Value = objContact.m_Telephone1
+            cmd.Parameters.Add("@home_telephone2", DbType.String).Value = objContact.m_Telephone2
+            cmd.Parameters.Add("@home_telephone3", DbType.String).Value = objContact.m_Telephone3
+            cmd.Parameters.Add("@home_fax", DbType.String).Value = objContact.m_fax
+            cmd.Parameters.Add("@home_email", DbType.String).Value = objContact.m_email
+            cmd.Parameters.Add("@home_website", DbType.String).Value = objContact.m_website
+            cmd.Parameters.Add("@picture_id", DbType.Int32).Value = objContact.m_PictureId
+            cmd.Parameters.Add("@extra_comments", DbType.String).Value = objContact.m_Comments
+            ' Last-edited is stored without separators, for example "20240307", a different format
+            ' from the birthdate column.
+            cmd.Parameters.Add("@extra_last_edited", DbType.String).Value = objContact.m_LastEdited.ToString("yyyyMMdd")
+            ' Booleans are stored as integers; CInt(True) is -1 in Visual Basic, so a set flag is
+            ' stored as -1, not 1.
+            cmd.Parameters.Add("@bool_birdday_calender", DbType.Int32).Value = CInt(objContact.m_IsOnBirddayCalender)
+            cmd.Parameters.Add("@bool_favorite", DbType.Int32).Value = CInt(objContact.m_IsFavorite)
+            cmd.ExecuteNonQuery()
+            Dim intContactId As Integer
+            intContactId = objContact.m_ID
+            If type = saveTypes.Insert Then
+                ' LAST_INSERT_ROWID is per connection, so it must run on this connection right after
+                ' the INSERT and before anything else inserts.
+                cmd.CommandText = "SELECT LAST_INSERT_ROWID()"
+                ' ExecuteScalar returns the rowid as a 64-bit value; it is narrowed to Integer here.
+                intContactId = cmd.ExecuteScalar()
+            End If
+            Trans.Commit()
+            Return intContactId
+        End Using
     End Function
 #End Region
 #Region "Delete"

@@ -24,25 +24,23 @@ Public Class GroupSelections
     ''' </summary>
     Private Shared Function convertToGroupCollection(ByVal reader As SQLiteDataReader) As GroupCollection
         Dim results As New GroupCollection
-        Try
-        While reader.Read
-            ' The Contacts type given here only stays when group_type is null; otherwise column 5
-            ' overwrites it.
-            Dim group_new As New [Group](GroupFunctions.groupTypes.Contacts)
-            With group_new
-                ' group_id is read without a null check, so every row must carry one.
-                .m_ID = reader.GetInt32(0)
-                If Not reader.IsDBNull(1) Then .m_Name = reader.GetString(1)
-                If Not reader.IsDBNull(4) Then .m_Discription = reader.GetString(4)
-                If Not reader.IsDBNull(3) Then .m_Parent_ID = reader.GetInt32(3)
-                If Not reader.IsDBNull(2) Then .m_Child_count = reader.GetInt32(2)
-                If Not reader.IsDBNull(5) Then .m_Type = reader.GetInt32(5)
-            End With
-            results.Add(group_new)
-        End While
-        Finally
-            reader.Close()
-        End Try
+        Using reader
+            While reader.Read
+                ' The Contacts type given here only stays when group_type is null; otherwise column 5
+                ' overwrites it.
+                Dim group_new As New [Group](GroupFunctions.groupTypes.Contacts)
+                With group_new
+                    ' group_id is read without a null check, so every row must carry one.
+                    .m_ID = reader.GetInt32(0)
+                    If Not reader.IsDBNull(1) Then .m_Name = reader.GetString(1)
+                    If Not reader.IsDBNull(4) Then .m_Discription = reader.GetString(4)
+                    If Not reader.IsDBNull(3) Then .m_Parent_ID = reader.GetInt32(3)
+                    If Not reader.IsDBNull(2) Then .m_Child_count = reader.GetInt32(2)
+                    If Not reader.IsDBNull(5) Then .m_Type = reader.GetInt32(5)
+                End With
+                results.Add(group_new)
+            End While
+        End Using
         Return results
     End Function
 #End Region

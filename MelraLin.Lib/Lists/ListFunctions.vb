@@ -21,39 +21,32 @@ Public Class ListFunctions
         Return returnlist
     End Function
     Public Shared Sub insertValues(ByVal values As List(Of String), ByVal type As ListType)
-        Dim transaction As SQLiteTransaction
         Dim cmd As SQLiteCommand
         Dim sql As StringBuilder
         Dim i As Integer
         ' The delete and all inserts run as one batch in a transaction. An empty list just empties
         ' the table.
-        transaction = conn.BeginTransaction
-        Try
-        sql = New StringBuilder
+        Using transaction As SQLiteTransaction = conn.BeginTransaction
+            sql = New StringBuilder
 
-        'Cleanup
-        sql.Append(String.Format("DELETE FROM {0};", type.ToString))
+            'Cleanup
+            sql.Append(String.Format("DELETE FROM {0};", type.ToString))
 
-        'Insert
-        For i = 0 To values.Count - 1
-            ' Both list tables must have a title_name column, because this insert uses it for
-            ' every ListType.
-            sql.Append(String.Format("INSERT INTO {0} (title_name) VALUES (@value{1});", type.ToString, i))
-        Next
+            'Insert
+            For i = 0 To values.Count - 1
+                ' Both list tables must have a title_name column, because this insert uses it for
+                ' every ListType.
+                sql.Append(String.Format("INSERT INTO {0} (title_name) VALUES (@value{1});", type.ToString, i))
+            Next
 
-        cmd = New SQLiteCommand(sql.ToString, conn)
-        For i = 0 To values.Count - 1
-            cmd.Parameters.AddWithValue("@value" & i.ToString, values(i))
-        Next
-        cmd.ExecuteNonQuery()
+            cmd = New SQLiteCommand(sql.ToString, conn)
+            For i = 0 To values.Count - 1
+                cmd.Parameters.AddWithValue("@value" & i.ToString, values(i))
+            Next
+            cmd.ExecuteNonQuery()
 
-        transaction.Commit()
-        Catch
-            transaction.Rollback()
-            Throw
-        Finally
-            transaction.Dispose()
-        End Try
+            transaction.Commit()
+        End Using
     End Sub
 End Class
 End Namespace

@@ -144,54 +144,47 @@ Public Class PictureFunctions
     Public Shared Function saveGroup(ByVal objPicture As Picture, ByVal type As saveTypes) As Integer
         Dim returnID As Integer
         Dim cmd As SQLiteCommand
-        Dim transaction As SQLiteTransaction
         Dim memorystream As MemoryStream
 
 
-        transaction = conn.BeginTransaction
-        Try
-        cmd = New SQLiteCommand(conn)
+        Using transaction As SQLiteTransaction = conn.BeginTransaction
+            cmd = New SQLiteCommand(conn)
 
-        'Foto opslaan
-        If type = saveTypes.Insert Then
-            cmd.CommandText = "INSERT INTO melralin_pictures (picture_displayname, picture_filename, picture_size, picture_picture)VALUES(@picture_displayname, @picture_filename, @picture_size, @picture_picture)"
-        Else
-            ' An update needs a stored id; without one there is no row to target.
-            If objPicture.m_ID = 0 Then Throw New Exception("Picture must be inserted first, does not yet exist in database")
-            cmd.CommandText = "UPDATE melralin_pictures SET picture_displayname = @picture_displayname, picture_filename = @picture_filename, picture_size = @picture_size, picture_picture = @picture_picture WHERE picture_id=" & objPicture.m_ID
-        End If
+            'Foto opslaan
+            If type = saveTypes.Insert Then
+                cmd.CommandText = "INSERT INTO melralin_pictures (picture_displayname, picture_filename, picture_size, picture_picture)VALUES(@picture_displayname, @picture_filename, @picture_size, @picture_picture)"
+            Else
+                ' An update needs a stored id; without one there is no row to target.
+                If objPicture.m_ID = 0 Then Throw New Exception("Picture must be inserted first, does not yet exist in database")
+                cmd.CommandText = "UPDATE melralin_pictures SET picture_displayname = @picture_displayname, picture_filename = @picture_filename, picture_size = @picture_size, picture_picture = @picture_picture WHERE picture_id=" & objPicture.m_ID
+            End If
 
-        'Afbeelding omvetrn in Byte array => stream => save
-        memorystream = New MemoryStream
-        ' The bitmap is re-encoded as JPEG on each save, so the stored bytes are JPEG whatever the
-        ' source format was.
-        objPicture.m_Picture.Save(memorystream, ImageFormat.Jpeg)
+            'Afbeelding omvetrn in Byte array => stream => save
+            memorystream = New MemoryStream
+            ' The bitmap is re-encoded as JPEG on each save, so the stored bytes are JPEG whatever the
+            ' source format was.
+            objPicture.m_Picture.Save(memorystream, ImageFormat.Jpeg)
 
-        'Parameters bepalen
-        cmd.Parameters.Add("@picture_displayname", DbType.String).Value = objPicture.m_Display_name
-        cmd.Parameters.Add("@picture_filename", DbType.String).Value = objPicture.m_Filename
-        ' The stored size is the length of the JPEG bytes, not the size of the original file.
-        cmd.Parameters.Add("@picture_size", DbType.Int64).Value = memorystream.Length
-        cmd.Parameters.Add("@picture_picture", DbType.Binary).Value = memorystream.ToArray()
-        cmd.ExecuteNonQuery()
+            'Parameters bepalen
+            cmd.Parameters.Add("@picture_displayname", DbType.String).Value = objPicture.m_Display_name
+            cmd.Parameters.Add("@picture_filename", DbType.String).Value = objPicture.m_Filename
+            ' The stored size is the length of the JPEG bytes, not the size of the original file.
+            cmd.Parameters.Add("@picture_size", DbType.Int64).Value = memorystream.Length
+            cmd.Parameters.Add("@picture_picture", DbType.Binary).Value = memorystream.ToArray()
+            cmd.ExecuteNonQuery()
 
-        ' An update keeps the picture's existing id.
-        returnID = objPicture.m_ID
-        If type = saveTypes.Insert Then
-            ' Runs on the same connection before Commit, so LAST_INSERT_ROWID gives the row
-            ' inserted just above.
-            cmd.CommandText = "SELECT LAST_INSERT_ROWID()"
-            returnID = CInt(cmd.ExecuteScalar)
-        End If
+            ' An update keeps the picture's existing id.
+            returnID = objPicture.m_ID
+            If type = saveTypes.Insert Then
+                ' Runs on the same connection before Commit, so LAST_INSERT_ROWID gives the row
+                ' inserted just above.
+                cmd.CommandText = "SELECT LAST_INSERT_ROWID()"
+                returnID = CInt(cmd.ExecuteScalar)
+            End If
 
 
-        transaction.Commit()
-        Catch
-            transaction.Rollback()
-            Throw
-        Finally
-            transaction.Dispose()
-        End Try
+            transaction.Commit()
+        End Using
 
         Return returnID
     End Function
@@ -249,26 +242,24 @@ Public Class PictureSelections
     ''' </summary>
     Private Shared Function convertToPictureCollection(ByVal reader As SQLiteDataReader) As PictureCollection
         Dim results As New PictureCollection
-        Try
-        While reader.Read
-            Dim result_new As New Picture
+        Using reader
+            While reader.Read
+                Dim result_new As New Picture
 
-            'Picture Database en Collection verbinden
-            With result_new
-                .m_ID = CInt(reader.GetInt32(0))
-                If Not reader.IsDBNull(1) Then .m_Display_name = reader.GetString(1)
-                If Not reader.IsDBNull(2) Then .m_Filename = reader.GetString(2)
-                If Not reader.IsDBNull(3) Then .m_Filesize = CInt(reader.GetInt32(3))
-                ' The stream stays open, since GDI+ needs an image's source stream for as long as
-                ' the image is used.
-                If Not reader.IsDBNull(4) Then .m_Picture = CType(Image.FromStream(New System.IO.MemoryStream(CType(reader.GetValue(4), Byte()))), Bitmap) 'Byte Array => Stream
-            End With
+                'Picture Database en Collection verbinden
+                With result_new
+                    .m_ID = CInt(reader.GetInt32(0))
+                    If Not reader.IsDBNull(1) Then .m_Display_name = reader.GetString(1)
+                    If Not reader.IsDBNull(2) Then .m_Filename = reader.GetString(2)
+                    If Not reader.IsDBNull(3) Then .m_Filesize = CInt(reader.GetInt32(3))
+                    ' The stream stays open, since GDI+ needs an image's source stream for as long as
+                    ' the image is used.
+                    If Not reader.IsDBNull(4) Then .m_Picture = CType(Image.FromStream(New System.IO.MemoryStream(CType(reader.GetValue(4), Byte()))), Bitmap) 'Byte Array => Stream
+                End With
 
-            results.Add(result_new)
-        End While
-        Finally
-            reader.Close()
-        End Try
+                results.Add(result_new)
+            End While
+        End Using
         Return results
     End Function
 #End Region

@@ -16,57 +16,53 @@ Namespace Reporting
         End Enum
 
         Public Shared Function saveReport(ObjReport As IReport, type As saveTypes) As Integer
-            Dim transation As SQLiteTransaction = Database.Connection.conn.BeginTransaction()
-            Dim comsql As New SQLiteCommand(Database.Connection.conn)
-
             Dim objReportId As Integer
-            Dim objReportType As Integer
+            Using transation As SQLiteTransaction = Database.Connection.conn.BeginTransaction()
+                Dim comsql As New SQLiteCommand(Database.Connection.conn)
 
-            Try
+                Dim objReportType As Integer
 
-            ' Comparing a String to Nothing with = is also True for "", so an empty name is
-            ' rejected too.
-            If ObjReport.Name = Nothing Then
-                Throw New Exception("Report must have a name")
-            End If
-
-            ' Any other IReport implementation keeps objReportType at 0 and is stored as a contact
-            ' report.
-            If TypeOf ObjReport Is ReportContact Then
-                objReportType = REPORT_CONTACT
-            ElseIf TypeOf ObjReport Is ReportCompany Then
-                objReportType = REPORT_COMPANY
-            End If
-
-            If type = saveTypes.Insert Then
-                comsql.CommandText = "INSERT INTO melralin_reporting (report_name, report_type) VALUES (@report_name, @report_type)"
-            Else
-                If ObjReport.Id = 0 Then
-                    Throw New Exception("Report must be inserted first, does not yet exist in database")
+                ' Comparing a String to Nothing with = is also True for "", so an empty name is
+                ' rejected too.
+                If ObjReport.Name = Nothing Then
+                    Throw New Exception("Report must have a name")
                 End If
 
-                ' Id is an Integer, so only its digits reach the concatenated text.
-                comsql.CommandText = "UPDATE melralin_reporting SET report_name = @report_name, report_type = @report_type" _
-                    & " WHERE report_id=" & ObjReport.Id
-            End If
+                ' Any other IReport implementation keeps objReportType at 0 and is stored as a contact
+                ' report.
+                If TypeOf ObjReport Is ReportContact Then
+                    objReportType = REPORT_CONTACT
+                ElseIf TypeOf ObjReport Is ReportCompany Then
+                    objReportType = REPORT_COMPANY
+                End If
 
-            comsql.Parameters.Add("@report_name", Data.DbType.String).Value = ObjReport.Name
-            comsql.Parameters.Add("@report_type", Data.DbType.Int32).Value = objReportType
-            comsql.ExecuteNonQuery()
+                If type = saveTypes.Insert Then
+                    comsql.CommandText = "INSERT INTO melralin_reporting (report_name, report_type) VALUES (@report_name, @report_type)"
+                Else
+                    If ObjReport.Id = 0 Then
+                        Throw New Exception("Report must be inserted first, does not yet exist in database")
+                    End If
 
-            objReportId = ObjReport.Id
+                    ' Id is an Integer, so only its digits reach the concatenated text.
+                    comsql.CommandText = "UPDATE melralin_reporting SET report_name = @report_name, report_type = @report_type" _
+                        & " WHERE report_id=" & ObjReport.Id
+                End If
 
-            If type = saveTypes.Insert Then
-                ' Runs on the same connection right after the insert, so it returns the id of the
-                ' row just added.
-                comsql.CommandText = "SELECT LAST_INSERT_ROWID()"
-                objReportId = CInt(comsql.ExecuteScalar())
-            End If
+                comsql.Parameters.Add("@report_name", Data.DbType.String).Value = ObjReport.Name
+                comsql.Parameters.Add("@report_type", Data.DbType.Int32).Value = objReportType
+                comsql.ExecuteNonQuery()
 
-            transation.Commit()
-            Finally
-                transation.Dispose()
-            End Try
+                objReportId = ObjReport.Id
+
+                If type = saveTypes.Insert Then
+                    ' Runs on the same connection right after the insert, so it returns the id of the
+                    ' row just added.
+                    comsql.CommandText = "SELECT LAST_INSERT_ROWID()"
+                    objReportId = CInt(comsql.ExecuteScalar())
+                End If
+
+                transation.Commit()
+            End Using
 
             ' Lines are saved in their own transaction after this commit. The report row is
             ' already committed if SaveLines fails.
