@@ -321,7 +321,8 @@ Namespace Database
         Public Shared Function GetDatabaseDirectory() As String
             ' The file name is cut off the full path. "C:\db\a.db" (10 characters) minus "a.db"
             ' (4) is Remove(6, 4), which gives "C:\db\" with a trailing separator.
-            Return New FileInfo(GetDatabasePath).FullName.Remove(New FileInfo(GetDatabasePath).FullName.Length - GetDatabaseFilename.Length, GetDatabaseFilename.Length)
+            Dim file As New FileInfo(GetDatabasePath)
+            Return file.FullName.Remove(file.FullName.Length - file.Name.Length, file.Name.Length)
         End Function
 
         Public Shared Function GetDatabaseFilename() As String
