@@ -276,8 +276,11 @@ Public Class AddressBook
             AddHandler NewAdressbookBackgroundWorker.RunWorkerCompleted, _
                 Sub(sender As Object, e As RunWorkerCompletedEventArgs)
                     ' The worker sets Result to False when creating the file fails and to True
-                    ' only after every default is saved.
-                    If CType(e.Result, Boolean) Then
+                    ' only after every default is saved. A save that throws shows its error, and
+                    ' the form still closes.
+                    If e.Error IsNot Nothing Then
+                        ErrorLogging.NonCriticalErrorMessageBox(e.Error, e.Error.Message)
+                    ElseIf CType(e.Result, Boolean) Then
                         OnAfterNewAddressBookCreated()
                     End If
                     progressForm.Close()
