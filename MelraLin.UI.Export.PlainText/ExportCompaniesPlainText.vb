@@ -53,9 +53,13 @@ Public Class ExportCompaniesPlainText
                                            System.Threading.Thread.CurrentThread.CurrentUICulture = CType(e.Argument, Globalization.CultureInfo)
                                            proc.Export(ents, frmOptions.SelectedOptions)
                                        End Sub
-                AddHandler bgw.RunWorkerCompleted, Sub()
+                AddHandler bgw.RunWorkerCompleted, Sub(sender, e)
                                                        frmProgress.Close()
-                                                       FileOperations.OpenDirectory(target)
+                                                       If e.Error IsNot Nothing Then
+                                                           Windows.Forms.MessageBox.Show(e.Error.Message, Name, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                                                       Else
+                                                           FileOperations.OpenDirectory(target)
+                                                       End If
                                                    End Sub
                 AddHandler bgw.ProgressChanged, Sub(sender, e)
                                                     frmProgress.Progress = e.ProgressPercentage

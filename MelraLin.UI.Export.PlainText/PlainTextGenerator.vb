@@ -125,10 +125,10 @@ Public Class PlainTextGenerator
             Try
                 ' The file name comes from ToString, so two records with equal text write to the
                 ' same file and the later one replaces the earlier. A name the file system rejects
-                ' makes the write throw, and that record gets no file.
+                ' makes the write throw, which ends the export, naming the record.
                 SaveAsTextFile(sb, ent.ToString & ".txt")
             Catch ex As Exception
-                'silent;
+                Throw New IOException(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
             End Try
 
             'increment counter
@@ -186,7 +186,7 @@ Public Class PlainTextGenerator
             Try
                 SaveAsTextFile(sb, ent.ToString & ".txt")
             Catch ex As Exception
-                'silent;
+                Throw New IOException(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
             End Try
 
             'increment counter
@@ -197,8 +197,8 @@ Public Class PlainTextGenerator
 
 
     Private Sub SaveAsTextFile(ByVal sb As StringBuilder, ByVal fileName As String)
-        ' False means overwrite, not append. If Path is Nothing, Combine throws, the caller
-        ' swallows it, and no file is written.
+        ' False means overwrite, not append. If Path is Nothing, Combine throws and the export
+        ' ends with that error.
         Dim w As New StreamWriter(System.IO.Path.Combine(Me.Path, fileName), False)
         w.Write(sb.ToString)
         w.Close()

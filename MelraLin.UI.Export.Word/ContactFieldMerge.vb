@@ -74,12 +74,16 @@ Public Class FieldMergeContacts
                                           End Sub
                     ' This runs on the UI thread once DoWork ends, whether DoWork finished or
                     ' threw. Closing pg is what returns ShowDialog below.
-                    AddHandler bg.RunWorkerCompleted, Sub()
+                    AddHandler bg.RunWorkerCompleted, Sub(sender, e)
                                                           ' The processor's Export leaves Word running; this
                                                           ' ends it.
                                                           exp.Quit()
                                                           pg.Close()
-                                                          FileOperations.OpenDirectory(target)
+                                                          If e.Error IsNot Nothing Then
+                                                              Windows.Forms.MessageBox.Show(e.Error.Message, Name, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                                                          Else
+                                                              FileOperations.OpenDirectory(target)
+                                                          End If
                                                       End Sub
                     AddHandler bg.ProgressChanged, Sub(sender, e)
                                                        pg.Progress = e.ProgressPercentage

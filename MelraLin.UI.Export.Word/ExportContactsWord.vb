@@ -54,11 +54,15 @@ Public Class ExportContactsWord
                                               Threading.Thread.CurrentThread.CurrentUICulture = e.Argument
                                               exp.Export(ents, frmOptions.SelectedOptions)
                                           End Sub
-                    AddHandler bg.RunWorkerCompleted, Sub()
+                    AddHandler bg.RunWorkerCompleted, Sub(sender, e)
                                                           ' The creator leaves Word running; this ends it.
                                                           exp.Quit()
                                                           pg.Close()
-                                                          FileOperations.OpenDirectory(target)
+                                                          If e.Error IsNot Nothing Then
+                                                              Windows.Forms.MessageBox.Show(e.Error.Message, Name, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                                                          Else
+                                                              FileOperations.OpenDirectory(target)
+                                                          End If
                                                       End Sub
                     AddHandler bg.ProgressChanged, Sub(sender, e)
                                                        pg.Progress = e.ProgressPercentage

@@ -58,6 +58,21 @@ Public Class ExportTests
         If failure IsNot Nothing Then Throw failure
     End Sub
 
+    ''' <summary>
+    ''' Runs typeName with answers that lead to a target under /proc, which can't be written: the
+    ''' export ends in an error message, and nothing is opened.
+    ''' </summary>
+    Private Shared Sub ExportFailsWithAMessage(Of T As EntityBase)(typeName As String, ents As T(), ParamArray answers As Action(Of Form)())
+        Dim message As String = Nothing
+        Dim closeMessage As Action(Of Form) = Sub(f)
+                                                  message = f.Text
+                                                  f.Close()
+                                              End Sub
+        RunExport(typeName, ents, answers.Concat({closeMessage}).ToArray())
+        Assert.NotNull(message)
+        Assert.DoesNotContain("/proc", If(File.Exists(Opened), File.ReadAllText(Opened), ""))
+    End Sub
+
     Private Shared Function Ctl(Of C As Control)(f As Form, name As String) As C
         Return DirectCast(f.Controls.Find(name, True).Single(), C)
     End Function
@@ -116,15 +131,7 @@ Public Class ExportTests
 
         Assert.Equal({header, "Ann,Smith,", "Bob,""Jones, Jr"","}, File.ReadAllLines(IO.Directory.GetFiles(dir).Single()))
 
-        ' A file that can't be written ends in an error message, and nothing is opened.
-        Dim message As String = Nothing
-        RunExport("ExportContactsCSV", ents, fields, comma, FileAnswer("/proc/contacts.csv"),
-                  Sub(f)
-                      message = f.Text
-                      f.Close()
-                  End Sub)
-        Assert.NotNull(message)
-        Assert.DoesNotContain("/proc/contacts.csv", If(File.Exists(Opened), File.ReadAllText(Opened), ""))
+        ExportFailsWithAMessage("ExportContactsCSV", ents, fields, comma, FileAnswer("/proc/contacts.csv"))
     End Sub
 
     <UiFact>
@@ -155,6 +162,8 @@ Public Class ExportTests
             Assert.Contains("ann@example.org", text)
             Assert.Equal("Ann Smith", doc.MainDocumentPart.HeaderParts.Single().Header.InnerText)
         End Using
+
+        ExportFailsWithAMessage("ExportContactsWord", Contacts(), ClickOk, FolderAnswer("/proc"))
     End Sub
 
     <UiFact>
@@ -187,6 +196,8 @@ Public Class ExportTests
         Assert.Contains("All e-mails", acme)
         Assert.Contains(": sales@acme.example", acme)
         Assert.Contains(": Energy", File.ReadAllText(Path.Combine(dir, "Globex.txt")))
+
+        ExportFailsWithAMessage("ExportCompaniesPlainText", Companies(), ClickOk, FolderAnswer("/proc"))
     End Sub
 
 End Class

@@ -70,9 +70,10 @@ Public Class CompanyDocumentCreator
             'save the document
             Try
                 ' The file is named after the company text, the same text used in the header. A
-                ' failed save is ignored; the document is still closed.
+                ' failed save ends the export, naming the company; the caller shows it.
                 SaveAs(IO.Path.Combine(Me.TargetFolder, ent.ToString))
             Catch ex As Exception
+                Throw New IO.IOException(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
             End Try
 
             'close the document

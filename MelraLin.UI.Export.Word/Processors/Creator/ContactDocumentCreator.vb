@@ -116,11 +116,11 @@ Public Class ContactDocumentCreator
 
             'save to disc
             Try
-                ' Any save error is swallowed, so that contact gets no file and the loop moves on.
-                ' The document is still closed below.
+                ' A save error ends the export, naming the contact; the caller shows it.
                 Me.SaveAs(System.IO.Path.Combine(Me.TargetFolder, ContactFromList.ToString))
             Catch ex As Exception
                 'invalid characters probably
+                Throw New IO.IOException(String.Format("{0}: {1}", ContactFromList.ToString, ex.Message), ex)
             End Try
 
             'close the file for new personen
@@ -256,7 +256,7 @@ Public Class CompanyToWordConvertor
 
     Public Sub InsertPage(ByVal wdoc As Microsoft.Office.Interop.Word.Document, _
                           ByVal ent As Company, _
-                          Optional ByVal extendTable As WordTable = Nothing)
+                          Optional ByRef extendTable As WordTable = Nothing)
 
         'get company information
         Dim pCompany As New WordParagraph(wdoc, My.Resources.LanguageRecourse.DocumentCreatorCompanyData, 14, False)
@@ -299,7 +299,8 @@ Public Class CompanyToWordConvertor
         wT1.AddTableAtEnd()
         pDetails.AddParagraphAtEnd()
 
-        ' With extendTable passed, the contact-details heading is still written but wT2 is not.
+        ' With extendTable passed, the contact-details heading is still written, and wT2 goes back
+        ' through extendTable for the caller to extend and insert.
         If extendTable Is Nothing Then
             wT2.AddTableAtEnd()
         End If

@@ -71,12 +71,11 @@ Public MustInherit Class FieldMergeProcessor(Of T As EntityBase)
             End If
         Next
 
-        ' A failed save is ignored. The document is still closed unsaved, leaving no file for that
-        ' entity.
+        ' A failed save ends the export, naming the entity; the caller shows it.
         Try
             SaveAs(IO.Path.Combine(TargetDirPath, ent.ToString))
         Catch ex As Exception
-
+            Throw New IO.IOException(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
         End Try
 
         oWordDoc.Close(oFalse, oMissing, oMissing)
