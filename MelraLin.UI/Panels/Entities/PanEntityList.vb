@@ -104,8 +104,11 @@ Public MustInherit Class PanEntityList(Of T As EntityBase)
                                                                          LoadEntities()
 
                                                                          ' Nothing keeps the current title. Any non-String
-                                                                         ' result makes the cast throw.
-                                                                         If Not e.Result Is Nothing Then
+                                                                         ' result makes the cast throw. A refresh that
+                                                                         ' threw shows its error instead.
+                                                                         If e.Error IsNot Nothing Then
+                                                                             MessageBox.Show(e.Error.Message, My.Resources.CommonLanguage.MessageBoxError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                                                         ElseIf Not e.Result Is Nothing Then
                                                                              Me.Text = CType(e.Result, String)
                                                                          End If
 
