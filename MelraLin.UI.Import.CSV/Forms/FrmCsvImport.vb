@@ -334,10 +334,11 @@ Public Class FrmCsvImport
                                                 simpleProgress.Description = CStr(e.UserState)
                                             End Sub
 
-            ' This runs whether DoWork finished or threw, since the handler ignores e.Error. Both
+            ' This runs whether DoWork finished or threw; a save that threw shows its error. Both
             ' the progress dialog and the import form close in either case.
             AddHandler bwk.RunWorkerCompleted, Sub(sender As Object, e As RunWorkerCompletedEventArgs)
                                                    simpleProgress.Close()
+                                                   If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                                    Me.Close()
                                                End Sub
 
