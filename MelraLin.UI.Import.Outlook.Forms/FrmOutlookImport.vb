@@ -145,6 +145,12 @@ Public Class FrmOutlookImport
                                                                                          ' Closing the progress dialog ends the ShowDialog
                                                                                          ' call that SearchOutlook is waiting on.
                                                                                          barController.Close() ' Close Progress Window
+                                                                                         ' A search that threw shows its error, and nothing
+                                                                                         ' is listed or enabled.
+                                                                                         If e.Error IsNot Nothing Then
+                                                                                             MessageBox.Show(e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                                                                             Return
+                                                                                         End If
                                                                                          ' Contacts are read from the reader only after the
                                                                                          ' worker has finished.
                                                                                          LstContacts.Entities = mngr.Contacts
@@ -210,7 +216,9 @@ Public Class FrmOutlookImport
 
                                                                                          barController.Close() ' Close Progress Window
                                                                                          ' The form also closes when saving raised an error,
-                                                                                         ' because the completed event fires in both cases.
+                                                                                         ' because the completed event fires in both cases;
+                                                                                         ' the error is shown first.
+                                                                                         If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                                                                          Me.Close()
 
                                                                                      End Sub)
