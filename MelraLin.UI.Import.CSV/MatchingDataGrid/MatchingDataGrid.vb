@@ -384,6 +384,8 @@ Public Class MatchingDataGrid
     End Sub
 
     Private Sub DgvData_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DgvData.CellDoubleClick
+        ' A header (row or column index -1) holds no cell to edit.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         Dim selectedField As String = GetSelectedFieldValue(e.ColumnIndex)
         If selectedField <> ChooseFieldString Then
 
@@ -464,11 +466,11 @@ Public Class MatchingDataGrid
             If yes Then
                 ' Both an Empty result and a Nothing value store an empty string, never DBNull.
                 If Not empty And newValue IsNot Nothing Then
-                    ' This writes to the DataTable by grid row index. That only matches while the
-                    ' view is unsorted and unfiltered.
-                    Me.DataSource.Rows(e.RowIndex).Item(e.ColumnIndex) = newValue
+                    ' This writes to the grid row's bound DataTable row, which stays right when the
+                    ' view is sorted.
+                    CType(DgvData.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item(e.ColumnIndex) = newValue
                 Else
-                    Me.DataSource.Rows(e.RowIndex).Item(e.ColumnIndex) = String.Empty
+                    CType(DgvData.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item(e.ColumnIndex) = String.Empty
                 End If
                 RaiseEvent StartValidation(Me, New EventArgs)
                 ValidateCell(cell, field)
@@ -543,8 +545,11 @@ Public Class MatchingDataGrid
         Dim removeRows As New List(Of Integer)
 
         For Each cell As DataGridViewCell In DgvData.SelectedCells
-            If Not removeRows.Contains(cell.RowIndex) Then
-                removeRows.Add(cell.RowIndex)
+            ' A sorted grid shows the rows in another order, so the row's place in the DataTable is
+            ' taken from its bound row.
+            Dim tableIndex As Integer = DataSource.Rows.IndexOf(CType(DgvData.Rows(cell.RowIndex).DataBoundItem, DataRowView).Row)
+            If Not removeRows.Contains(tableIndex) Then
+                removeRows.Add(tableIndex)
             End If
         Next
 

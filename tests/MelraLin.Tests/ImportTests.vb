@@ -86,6 +86,12 @@ Public Class ImportTests
             For Each grid As DataGridView In {selectors, data}
                 grid.DrawToBitmap(New Bitmap(grid.Width, grid.Height), grid.ClientRectangle)
             Next
+            ' Sorted by name downwards, the selected top row is Klaas, and Klaas is the row removed.
+            data.Sort(data.Columns(0), ComponentModel.ListSortDirection.Descending)
+            data.ClearSelection()
+            data.Rows(0).Cells(0).Selected = True
+            data.ContextMenuStrip.Items("CmsCellRemoveRows").PerformClick()
+            Assert.Equal({"Jan"}, frm.MatchingDataGrid1.DataSource.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
             frm.MatchingDataGrid1.Clear()
             frm.MatchingDataGrid1.DataSource = table.Copy()
             For i As Integer = 0 To fields.Length - 2
