@@ -57,6 +57,7 @@ Namespace QueryObjects
             AdditionalJoins.Append("LEFT JOIN ContactAddressMap  ON [Addresses].AddressId = ContactAddressMap.AddressId ")
 
             'reset critirea.. ensure nothing else is passed in
+            Me.Criterea.Clear()
             Dim c As Critirea(Of Integer) = New Critirea(Of Integer)
 
             ' Set before the Add below, because the ListChanged handler reads Field on add. The
@@ -65,7 +66,6 @@ Namespace QueryObjects
             c.Operator = Operators.EQUALS
             c.SingleValue = ent.Id
 
-            ' This is added to whatever criteria the object already holds.
             Me.Criterea.Add(c)
 
             Return DAL.Fill(Me)
@@ -81,6 +81,7 @@ Namespace QueryObjects
             AdditionalJoins.Append("LEFT JOIN CompanyAddressMap  ON [Addresses].AddressId = CompanyAddressMap.AddressId ")
 
             'reset critirea.. ensure nothing else is passed in
+            Me.Criterea.Clear()
             Dim c As Critirea(Of Integer) = New Critirea(Of Integer)
 
             c.Field("CompanyAddressMap.CompanyId")

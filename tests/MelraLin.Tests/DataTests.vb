@@ -54,6 +54,13 @@ Public Class DataTests
         Assert.Equal(Color.Red.ToArgb, back.Categories.Single.Color.ToArgb)
         Assert.Equal(New Size(4, 3), back.Picture.Size)
         Assert.Equal("Jansen", New CompanyManager().GetCompany(back.DefaultJob.Company.Id).Employees.Single.Contact.Lastname)
+        ' One address query asked for a contact's and then a company's addresses answers each.
+        Dim kampen As New Company With {.Name = "Globex"}
+        kampen.Addresses.Add(New Address With {.City = "Kampen"})
+        Call New CompanyManager().Save(kampen)
+        Dim addresses As New DAL.QueryObjects.AddressQueryObject
+        Assert.Equal(2, addresses.GetEntitiesByContact(back).Count)
+        Assert.Equal("Kampen", addresses.GetEntitiesByCompany(kampen).Single.City)
         ' A second change of a saved contact's categories is saved too.
         c.Categories.Clear()
         Call New ContactManager().Save(c)
