@@ -3,8 +3,9 @@ Public Class ContactCollection
     Inherits System.Collections.Generic.List(Of Contact)
 
     Public Overloads Sub Add(contactId As Integer)
-        ' selectContact can return Nothing, and that value is added to the list as it is.
-        Add(ContactSelections.selectContact(contactId))
+        ' selectContact returns Nothing for an id without a record, and that adds nothing.
+        Dim found As Contact = ContactSelections.selectContact(contactId)
+        If found IsNot Nothing Then Add(found)
     End Sub
     Public Function GetIdList() As Generic.List(Of Integer)
         Dim l As New Generic.List(Of Integer)

@@ -38,6 +38,9 @@ Public Class LibTests
             Assert.Equal("Friends", read.getGroups().Single().Name)
             Dim readGroup As Group = GroupSelections.selectAll().Single()
             Assert.Equal("Anna", ContactSelections.selectContactsByGroup(readGroup.getId).Single().Firstname)
+            ' An id without a record adds nothing to a contact list.
+            Dim list As New ContactCollection From {read.getId, read.getId + 1}
+            Assert.Equal({read.getId}, list.GetIdList())
         Finally
             Database.Connection.CloseDatabase(True)
             File.Delete(path)
