@@ -262,14 +262,14 @@ Public Class FrmImport
         If Not BgwImporter.CancellationPending Then
             CopyAddressbook(sender, e)
         Else
-            ImgStep1CopyAddressbook.Image = ImgStates.Images.Item(IMG_FAILED)
+            Invoke(Sub() ImgStep1CopyAddressbook.Image = ImgStates.Images.Item(IMG_FAILED))
         End If
 
         ' Open the temporary addressbook
         If Not BgwImporter.CancellationPending Then
             OpenAddressbook(sender, e)
         Else
-            ImgStep2OpenAddressbook.Image = ImgStates.Images.Item(IMG_FAILED)
+            Invoke(Sub() ImgStep2OpenAddressbook.Image = ImgStates.Images.Item(IMG_FAILED))
         End If
 
         ' Import data
@@ -282,28 +282,28 @@ Public Class FrmImport
                 ' map is never read.
                 ReadPictures()
             Else
-                ImgStep3ImportPictures.Image = ImgStates.Images.Item(IMG_FAILED)
+                Invoke(Sub() ImgStep3ImportPictures.Image = ImgStates.Images.Item(IMG_FAILED))
             End If
 
             ' Read groups
             If Not BgwImporter.CancellationPending Then
                 ReadGroups()
             Else
-                ImgStep4ImportGroups.Image = ImgStates.Images.Item(IMG_FAILED)
+                Invoke(Sub() ImgStep4ImportGroups.Image = ImgStates.Images.Item(IMG_FAILED))
             End If
 
             ' Read companies
             If Not BgwImporter.CancellationPending Then
                 ReadCompanies()
             Else
-                ImgStep5ImportCompanies.Image = ImgStates.Images.Item(IMG_FAILED)
+                Invoke(Sub() ImgStep5ImportCompanies.Image = ImgStates.Images.Item(IMG_FAILED))
             End If
 
             ' Read contacts
             If Not BgwImporter.CancellationPending Then
                 ReadContacts()
             Else
-                ImgStep6ImportContacts.Image = ImgStates.Images.Item(IMG_FAILED)
+                Invoke(Sub() ImgStep6ImportContacts.Image = ImgStates.Images.Item(IMG_FAILED))
             End If
         End If
 
