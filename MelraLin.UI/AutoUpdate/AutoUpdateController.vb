@@ -10,7 +10,7 @@ Public Class AutoUpdateController
     ''' Url where latest version information is available
     ''' </summary>
     ''' <remarks>The query string paramter curversion is passed containing the application version number.</remarks>
-    Const UPDATE_SERVER_URL As String = "http://autoupdate.example/7/autoupdate7.php?curversion={0}"
+    Const UPDATE_SERVER_URL As String = "https://autoupdate.example/7/autoupdate7.php?curversion={0}"
     Private _newVersionInformation As IEnumerable(Of VersionInformation)
 
     ''' <summary>
@@ -113,7 +113,7 @@ Public Class AutoUpdateController
             Dim release As New VersionInformation
             release.Version = New Version(rN.Item("version").InnerText)
             release.URL = rN.Item("url").InnerText
-            release.PublishDate = DateTime.Parse(rN.Item("published").InnerText)
+            release.PublishDate = DateTime.Parse(rN.Item("published").InnerText, Globalization.CultureInfo.InvariantCulture)
 
             If rN.Item("changelog").ChildNodes.Count <> 0 Then
                 For Each cN As XmlElement In rN.Item("changelog")
