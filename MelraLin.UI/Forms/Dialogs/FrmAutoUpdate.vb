@@ -52,8 +52,14 @@ Partial Public Class FrmAutoUpdate
     Private Sub DownloadUpdate() Handles BtnDownloadUpdate.Click
         If Not BgwDownloader.IsBusy Then
             Me.BgwDownloader.WorkerReportsProgress = True
+            Me.BgwDownloader.WorkerSupportsCancellation = True
             Me.BgwDownloader.RunWorkerAsync()
         End If
+    End Sub
+
+    Private Sub FrmAutoUpdate_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing (Cancel) stops a running download; the worker then deletes the partial file.
+        If BgwDownloader.IsBusy Then BgwDownloader.CancelAsync()
     End Sub
 
     Delegate Sub DownloadCompleteSafe(ByVal cancelled As Boolean)
