@@ -109,8 +109,8 @@ Partial Public Class PanCompanyList
             Entities(Function() bllCompanies.GetCompaniesByGroup(CompanyGroup))
             e.Result = CompanyGroup.Name
         Else
-            ' Custom views and the full list are re-fetched by their current ids, so companies
-            ' added to or removed from the view show up on refresh.
+            ' Custom views and search results are re-fetched by their current ids, so changed
+            ' companies show their new data and deleted ones drop out. The full list is a group.
             Entities(Function() bllCompanies.GetCompaniesByIds(Entities.ToIdList))
         End If
     End Sub
