@@ -465,12 +465,13 @@ Public Class MatchingDataGrid
 
             If yes Then
                 ' Both an Empty result and a Nothing value store an empty string, never DBNull.
+                ' This writes to the grid row's bound DataTable row, which stays right when the view
+                ' is sorted.
+                Dim boundRow As DataRow = CType(DgvData.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
                 If Not empty And newValue IsNot Nothing Then
-                    ' This writes to the grid row's bound DataTable row, which stays right when the
-                    ' view is sorted.
-                    CType(DgvData.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item(e.ColumnIndex) = newValue
+                    boundRow.Item(e.ColumnIndex) = newValue
                 Else
-                    CType(DgvData.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item(e.ColumnIndex) = String.Empty
+                    boundRow.Item(e.ColumnIndex) = String.Empty
                 End If
                 RaiseEvent StartValidation(Me, New EventArgs)
                 ValidateCell(cell, field)
