@@ -61,8 +61,8 @@ Public Class PlainTextGenerator
 
             'create data
             Try
-                ' If building throws, the rest of this record is skipped, but the partial text is
-                ' still saved below.
+                ' If building throws, the export ends, naming the record, and its partial text is
+                ' not saved.
                 AddSeperatorLine(sb, 1)
 
                 'add header
@@ -118,7 +118,7 @@ Public Class PlainTextGenerator
                 End If
 
             Catch ex As Exception
-                'silent;
+                Throw New Exception(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
             End Try
 
             'write StringBuilder to HD
@@ -179,7 +179,7 @@ Public Class PlainTextGenerator
                 End If
 
             Catch ex As Exception
-                'silent;
+                Throw New Exception(String.Format("{0}: {1}", ent.ToString, ex.Message), ex)
             End Try
 
             'write StringBuilder to HD
@@ -334,7 +334,7 @@ Public Class PlainTextGenerator
 
     ''' <summary>
     ''' Unlike the other Add methods, ent is used without a Nothing check. A Nothing job throws and
-    ''' ends that record's text early.
+    ''' ends the export.
     ''' </summary>
     Private Sub AddJob(ByVal sb As StringBuilder, ByVal ent As Job)
 
